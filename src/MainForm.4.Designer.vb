@@ -1,0 +1,50 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SalesPOSPerItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalesPOSPerItemCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DailySalesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InventoryToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StockOnHandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ItemFastAndSlowMovingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RptReconcileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalesByItemCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StockCardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalesPOSSummaryPerCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurchasingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ServicesLevelDetailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ServicesLevelSummaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnalisaHargaJualBeliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionPrinterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StockOnHandPBToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AbsensiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PaymentPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MonitorUpdateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StockOnHandDisplayToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PaymentPointToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents StockCoverDay1ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StockCoverDay2ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StockCoverDay3ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem7 As ToolStripSeparator
+    Friend WithEvents PriceToolStripMenuItem4 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem11 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem9 As ToolStripSeparator
+    Friend WithEvents BranchCategoryToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CouponGroupToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PriceListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CouponToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ClosingPeriodToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CanvassingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CanvassingReceiveToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CanvassingApprovalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CanvassingLoadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OtherToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents rpt_Transfer1 As rpt_Transfer
+    Friend WithEvents NotaRetur As ToolStripMenuItem
+End Class

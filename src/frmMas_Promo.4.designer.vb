@@ -1,0 +1,63 @@
+Partial Class frmMas_Promo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt4_QtyEdit As System.Windows.Forms.TextBox
+    Friend WithEvents txt4_ItemNameEdit As System.Windows.Forms.TextBox
+    Friend WithEvents txt4_ItemIDEdit As System.Windows.Forms.TextBox
+    Friend WithEvents pnl4_Input As System.Windows.Forms.Panel
+    Friend WithEvents lbl4_UOM As System.Windows.Forms.Label
+    Friend WithEvents btn4_DelItem As System.Windows.Forms.Button
+    Friend WithEvents btn4_AddItem As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txt4_Qty As System.Windows.Forms.TextBox
+    Friend WithEvents txt4_ItemName As System.Windows.Forms.TextBox
+    Friend WithEvents txt4_ItemID As System.Windows.Forms.TextBox
+    Friend WithEvents dg8 As System.Windows.Forms.DataGridView
+    Friend WithEvents dg8_No As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg8_ItemID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg8_ItemName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg8_UOM As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg8_Qty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txt4_BundlingPrice As System.Windows.Forms.TextBox
+    Friend WithEvents TabPPurchase As System.Windows.Forms.TabPage
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents dg9 As System.Windows.Forms.DataGridView
+    Friend WithEvents dg9_No As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg9_ItemID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg9_ItemName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg9_UOM As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg9_Qty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents dg10 As System.Windows.Forms.DataGridView
+    Friend WithEvents pnl5_cmd As System.Windows.Forms.Panel
+    Friend WithEvents btn5_Del As System.Windows.Forms.Button
+    Friend WithEvents btn5_Edit As System.Windows.Forms.Button
+    Friend WithEvents dg10_No As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg10_ItemID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg10_ItemName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg10_UOM As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg10_Qty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg10_Price As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txtStructName As System.Windows.Forms.TextBox
+    Friend WithEvents chkSelectAll As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPPromo As System.Windows.Forms.TabPage
+    Friend WithEvents dg2_Check As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents dg2_ID As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dg2_Name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents txtFilterBranch As System.Windows.Forms.TextBox
+    Friend WithEvents btnFilterBranch As System.Windows.Forms.Button
+    Friend WithEvents chkActiveOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPMemberGroup As System.Windows.Forms.TabPage
+    Friend WithEvents txtFilterGroupM As System.Windows.Forms.TextBox
+    Friend WithEvents btnFilterGroupM As System.Windows.Forms.Button
+    Friend WithEvents chkSelectAllGroupM As System.Windows.Forms.CheckBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents dgGroupM As System.Windows.Forms.DataGridView
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtPromoMemberLimit As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmRpt_Report
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmTrn_POS
+    Inherits System.Windows.Forms.Form
+
+End Class
