@@ -158,7 +158,7 @@ Public Class FrmTrn_CanvasLoad
             G_strTrnType = "CANVASSING"
             If pc_IsUserValid(G_strUserID, Me.Name, ProcessEnum.Enum_Insert, True) = False Then Exit Sub
 
-            If frmNewH.SetFormDetail(FormModeEnum.Enum_Insert, "", "", False) = True Then frmNewH.Show()
+            If frmNewH.SetFormDetail(FormModeEnum.Enum_Add, "", "", False) = True Then frmNewH.Show()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -87,7 +87,7 @@ Partial Public Class clsMaster
         Dim strSQL As String = ""
 
         Try
-            strSQL = "SELECT * FROM " & tb_M_User & " WHERE " & tb_M_User_AksesGroupCode & "=" & pc_StrToSQL(pi_strID)
+            strSQL = "SELECT * FROM " & TB_M_USERACCGRP & " WHERE " & tb_M_User_AksesGroupCode & "=" & pc_StrToSQL(pi_strID)
             dsTemp = da_GetDS(strSQL)
 
             ' Any user row with this group code blocks the delete, and nothing is removed.

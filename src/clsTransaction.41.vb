@@ -1,7 +1,7 @@
 Partial Public Class clsTransaction
 
-    Public Function GET_PB1(Optional ByVal pi_dtDate1 = "", _
-                            Optional ByVal pi_dtDate2 = "", _
+    Public Function GET_PB1(Optional ByVal pi_dtDate1 As Object = "", _
+                            Optional ByVal pi_dtDate2 As Object = "", _
                             Optional ByVal pi_strPBNo As String = "", _
                             Optional ByVal pi_strBranchIDFrom As String = "", _
                             Optional ByVal pi_strBranchIDTo As String = "", _

@@ -16,8 +16,8 @@ Partial Public Class clsTransaction
     Public Function GET_PROMODISC_POS(Optional pi_strPromoNo As String = "", _
                                    Optional pi_strItemID As String = "", _
                                    Optional pi_strBranchID As String = "", _
-                                   Optional pi_dtDate = "", _
-                                   Optional pi_dtTime = "", _
+                                   Optional pi_dtDate As Object = "", _
+                                   Optional pi_dtTime As Object = "", _
                                    Optional pi_intTanggal As Integer = 0, _
                                    Optional pi_strGrpMemberID As String = "", Optional pi_strMemberID As String = "", _
                                    Optional pi_strGrpCouponID As String = "") As DataSet

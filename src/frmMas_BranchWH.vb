@@ -441,7 +441,7 @@ Public Class frmMas_BranchWH
         ByVal e As System.EventArgs) _
         Handles MyBase.Activated
         Try
-            If m_FormMode = FormModeEnum.Enum_Browse Then
+            If m_FormMode = FormModeEnum.Enum_None Then
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -574,7 +574,7 @@ Public Class frmMas_BranchWH
             SetObjectMode(True)
             txtID.Enabled = True
             dg1_CurrentCellChanged(dg1, Nothing)
-            m_FormMode = FormModeEnum.Enum_Browse
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -232,7 +232,7 @@ Public Class frmMas_CardType
         Try
             ' Load runs again whenever the form is activated while no add or edit is in progress.
             ' This refreshes the grid.
-            If m_FormMode = FormModeEnum.Enum_NA Then
+            If m_FormMode = FormModeEnum.Enum_None Then
                 frmMas_CardType_Load(Nothing, Nothing)
             End If
         Catch ex As Exception
@@ -379,7 +379,7 @@ Public Class frmMas_CardType
 
             dg1_CurrentCellChanged(dg1, Nothing)
             ' The mode is set back last, after the panel is re-synced.
-            m_FormMode = FormModeEnum.Enum_NA
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

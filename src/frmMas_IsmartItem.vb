@@ -339,7 +339,7 @@ Public Class frmMas_IsmartItem
         Try
             ' Load runs again on every activation while no add or edit is in progress. This
             ' reloads the grid each time the form regains focus.
-            If m_FormMode = FormModeEnum.Enum_NULL Then frmMas_IsmartItem_Load(Nothing, Nothing)
+            If m_FormMode = FormModeEnum.Enum_None Then frmMas_IsmartItem_Load(Nothing, Nothing)
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try
@@ -485,7 +485,7 @@ Public Class frmMas_IsmartItem
             ' edits.
             dg1_CurrentCellChanged(dg1, Nothing)
 
-            m_FormMode = FormModeEnum.Enum_NULL
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

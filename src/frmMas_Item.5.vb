@@ -154,7 +154,7 @@ Partial Public Class frmMas_Item
 
     Private Sub frmMas_Item_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
-            If m_FormMode = FormModeEnum.Add Then
+            If m_FormMode = FormModeEnum.Enum_Add Then
             Else
 
             End If

@@ -272,7 +272,7 @@ Public Class frmMas_ItemCategory
         Try
             ' Runs the load steps again whenever the form is activated outside add or edit mode,
             ' for example after Cancel has set NoDisplay.
-            If m_FormMode = FormModeEnum.Enum_NoDisplay Then
+            If m_FormMode = FormModeEnum.Enum_None Then
                 frmMas_ItemCategory_Load(Nothing, Nothing)
             End If
         Catch ex As Exception
@@ -406,7 +406,7 @@ Public Class frmMas_ItemCategory
             btnSaveNext.Visible = True
             txtID.Enabled = True
             dg1_CurrentCellChanged(dg1, Nothing)
-            m_FormMode = FormModeEnum.Enum_NoDisplay
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -355,7 +355,7 @@ Public Class frmMas_MemberGroup
         Try
             ' Cancel sets Enum_NotActive, so every later activation outside Add or Edit reruns
             ' Load and re-reads the list; during Add or Edit the typed data is left alone.
-            If m_FormMode = modPublic.FormModeEnum.Enum_NotActive Then
+            If m_FormMode = modPublic.FormModeEnum.Enum_None Then
                 frmMas_MemberGroup_Load(Nothing, Nothing)
             End If
         Catch ex As Exception
@@ -513,7 +513,7 @@ Public Class frmMas_MemberGroup
             ' Reloads the fields from the current list row, discarding unsaved edits.
             dg1_CurrentCellChanged(dg1, Nothing)
             ' Set last so the next activation reloads the form through Load.
-            m_FormMode = modPublic.FormModeEnum.Enum_NotActive
+            m_FormMode = modPublic.FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

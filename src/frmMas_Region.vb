@@ -227,7 +227,7 @@ Public Class frmMas_Region
         Try
             ' Each time the form is activated outside add or edit mode, Load runs again, which
             ' clears the detail fields and restores browse mode.
-            If m_FormMode = FormModeEnum.Enum_Normal Then
+            If m_FormMode = FormModeEnum.Enum_None Then
                 Call frmMas_Region_Load(Nothing, Nothing)
             End If
         Catch ex As Exception
@@ -378,7 +378,7 @@ Public Class frmMas_Region
 
             dg1_CurrentCellChanged(dg1, Nothing)
             ' The mode is reset last; Activated reloads the form only in this mode.
-            m_FormMode = FormModeEnum.Enum_Normal
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -240,7 +240,7 @@ Public Class frmMas_Salesman
 
     Private Sub frmMas_Salesman_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         Try
-            If m_FormMode = FormModeEnum.Enum_Free Then
+            If m_FormMode = FormModeEnum.Enum_None Then
 
             End If
         Catch ex As Exception
@@ -382,7 +382,7 @@ Public Class frmMas_Salesman
             txtID.Enabled = True
             dg1_CurrentCellChanged(dg1, Nothing)
             ' The mode goes back to Free only after the panel has been reloaded.
-            m_FormMode = FormModeEnum.Enum_Free
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -285,7 +285,7 @@ Public Class frmMas_SubRegion
         Try
             ' While no add or edit is in progress, each activation reruns the load steps. These
             ' clear the fields and reload the region list.
-            If m_FormMode = FormModeEnum.Enum_Undefined Then frmMas_SubRegion_Load(Nothing, Nothing)
+            If m_FormMode = FormModeEnum.Enum_None Then frmMas_SubRegion_Load(Nothing, Nothing)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -424,7 +424,7 @@ Public Class frmMas_SubRegion
             txtID.Enabled = True
 
             dg1_CurrentCellChanged(dg1, Nothing)
-            m_FormMode = FormModeEnum.Enum_Undefined
+            m_FormMode = FormModeEnum.Enum_None
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

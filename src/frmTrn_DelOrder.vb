@@ -160,7 +160,7 @@ Public Class frmTrn_DelOrder
         Dim frm As New frmTrn_DelOrderDetail
         Try
             If pc_IsUserValid(G_strUserID, Me.Name, ProcessEnum.Enum_Insert, True) = False Then Exit Sub
-            If frm.SetFormDetail(FormModeEnum.Enum_New, "", "") = True Then
+            If frm.SetFormDetail(FormModeEnum.Enum_Add, "", "") = True Then
                 frm.Show()
             End If
         Catch ex As Exception

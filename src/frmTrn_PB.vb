@@ -166,7 +166,7 @@ Public Class frmTrn_PB
             ' The permission check comes before the detail form is set up. Insert mode is given an
             ' empty key.
             If Not pc_IsUserValid(G_strUserID, Me.Name, ProcessEnum.Enum_Insert, True) Then Exit Sub
-            If lo_frmSTRFDtl.SetFormDetail(FormModeEnum.Enum_Insert, "", "") Then lo_frmSTRFDtl.Show()
+            If lo_frmSTRFDtl.SetFormDetail(FormModeEnum.Enum_Add, "", "") Then lo_frmSTRFDtl.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

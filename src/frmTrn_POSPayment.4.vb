@@ -1,7 +1,6 @@
 Imports System.Data.SqlClient
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
-Imports System.Windows.Forms.Keys
 
 Partial Public Class frmTrn_POSPayment
     Inherits System.Windows.Forms.Form

@@ -116,12 +116,12 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Closing the form disposes it, so it cannot be shown again.
         Me.Dispose()
     End Sub
 
-    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg1.CurrentCellChanged
         ' CurrentRow can be Nothing while dg1 is empty or being refilled, and any such error is
         ' ignored here.
         On Error Resume Next
@@ -135,7 +135,7 @@ Partial Public Class frmTrn_POSTodaySales
 
     End Sub
 
-    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
                 ' The number is rewritten on every paint, so it always follows the displayed
@@ -147,7 +147,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
                 dg2.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
@@ -157,7 +157,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dg3_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg3_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg3.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
                 dg3.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
@@ -167,7 +167,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         Try
             InsertGrid()
         Catch ex As Exception
@@ -175,7 +175,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub btnRePrintReceipt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRePrintReceipt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRePrintReceipt.Click
         Dim objClsTransaction As New clsTransaction
         Dim objRSPOS As DataSet
         Dim ObjRS As DataSet
@@ -317,7 +317,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub pdReceipt_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub pdReceipt_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdReceipt.PrintPage
         Try
             If Trim(txtID.Text) <> "" Then
                 If rboSales.Checked Then
@@ -340,7 +340,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dtpDate1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpDate1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpDate1.KeyPress
         Try
             If Asc(e.KeyChar) = 13 Then
                 ' The start date is pulled back to the end date, never the reverse. For example, a
@@ -357,7 +357,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dtpDate1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpDate1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDate1.LostFocus
         Try
             If dtpDate2.Value < dtpDate1.Value Then
                 dtpDate1.Value = dtpDate2.Value
@@ -368,7 +368,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dtpDate2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpDate2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpDate2.KeyPress
         Try
             If Asc(e.KeyChar) = 13 Then
                 If dtpDate2.Value < dtpDate1.Value Then
@@ -381,7 +381,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub dtpDate2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpDate2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDate2.LostFocus
         Try
             If dtpDate2.Value < dtpDate1.Value Then
                 dtpDate1.Value = dtpDate2.Value
@@ -392,7 +392,7 @@ Partial Public Class frmTrn_POSTodaySales
         End Try
     End Sub
 
-    Private Sub rboSales_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rboSales_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rboSales.CheckedChanged
         ' Reloading is skipped while dg1 has no columns yet.
         If dg1.ColumnCount > 0 Then
             InsertCbo()
@@ -406,7 +406,7 @@ Partial Public Class frmTrn_POSTodaySales
         End If
     End Sub
 
-    Private Sub btnRefund_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefund_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefund.Click
         Dim strPrinterName As String
 
         With frm_Approval

@@ -152,7 +152,7 @@ Partial Public Class frmTrn_POSTodaySales
         End If
 
     End Function
-    Private Sub btnReturn_Click(sender As Object, e As EventArgs)
+    Private Sub btnReturn_Click(sender As Object, e As EventArgs) Handles btnReturn.Click
         Dim strPrinter As String
         ' A return needs both an approving login and that user's special right "ReturnPOS".
         With frm_Approval

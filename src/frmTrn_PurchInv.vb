@@ -313,7 +313,7 @@ Public Class frmTrn_PurchInv
             If Not pc_IsUserValid(G_strUserID, Me.Name, ProcessEnum.Enum_Insert, True) Then Exit Sub
 
             ' SetFormDetail returning False means the detail form is not shown.
-            If AppForm.SetFormDetail(FormModeEnum.Enum_Insert, "", "") Then AppForm.Show()
+            If AppForm.SetFormDetail(FormModeEnum.Enum_Add, "", "") Then AppForm.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

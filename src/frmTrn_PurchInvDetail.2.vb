@@ -30,9 +30,9 @@ Partial Public Class frmTrn_PurchInvDetail
             chkPosted.Enabled = False
 
             Select Case m_FormMode
-                Case FormModeEnum.Mode_Add
+                Case FormModeEnum.Enum_Add
 
-                Case FormModeEnum.Mode_Edit
+                Case FormModeEnum.Enum_Edit
 
                     If pc_IsUserValid(G_strUserID, m_strFormName, ProcessEnum.Enum_Approve, False) = True Then
                         chkPosted.Enabled = True
@@ -45,7 +45,7 @@ Partial Public Class frmTrn_PurchInvDetail
 
                     Call InsertData()
 
-                Case FormModeEnum.Mode_View
+                Case FormModeEnum.Enum_View
                     lblMode.Text = "FORM MODE VIEW DATA"
 
                     lblSupp.Text = "Supplier"

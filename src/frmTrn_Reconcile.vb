@@ -197,7 +197,7 @@ Public Class frmTrn_Reconcile
 
             ' A plain add opens in insert mode with no ID, with the all-item and fast-moving flags
             ' off and a count of 0.
-            If frmTrn_ReconcileDetail.SetFormDetail(FormModeEnum.Enum_Insert, "", "", False, False, False, 0) = True Then
+            If frmTrn_ReconcileDetail.SetFormDetail(FormModeEnum.Enum_Add, "", "", False, False, False, 0) = True Then
                 frmTrn_ReconcileDetail.ShowDialog()
             End If
 
@@ -418,7 +418,7 @@ Public Class frmTrn_Reconcile
 
             ' The count box allows 1 to 99 and is enabled only for fast moving, but its value is
             ' passed in both modes.
-            If frmTrn_ReconcileDetail.SetFormDetail(FormModeEnum.Enum_Insert, "", "", IIf(rboAllItem.Checked = True, True, False), IIf(rboFasMoving.Checked = True, True, False), False, numUpdwn.Value) = True Then
+            If frmTrn_ReconcileDetail.SetFormDetail(FormModeEnum.Enum_Add, "", "", IIf(rboAllItem.Checked = True, True, False), IIf(rboFasMoving.Checked = True, True, False), False, numUpdwn.Value) = True Then
                 frmTrn_ReconcileDetail.ShowDialog()
             End If
 

@@ -279,7 +279,7 @@ Public Class frmTrn_SalesInv
             ' detail form opens.
             If pc_IsUserValid(G_strUserID, Me.Name, ProcessEnum.Enum_Insert, True) = False Then Exit Sub
 
-            If obj.SetFormDetail(FormModeEnum.Enum_Insert, "", "") = True Then obj.Show()
+            If obj.SetFormDetail(FormModeEnum.Enum_Add, "", "") = True Then obj.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -437,7 +437,7 @@ Partial Public Class frmTrn_SalesReturnDetail
                 ' Only the edit path hands the post sets to the data layer. On add they are built
                 ' but not passed.
                 Case FormModeEnum.Enum_Add : SaveData = objTrans.INSERT_SRET(dsTemp, dsTempD)
-                Case FormModeEnum.Enum_Ed : SaveData = objTrans.UPDATE_SRET(dsTemp, dsTempD, dsPost, dsPost2)
+                Case FormModeEnum.Enum_Edit : SaveData = objTrans.UPDATE_SRET(dsTemp, dsTempD, dsPost, dsPost2)
             End Select
             objTrans = Nothing
             dsTemp = Nothing
@@ -456,7 +456,7 @@ Partial Public Class frmTrn_SalesReturnDetail
 
 
 
-    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellDoubleClick
         Try
             btnEdit_Click(btnEdit, Nothing)
         Catch ex As Exception
@@ -464,14 +464,14 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg1.CurrentCellChanged
         ' A missing current row raises an error that is skipped, leaving txtID empty.
         On Error Resume Next
         txtID.Text = ""
         txtID.Text = Trim(dg1.Item(1, dg1.CurrentRow.Index).Value)
     End Sub
 
-    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             ' The number column is rewritten on every paint, so it follows row order after any
             ' removal or sort.

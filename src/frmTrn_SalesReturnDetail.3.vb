@@ -17,7 +17,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
             ' This handler is also called directly, so a disabled button is checked here as well
             ' as by the control.
@@ -48,7 +48,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDel.Click
         Try
             If dg1.RowCount <= 0 Then Exit Sub
             If Trim(txtID.Text) = "" Then Exit Sub
@@ -65,7 +65,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         Dim xStr As String = "Edit Item Sales Return"
         Dim xAdaKembar As Boolean
         Dim cAmount As Double, cDisc As Double
@@ -129,7 +129,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnCancelEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelEdit.Click
         Try
             SetEditMode(False)
             pnlEdit.Visible = False
@@ -139,7 +139,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If IsValid() = False Then Exit Sub
             If SaveData() = True Then
@@ -160,7 +160,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Try
             ' A view-only form has nothing to lose, so it closes without asking.
             If m_FormMode = FormModeEnum.Enum_View Then
@@ -176,7 +176,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustID.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 Call BrowseCustomer()
@@ -192,7 +192,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCustID.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtCustID.Text) <> "" Then
@@ -211,7 +211,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustID.LostFocus
         Try
             ' Leaving the field looks the customer up again, so a typed ID is checked even without
             ' pressing Enter.
@@ -222,7 +222,7 @@ Partial Public Class frmTrn_SalesReturnDetail
 
     End Sub
 
-    Private Sub txtGRNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtGRNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDONo.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 Call BrowseDO()
@@ -237,7 +237,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGRNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDONo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtDONo.Text) <> "" Then
@@ -254,7 +254,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtGRNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDONo.LostFocus
         Try
             ' Leaving the field reloads the delivery order for whatever number was typed.
             Call GetDOInfo()
@@ -263,7 +263,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub dtpPRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpPRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpSRetDate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtCustID.Focus()
         Catch ex As Exception
@@ -271,7 +271,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQty.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtDiscRateEdit.Focus() Else e.Handled = pc_InputNumeric(e.KeyChar, False, False)
         Catch ex As Exception
@@ -279,7 +279,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQty.LostFocus
         Dim xSubTotal As Double, cDisc As Double, cAmount As Double
         Try
             If IsNumeric(txtQty.Text) = True Then xSubTotal = CDbl(txtQty.Text)
@@ -298,7 +298,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRateEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRateEdit.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then btnProcess.Focus() Else e.Handled = pc_InputNumeric(e.KeyChar, True, False)
         Catch ex As Exception
@@ -306,7 +306,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateEdit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRateEdit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRateEdit.LostFocus
         Dim xDiscRate As Double, cAmount As Double, cDisc As Double
         Try
             If IsNumeric(txtDiscRateEdit.Text) = True Then xDiscRate = CDbl(txtDiscRateEdit.Text)
@@ -322,7 +322,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then Me.txtDiscAmount.Focus() Else e.Handled = pc_InputNumeric(e.KeyChar, True, False)
         Catch ex As Exception
@@ -330,7 +330,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRate.LostFocus
         Dim xDisc As Double
         Try
             If IsNumeric(txtDiscRate.Text) = True Then xDisc = CDbl(txtDiscRate.Text)
@@ -342,7 +342,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscAmount.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then Me.btnSave.Focus() Else e.Handled = pc_InputNumeric(e.KeyChar, False, False)
         Catch ex As Exception
@@ -350,7 +350,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscAmount.LostFocus
         Dim xDiscAmt As Double
         Try
             If IsNumeric(txtDiscAmount.Text) = True Then xDiscAmt = CDbl(txtDiscAmount.Text)
@@ -364,7 +364,7 @@ Partial Public Class frmTrn_SalesReturnDetail
     '---------------------------------------------------------------------------------------------------
     ' PENAMBAHAN ITEM BARU
     '---------------------------------------------------------------------------------------------------
-    Private Sub btnCancelAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelAdd.Click
         Try
             SetEditMode(False)
             pnlAdd.Visible = False
@@ -377,7 +377,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnAddItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAddItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddItem.Click
         Try
             If btnAddItem.Enabled = False Then Exit Sub
             ' Items can only be added once a delivery order is chosen, which is shown by its date
@@ -405,7 +405,7 @@ Partial Public Class frmTrn_SalesReturnDetail
     End Sub
 
 
-    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtItemIDAdd.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 Call BrowseItemDO()
@@ -418,7 +418,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtItemIDAdd.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtItemIDAdd.Text) <> "" Then

@@ -7,7 +7,7 @@ Partial Public Class frmTrn_SalesReturnDetail
     ''' Leaving the item ID box loads that item's delivery order details, including the price and
     ''' open quantity used below.
     ''' </summary>
-    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtItemIDAdd.LostFocus
         Try
             GetItemDOInfo()
         Catch ex As Exception
@@ -15,7 +15,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQtyAdd.KeyPress
         Try
             ' Enter (character 13) moves focus to the next field. Every other key goes through
             ' pc_InputNumeric, whose result decides whether the key is suppressed.
@@ -29,7 +29,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyAdd.LostFocus
         Dim dAmountDisc, dSubTotal, dQty As Double
         Try
             If IsNumeric(txtQtyAdd.Text) = True Then
@@ -47,7 +47,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRateAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRateAdd.KeyPress
         Try
             If Asc(e.KeyChar) = 13 Then
                 btnProcessAdd.Focus()
@@ -59,7 +59,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRateAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRateAdd.LostFocus
         Dim dAmountDisc, dSubTotal, dDisc As Double
         Try
             If IsNumeric(txtDiscRateAdd.Text) = True Then
@@ -74,7 +74,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub btnProcessAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcessAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcessAdd.Click
 
         Dim i As Integer
         Dim bCek As Boolean

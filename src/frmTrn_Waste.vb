@@ -157,7 +157,7 @@ Public Class frmTrn_Waste
             End If
 
             ' The detail form is shown only when SetFormDetail accepts the mode.
-            If frm.SetFormDetail(FormModeEnum.Enum_AddNew, "", "") Then
+            If frm.SetFormDetail(FormModeEnum.Enum_Add, "", "") Then
                 frm.Show()
             End If
         Catch ex As Exception

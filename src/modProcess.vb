@@ -220,19 +220,19 @@ Module modProcess
 
         Try
             Select Case pi_enumProses
-                Case ProcessEnum.View
+                Case ProcessEnum.Enum_Read
                     STR_Query = "AccessView"
-                Case ProcessEnum.Insert
+                Case ProcessEnum.Enum_Insert
                     STR_Query = "AccessInsert"
-                Case ProcessEnum.Update
+                Case ProcessEnum.Enum_Update
                     STR_Query = "AccessUpdate"
-                Case ProcessEnum.DelVoid
+                Case ProcessEnum.Enum_Delete
                     STR_Query = "AccessDelete"
-                Case ProcessEnum.Print
+                Case ProcessEnum.Enum_Print
                     STR_Query = "AccessPrint"
-                Case ProcessEnum.Approve
+                Case ProcessEnum.Enum_Approve
                     STR_Query = "AccessApprove"
-                Case ProcessEnum.Special
+                Case ProcessEnum.Enum_Special
                     STR_Query = "AccessSpecial"
             End Select
 

@@ -1,0 +1,177 @@
+Partial Public Class clsTransaction
+
+#Region "INVENTORY"
+
+    ''' <summary>
+    ''' Saves a new transfer send: one header row in T_Transfer and its item lines in
+    ''' T_TransferDetail, sent in one da_ExecSQL call. Only row 0 of the header table is read.
+    ''' </summary>
+    Public Function INSERT_TRANSFER(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet) As Boolean
+        Dim strSQL As String = ""
+        Dim dtTemp As DataTable
+        Dim i As Integer
+
+        Try
+            dtTemp = pi_dsData.Tables(0)
+            If dtTemp.Rows.Count > 0 Then
+                With dtTemp.Rows(0)
+                    strSQL = "INSERT INTO T_Transfer(TransNo, TransDate, BranchIDKirim, BranchNameKirim, BranchIDTerima, BranchNameTerima, " & _
+                            "PBNo, DeliveryBy, VehicleNo, Amount, Remark, StsPosted, StsApprove, StsCancel, EntryUser, EntryDate, SlocID) VALUES (" & _
+                            pc_StrToSQL(.Item("TransNo")) & ", " & pc_StrToSQL(.Item("TransDate")) & ", " & _
+                            pc_StrToSQL(.Item("BranchIDKirim")) & ", " & pc_StrToSQL(.Item("BranchNameKirim")) & ", " & _
+                            pc_StrToSQL(.Item("BranchIDTerima")) & ", " & pc_StrToSQL(.Item("BranchNameTerima")) & ", " & _
+                            pc_StrToSQL(.Item("PBNo")) & ", " & pc_StrToSQL(.Item("DeliveryBy")) & ", " & _
+                            pc_StrToSQL(.Item("VehicleNo")) & ", " & pc_StrToSQL(.Item("Amount")) & ", " & _
+                            pc_StrToSQL(.Item("Remark")) & ", " & pc_StrToSQL(.Item("StsPosted")) & ", 0, 0, " & _
+                            pc_StrToSQL(.Item("EntryUser")) & ", " & pc_StrToSQL(.Item("EntryDate")) & ", " & _
+                            pc_StrToSQL(.Item("SlocID")) & ")"
+                End With
+            End If
+            dtTemp = Nothing
+
+            dtTemp = pi_dsDataDetail.Tables(0)
+            For i = 0 To dtTemp.Rows.Count - 1
+                strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) _
+                        & " INSERT INTO T_TransferDetail(TransNo, ItemID, ItemName, UOM, Qty, COGS, SubTotal, ExpireDate) VALUES (" _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("TransNo")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("ItemID")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("ItemName")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("UOM")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("Qty")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("COGS")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("SubTotal")) & ", " _
+                        & pc_StrToSQL(dtTemp.Rows(i).Item("ExpireDate")) & ")"
+            Next
+            dtTemp = Nothing
+
+            Return da_ExecSQL(strSQL)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Transfers sent from the current branch that the receiving branch has received, whose
+    ''' lock at the sending branch has not been released yet (no UNLOCKTRFSEND movement).
+    ''' </summary>
+    Public Function GET_TRANSFER_RCV_NOTPOSTED() As DataSet
+        Dim strSQL As String
+        Try
+            strSQL = "SELECT a.TransNo FROM T_Transfer a WHERE a.BranchIDKirim=" & pc_StrToSQL(G_strBranchID) & _
+                     " AND a.StsPosted=1 AND a.TransTerimaDate IS NOT NULL" & _
+                     " AND (SELECT COUNT(*) FROM R_StockMovement m WHERE m.TransactionNo=a.TransNo AND m.TransactionType='UNLOCKTRFSEND')=0"
+            Return da_GetDS(strSQL)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Fills the R_Transaction template (dsPost, must be empty) and the R_StockMovement template
+    ''' (dsPost2, must be empty) for one document, one movement per line of pi_dtDetail (columns
+    ''' ItemID, ItemName, Qty, UOM, COGS in the document unit). pi_intSign is 1 for stock coming in
+    ''' (the line cost is used) and -1 for stock going out (the current cost is kept). With
+    ''' pi_blnLockOnly the quantity is only locked (a transfer waiting to be received).
+    ''' </summary>
+    Public Function FILL_STOCKPOST(ByVal pi_strTrnNo As String, ByVal pi_dtDocDate As Date, ByVal pi_strTrnType As String, _
+                                   ByVal pi_strBranchID As String, ByVal pi_strBranchName As String, ByVal pi_strRemark As String, _
+                                   ByVal pi_dtDetail As DataTable, ByVal pi_intSign As Integer, _
+                                   ByVal dsPost As DataSet, ByVal dsPost2 As DataSet, _
+                                   Optional ByVal pi_blnLockOnly As Boolean = False) As Boolean
+        Dim clsSys As New clsSystem
+        Dim clsMast As New clsMaster
+        Dim dsTmp As DataSet
+        Dim dblFactor As Double
+        Dim dtNow As DateTime = pc_GetServerDateTime()
+        Dim i As Integer
+
+        Try
+            With dsPost.Tables(0)
+                .Rows.Add()
+                .Rows(0).Item("TransactionNo") = pi_strTrnNo
+                .Rows(0).Item("TransactionDate") = dtNow.Date
+                .Rows(0).Item("TransactionDateTime") = dtNow
+                .Rows(0).Item("DocumentDate") = pi_dtDocDate
+                .Rows(0).Item("TransactionType") = pi_strTrnType
+                .Rows(0).Item("BranchID") = pi_strBranchID
+                .Rows(0).Item("BranchName") = pi_strBranchName
+                .Rows(0).Item("Remark") = pi_strRemark
+                .Rows(0).Item("ApproveUser") = G_strUserID
+                .Rows(0).Item("ApproveDate") = dtNow
+            End With
+
+            With dsPost2.Tables(0)
+                For i = 0 To pi_dtDetail.Rows.Count - 1
+                    .Rows.Add()
+                    .Rows(i).Item("TransactionNo") = pi_strTrnNo
+                    .Rows(i).Item("TransactionDate") = dtNow.Date
+                    .Rows(i).Item("TransactionDateTime") = dtNow
+                    .Rows(i).Item("DocumentDate") = pi_dtDocDate
+                    .Rows(i).Item("TransactionType") = pi_strTrnType
+                    .Rows(i).Item("BranchID") = pi_strBranchID
+                    .Rows(i).Item("BranchName") = pi_strBranchName
+                    .Rows(i).Item("ItemID") = pi_dtDetail.Rows(i).Item("ItemID")
+                    .Rows(i).Item("ItemName") = pi_dtDetail.Rows(i).Item("ItemName")
+                    .Rows(i).Item("SalesPrice") = 0
+                    dsTmp = clsMast.GET_ITEMDETAIL(.Rows(i).Item("ItemID"), pi_strBranchID, "", "", "", False)
+                    If dsTmp.Tables(0).Rows.Count > 0 Then
+                        .Rows(i).Item("SalesPrice") = pc_FixNull(dsTmp.Tables(0).Rows(0).Item("SellingPrice"), 0)
+                    End If
+                    .Rows(i).Item("Remark") = pi_strRemark
+                    .Rows(i).Item("Posted") = 1
+                    .Rows(i).Item("PostedUser") = G_strUserID
+                    .Rows(i).Item("PostedDateTime") = dtNow
+                    .Rows(i).Item("BOM") = 0
+                    .Rows(i).Item("QtyDoc") = pi_dtDetail.Rows(i).Item("Qty")
+                    .Rows(i).Item("UOMDoc") = pi_dtDetail.Rows(i).Item("UOM")
+                    .Rows(i).Item("COGSDoc") = pi_dtDetail.Rows(i).Item("COGS")
+
+                    ' A document unit with no unit row counts as the base unit.
+                    dblFactor = 1
+                    dsTmp = clsMast.GET_ITEMUNIT(.Rows(i).Item("ItemID"), .Rows(i).Item("UOMDoc"), "")
+                    If dsTmp.Tables(0).Rows.Count > 0 Then
+                        dblFactor = pc_FixNull(dsTmp.Tables(0).Rows(0).Item("Factor"), 1)
+                    End If
+                    If dblFactor = 0 Then dblFactor = 1
+
+                    .Rows(i).Item("QtyLock") = 0
+                    .Rows(i).Item("QtyBefore") = 0
+                    .Rows(i).Item("COGSBefore") = 0
+                    dsTmp = clsSys.GET_LASTSTOCKMOVEMENT(pi_strBranchID, .Rows(i).Item("ItemID"), False)
+                    If dsTmp.Tables(0).Rows.Count > 0 Then
+                        .Rows(i).Item("QtyLock") = pc_FixNull(dsTmp.Tables(0).Rows(0).Item("QtyLock"), 0)
+                        .Rows(i).Item("QtyBefore") = pc_FixNull(dsTmp.Tables(0).Rows(0).Item("QtyAfter"), 0)
+                        .Rows(i).Item("COGSBefore") = pc_FixNull(dsTmp.Tables(0).Rows(0).Item("COGSAfter"), 0)
+                    End If
+
+                    If pi_blnLockOnly Then
+                        .Rows(i).Item("QtyLock") = .Rows(i).Item("QtyLock") + pi_dtDetail.Rows(i).Item("Qty") * dblFactor
+                        .Rows(i).Item("Qty") = 0
+                    Else
+                        .Rows(i).Item("Qty") = pi_dtDetail.Rows(i).Item("Qty") * dblFactor * pi_intSign
+                    End If
+                    If pi_intSign > 0 Then
+                        .Rows(i).Item("COGS") = pi_dtDetail.Rows(i).Item("COGS") / dblFactor
+                    Else
+                        .Rows(i).Item("COGS") = .Rows(i).Item("COGSBefore")
+                    End If
+                    .Rows(i).Item("QtyAfter") = .Rows(i).Item("QtyBefore") + .Rows(i).Item("Qty")
+                    .Rows(i).Item("COGSAfter") = .Rows(i).Item("COGSBefore")
+                    If .Rows(i).Item("QtyAfter") <> 0 Then
+                        .Rows(i).Item("COGSAfter") = ((.Rows(i).Item("QtyBefore") * .Rows(i).Item("COGSBefore")) + (.Rows(i).Item("Qty") * .Rows(i).Item("COGS"))) / .Rows(i).Item("QtyAfter")
+                    End If
+                    .Rows(i).Item("QtyAvailable") = .Rows(i).Item("QtyAfter") - .Rows(i).Item("QtyLock")
+                Next
+            End With
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return False
+        End Try
+    End Function
+
+#End Region
+
+End Class

@@ -1,0 +1,161 @@
+''' <summary>
+''' Branch lookup dialog shared by the master, transaction and report forms. The caller sets the
+''' filters through SetFormSearchBranch, shows the dialog and reads p_strID (empty when nothing
+''' was picked). Only active branches are listed.
+''' </summary>
+Public Class frmSearch_Branch
+    Public p_strID As String
+    Dim m_strBranchType As String
+    Dim m_strRefBranchId As String
+    Dim m_blnLockGroup As Boolean
+    Dim m_blnLockBranch As Boolean
+    Dim m_blnReady As Boolean
+
+#Region "User Defined Function"
+
+    Public Function SetFormSearchBranch(Optional ByVal pi_strBranchType As String = "", _
+                                        Optional ByVal pi_strRefBranchId As String = "", _
+                                        Optional ByVal pi_blnLockGroup As Boolean = False, _
+                                        Optional ByVal pi_blnLockBranch As Boolean = False) As Boolean
+        Try
+            m_strBranchType = pi_strBranchType
+            m_strRefBranchId = pi_strRefBranchId
+            m_blnLockGroup = pi_blnLockGroup
+            m_blnLockBranch = pi_blnLockBranch
+
+            p_strID = ""
+            m_blnReady = True
+            txtSearch.Text = ""
+            InsertGrid()
+
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+            Return False
+        End Try
+    End Function
+
+    Private Sub InsertGrid()
+        Dim dsData As DataSet
+        Dim objMaster As New clsMaster
+        Try
+            If Not m_blnReady Then Exit Sub
+            Me.Cursor = Cursors.WaitCursor
+
+            dsData = objMaster.GET_BRANCH_SEARCH(m_strBranchType, Trim(txtSearch.Text), m_strRefBranchId, m_blnLockGroup, m_blnLockBranch)
+            dg1.Rows.Clear()
+            If Not dsData Is Nothing Then
+                With dsData.Tables(0)
+                    For i As Integer = 0 To .Rows.Count - 1
+                        dg1.Rows.Add()
+                        dg1.Item(1, i).Value = Trim(.Rows(i).Item("BranchId") & "")
+                        dg1.Item(2, i).Value = Trim(.Rows(i).Item("BranchName") & "")
+                        dg1.Item(3, i).Value = Trim(.Rows(i).Item("BranchType") & "")
+                        dg1.Item(4, i).Value = Trim(.Rows(i).Item("SubRegionName") & "")
+                    Next
+                End With
+            End If
+
+            dg1_CurrentCellChanged(dg1, Nothing)
+
+            objMaster = Nothing
+            dsData = Nothing
+            Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+            objMaster = Nothing
+            dsData = Nothing
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Control Event"
+
+    Private Sub dg1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dg1.CellDoubleClick
+        Call btnSelect_Click(btnSelect, Nothing)
+    End Sub
+
+    Private Sub dg1_CurrentCellChanged(sender As Object, e As EventArgs) Handles dg1.CurrentCellChanged
+        On Error Resume Next
+        txtID.Text = ""
+        txtID.Text = Trim(dg1.Item(1, dg1.CurrentRow.Index).Value)
+    End Sub
+
+    Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
+        Try
+            p_strID = Trim(txtID.Text)
+            Call btnCancel_Click(btnCancel, Nothing)
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+        End Try
+    End Sub
+
+    Private Sub dg1_KeyDown(sender As Object, e As KeyEventArgs) Handles dg1.KeyDown
+        Try
+            Select Case e.KeyCode
+                Case 13
+                    e.Handled = True
+                    Call btnSelect_Click(btnSelect, Nothing)
+                Case 38
+                    If dg1.CurrentRow.Index = 0 Then txtSearch.Focus()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+        End Try
+    End Sub
+
+    Private Sub dg1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
+        Try
+            If Not e.RowIndex < 0 Then
+                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+        End Try
+    End Sub
+
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        ' Disposing closes the dialog; the caller reads p_strID from the instance it holds.
+        Me.Dispose()
+    End Sub
+
+    Private Sub txtSearch_KeyDown(sender As Object, e As KeyEventArgs) Handles txtSearch.KeyDown
+        Try
+            Select Case e.KeyCode
+                Case 13
+                    Call btnSearch_Click(btnSearch, Nothing)
+                Case 40
+                    dg1.Focus()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+        End Try
+    End Sub
+
+    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs) Handles txtSearch.TextChanged
+        Call btnSearch_Click(btnSearch, Nothing)
+    End Sub
+
+    Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
+        Call InsertGrid()
+    End Sub
+
+    Private Sub btnSearch_KeyDown(sender As Object, e As KeyEventArgs) Handles btnSearch.KeyDown
+        Try
+            Select Case e.KeyCode
+                Case 37
+                    txtSearch.Focus()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "ERROR")
+        End Try
+    End Sub
+
+    Private Sub frmSearch_Branch_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        txtSearch.Focus()
+    End Sub
+
+#End Region
+End Class
