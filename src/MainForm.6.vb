@@ -3,7 +3,6 @@ Imports System.ServiceModel
 Imports EritGSMService
 Imports OpenSMS
 Imports System.Security.Cryptography
-Imports Interop.IsmartDev.JuraganForm
 
 Partial Public Class MainForm
     Inherits Form

@@ -1,9 +1,6 @@
 Partial Public Class clsMaster
     ' Table and column names used by the tb_<table>[_<column>] constants and the Tn/Fn name lists
     ' in the clsMaster parts (the rest come from modFileDefinition).
-    Private Const tb_I_Item As String = "I_Item"
-    Private Const tb_I_ItemCategory As String = "I_ItemCategory"
-    Private Const tb_I_ItemDetail As String = "I_ItemDetail"
     Private Const tb_M_AksesGroup As String = "M_AksesGroup"
     Private Const tb_M_AksesGroupDetail As String = "M_AksesGroupDetail"
     Private Const tb_M_AksesGroupDetail_AccessApprove As String = "AccessApprove"
@@ -30,6 +27,30 @@ Partial Public Class clsMaster
     Private Const tb_M_Supplier_SupplierId As String = "SupplierId"
     Private Const tb_M_Supplier_SupplierName As String = "SupplierName"
     Private Const tb_M_User_AksesGroupCode As String = "AksesGroupCode"
+
+    Private NotInheritable Class tb_I_Item
+        Public Const Active As String = "Active"
+        Public Const Barcode1 As String = "Barcode1"
+        Public Const Barcode2 As String = "Barcode2"
+        Public Const Barcode3 As String = "Barcode3"
+        Public Const CategoryId As String = "CategoryId"
+        Public Const ItemId As String = "ItemId"
+        Public Const ItemName As String = "ItemName"
+        Public Const StsSO As String = "StsSO"
+        Public Const TABLE_NAME As String = "I_Item"
+    End Class
+
+    Private NotInheritable Class tb_I_ItemCategory
+        Public Const CategoryName As String = "CategoryName"
+        Public Const TABLE_NAME As String = "I_ItemCategory"
+    End Class
+
+    Private NotInheritable Class tb_I_ItemDetail
+        Public Const BranchID As String = "BranchID"
+        Public Const ItemId As String = "ItemId"
+        Public Const SellingPrice As String = "SellingPrice"
+        Public Const TABLE_NAME As String = "I_ItemDetail"
+    End Class
 
     Private NotInheritable Class Tn
         Public Const I_BOM As String = "I_BOM"

@@ -27,6 +27,11 @@ Partial Public Class clsTransaction
                             pc_StrToSQL(.Item("SlocID")) & ")"
                 End With
             End If
+            ' A transfer made from an item request marks that request as transferred.
+            If dtTemp.Rows.Count > 0 AndAlso Trim(pc_FixNull(dtTemp.Rows(0).Item("PBNo"), "")) <> "" Then
+                strSQL = strSQL & SQL_DELI & " UPDATE T_PermintaanBarang SET StsTransfer=1, TransNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("TransNo")) & _
+                        " WHERE PBNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("PBNo"))
+            End If
             dtTemp = Nothing
 
             dtTemp = pi_dsDataDetail.Tables(0)

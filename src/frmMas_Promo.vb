@@ -43,10 +43,10 @@ Partial Public Class frmMas_Promo
     ''' These DataSets are Nothing until assigned, and any member access before that throws
     ''' NullReferenceException.
     ''' </summary>
-    Dim dsDataMultiLevelPrice As DataSet
-    Dim dsDataPromoBranch As DataSet
-    Dim dsDataPromoGroupM As DataSet
-    Dim dsDataPromoCouponGrp As DataSet
+    Dim dsDataMultiLevelPrice As New DataSet
+    Dim dsDataPromoBranch As New DataSet
+    Dim dsDataPromoGroupM As New DataSet
+    Dim dsDataPromoCouponGrp As New DataSet
     ''' <summary>
     ''' These are COM objects held at form level, so they outlive any single call that sets them.
     ''' Excel keeps running until the application is quit and every COM reference to it, including

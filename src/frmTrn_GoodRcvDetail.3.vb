@@ -229,7 +229,7 @@ Partial Public Class frmTrn_GoodRcvDetail
 #End Region
 
 
-    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellDoubleClick
         Try
             btnEdit_Click(btnEdit, Nothing)
         Catch ex As Exception
@@ -237,7 +237,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg1.CurrentCellChanged
 
         ' CurrentRow can be Nothing, for example after the last row is deleted. txtID then stays
         ' empty and the PO number can be edited again. The PO number is locked while an item row
@@ -252,7 +252,7 @@ Partial Public Class frmTrn_GoodRcvDetail
 
     End Sub
 
-    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
                 ' Column 0 is renumbered on every paint, so row numbers stay in sequence after a
@@ -281,7 +281,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
             ' The button-state check also applies when the edit is opened by double-clicking a
             ' grid row.
@@ -308,7 +308,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDel.Click
         Try
             If dg1.RowCount <= 0 Then
                 Exit Sub
@@ -328,7 +328,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         Dim blnFound As Boolean
         Dim i As Integer
         Dim discAmtPerItem As Double
@@ -396,7 +396,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnCancelEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelEdit.Click
         Try
             SetEditMode(False)
             pnlEdit.Visible = False
@@ -406,7 +406,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If IsValid() = True Then
                 If SaveData() = True Then
@@ -423,7 +423,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Try
             ' Nothing can be changed in view mode, so it closes without asking.
             If m_FormMode = FormModeEnum.Enum_View Then
@@ -439,7 +439,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSuppID.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowseSupplier()
@@ -456,7 +456,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSuppID.KeyPress
         Try
             ' The key character code is compared with Keys.Enter, which is 13 as well. An empty ID
             ' opens the supplier browser instead.
@@ -479,7 +479,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSuppID.LostFocus
         Try
             ' The supplier lookup runs again whenever the field loses focus, including after Enter
             ' has already done it.
@@ -489,7 +489,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtPONo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtPONo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPONo.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowsePO()

@@ -2,7 +2,7 @@ Partial Public Class frmTrn_GoodRcvDetail
     Inherits System.Windows.Forms.Form
 
 #Region "   Control Method   "
-    Private Sub txtPONo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPONo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPONo.KeyPress
         Try
             ' Enter arrives as character code 13, which equals Keys.Enter.
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -27,7 +27,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtPONo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPONo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPONo.LostFocus
         Try
             GetPOInfo()
         Catch ex As Exception
@@ -35,7 +35,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub dtpRcvDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpRcvDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpRcvDate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.txtPONo.Focus()
@@ -45,7 +45,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtRefNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtRefNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRefNo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.txtDeliverBy.Focus()
@@ -55,7 +55,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtDeliverBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDeliverBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDeliverBy.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.txtVehicleNo.Focus()
@@ -65,7 +65,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtVehicleNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtVehicleNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtVehicleNo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.txtReceiveBy.Focus()
@@ -75,7 +75,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtReceiveBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtReceiveBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtReceiveBy.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.dg1.Focus()
@@ -85,7 +85,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQty.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.btnProcess.Focus()
@@ -98,7 +98,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQty.LostFocus
         Dim lQty As Double
         Try
             ' Text that is not numeric becomes 0 instead of throwing. For example, "1234.567"
@@ -110,7 +110,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnCancelAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelAdd.Click
         Try
             SetEditMode(False)
             Me.pnlAdd.Visible = False
@@ -123,7 +123,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnAddItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAddItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddItem.Click
         Try
             If Not btnAddItem.Enabled Then Exit Sub
             ' Items can be added only after an order has been loaded, shown by a filled PO date.
@@ -145,7 +145,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtItemIDAdd.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowseItemPO()
@@ -158,7 +158,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtItemIDAdd.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtItemIDAdd.Text) <> "" Then
@@ -177,7 +177,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtItemIDAdd.LostFocus
         Try
             GetItemPOInfo()
         Catch ex As Exception
@@ -185,7 +185,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQtyAdd.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 Me.btnProcessAdd.Focus()
@@ -197,7 +197,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyAdd.LostFocus
         Dim lQty As Double
         Try
             If IsNumeric(txtQtyAdd.Text) Then lQty = txtQtyAdd.Text
@@ -207,7 +207,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnProcessAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcessAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcessAdd.Click
         Dim lFound As Boolean
         Dim lTotBefTaxPerItem, lTotAftTaxPerItem As Double
         Dim lRow As Integer
@@ -318,7 +318,7 @@ Partial Public Class frmTrn_GoodRcvDetail
     End Sub
 
 #Region "Import PDT"
-    Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Try
             ' Edit mode stays on while the import panel is open. Cancel turns it off again.
             SetEditMode(True)
@@ -330,7 +330,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnBrowseImp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowseImp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseImp.Click
         Try
             ' The pattern "*.txt*" also matches extensions that merely start with txt.
             ofdPDT.Filter = "Text files (*.txt*)|*.txt*|All files (*.*)|*.*"
@@ -346,7 +346,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         End Try
     End Sub
 
-    Private Sub btnCancelImp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelImp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelImp.Click
         Try
             SetEditMode(False)
             Me.pnlImport.Visible = False

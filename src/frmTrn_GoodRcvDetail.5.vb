@@ -5,7 +5,7 @@ Imports ADODB
 Partial Public Class frmTrn_GoodRcvDetail
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnOKImp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnOKImp_Click(sender As System.Object, e As System.EventArgs) Handles btnOKImp.Click
         Dim oSys As New clsSystem
         Dim dtPdtList As DataSet
         Dim dtPLPOList As New DataSet
@@ -211,7 +211,7 @@ Partial Public Class frmTrn_GoodRcvDetail
 
     End Sub
 
-    Private Sub btnPdt_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnPdt_Click(sender As System.Object, e As System.EventArgs) Handles btnPdt.Click
         Dim pra() As System.Diagnostics.Process
         Dim strFileName As String = "C:\CipherLab\Forge\Batch\8 Series\Utilities\Data_Read.exe"
         pra = Process.GetProcessesByName("Data_Read")

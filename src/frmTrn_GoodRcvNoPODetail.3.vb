@@ -213,7 +213,7 @@ Jump:
 
     End Function
 
-    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellDoubleClick
         Try
             If btnEdit.Visible Then btnEdit_Click(btnEdit, Nothing)
         Catch ex As Exception
@@ -221,7 +221,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg1.CurrentCellChanged
         ' With no current row, CurrentRow is Nothing. The error is skipped, txtID stays empty, and
         ' supplier and date are unlocked.
         On Error Resume Next
@@ -236,7 +236,7 @@ Jump:
             dtpRcvDate.Enabled = False
         End If
     End Sub
-    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             If e.RowIndex < 0 Then
                 Exit Sub
@@ -252,7 +252,7 @@ Jump:
         ' Closing is always cancelled. The form is left only through Dispose in Save or Cancel.
         e.Cancel = True
     End Sub
-    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Try
 
             If txtSuppName.Text = "" Then Exit Sub
@@ -343,7 +343,7 @@ Jump:
 
     End Sub
 
-    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
             If Not btnEdit.Enabled Then
                 Exit Sub
@@ -381,7 +381,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub btnDel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDel.Click
         Try
 
             If dg1.RowCount <= 0 Then Exit Sub
@@ -400,7 +400,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
 
             If IsValid() Then
@@ -422,7 +422,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Try
             If m_FormMode = FormModeEnum.Enum_View Then
 
@@ -444,7 +444,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSuppID.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
 
@@ -460,7 +460,7 @@ Jump:
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSuppID.KeyPress
 
         Try
             ' Character 13 is Enter. With a supplier id typed it looks up that supplier, and with
@@ -488,7 +488,7 @@ Jump:
     End Sub
 
 
-    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSuppID.LostFocus
 
         Try
 

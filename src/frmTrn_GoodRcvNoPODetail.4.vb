@@ -6,7 +6,7 @@ Imports System.Management
 Partial Public Class frmTrn_GoodRcvNoPODetail
     Inherits System.Windows.Forms.Form
 
-    Private Sub dtpRcvDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpRcvDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpRcvDate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtSuppID.Focus()
         Catch ex As Exception
@@ -14,7 +14,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtRefNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtRefNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRefNo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtDeliverBy.Focus()
         Catch ex As Exception
@@ -22,7 +22,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtDeliverBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDeliverBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDeliverBy.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtVehicleNo.Focus()
         Catch ex As Exception
@@ -30,7 +30,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtVehicleNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtVehicleNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtVehicleNo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtReceiveBy.Focus()
         Catch ex As Exception
@@ -38,7 +38,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtReceiveBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtReceiveBy_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtReceiveBy.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then btnAdd.Focus()
         Catch ex As Exception
@@ -46,7 +46,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 txtDiscAmount.Focus()
@@ -58,7 +58,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRate.LostFocus
         Try
             Dim Value As Double
             ' Text that is not numeric becomes 0. The rate is shown with up to two decimals, and
@@ -71,7 +71,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscAmount.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 btnSave.Focus()
@@ -83,7 +83,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscAmount.LostFocus
         Try
             Dim Value As Double
             ' Text that is not numeric becomes 0 before the totals are recalculated.
@@ -108,14 +108,14 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub chkConsigment_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkConsigment_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkConsigment.CheckedChanged
         ' While the grid has rows and the checkbox is enabled, any uncheck is turned straight back
         ' into checked.
         If dg1.Rows.Count > 0 And chkConsigment.Enabled Then chkConsigment.Checked = True
         Call RefreshStates()
     End Sub
 
-    Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             ' Column 0 is renumbered each time a row is painted, so the numbers stay in order
             ' after rows are added or removed.
@@ -125,7 +125,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImport.Click
         Try
             SetEditMode(True)
             ' Each import starts with an empty file path, so OK cannot reuse the previous file by
@@ -137,7 +137,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub btnBrowseImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowseImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseImp.Click
         Try
             ofdPDT.Filter = "Text files (*.txt*)|*.txt*|All files (*.*)|*.*"
             ofdPDT.FilterIndex = 1
@@ -151,7 +151,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub btnCancelImp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelImp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelImp.Click
         Try
             SetEditMode(False)
         Catch ex As Exception
@@ -164,7 +164,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
     ''' Lines for the same item are merged into one row. Any exception ends the import, and rows
     ''' added before it stay in the grid.
     ''' </summary>
-    Private Sub btnOKImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOKImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOKImp.Click
         Dim clsSys As New clsSystem, clsMc As clsMaster, clsTrn As clsTransaction
         Dim IsOK, IsFinish As Boolean, Qty, Disc, Amount, GrossAmount, TotalDisc As Double, NewRow As Integer, Line, Line2 As Long
         Dim Dt As New DataSet, DtTax As DataSet, DtItm As DataSet
@@ -340,7 +340,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         End Try
     End Sub
 
-    Private Sub btnPdt_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnPdt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPdt.Click
         Dim strPDTLocation As String = "C:\CipherLab\Forge\Batch\8 Series\Utilities\Data_Read.exe"
         ' This list is taken before the launch. It only decides whether a fresh start is enough or
         ' running copies must be killed first.

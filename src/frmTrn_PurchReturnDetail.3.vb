@@ -154,7 +154,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 #End Region
 
 #Region "Grid"
-    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellDoubleClick
         Try
             btnEdit_Click(btnEdit, Nothing)
         Catch ex As Exception
@@ -162,7 +162,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg1.CurrentCellChanged
         On Error Resume Next
         txtID.Text = ""
         ' On Error Resume Next covers an empty grid, where CurrentRow is Nothing. txtID was
@@ -170,7 +170,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         txtID.Text = Trim(dg1.Item(1, dg1.CurrentRow.Index).Value)
     End Sub
 
-    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs)
+    Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
                 ' Row numbers are rewritten at paint time, so deleting a row needs no renumbering.
@@ -202,7 +202,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 #End Region
 
 #Region "Button Click Event"
-    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
             ' This check is needed because the grid double-click calls this handler directly,
             ' bypassing the button's own disabled state.
@@ -228,7 +228,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDel.Click
         Try
             If dg1.RowCount <= 0 Then Exit Sub
             If Trim(txtID.Text) = "" Then Exit Sub
@@ -244,7 +244,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         Dim strMessage As String = "Edit Item Purchase Return"
         Try
             Dim blnFound As Boolean
@@ -306,7 +306,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnCancelEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelEdit.Click
         Try
             SetEditMode(False)
             pnlEdit.Visible = False
@@ -316,7 +316,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If IsValid() Then
                 If SaveData() Then
@@ -333,7 +333,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Try
             ' In View mode nothing can have changed, so the form closes without asking.
             If m_FormMode = FormModeEnum.Enum_View Then
@@ -348,7 +348,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 #End Region
 
 #Region "Input Control Event"
-    Private Sub txtSuppID_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSuppID_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSuppID.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowseSupplier()
@@ -363,7 +363,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSuppID.KeyPress
         Try
             If Asc(e.KeyChar) = 13 Then
                 If Trim(txtSuppID.Text) <> "" Then
@@ -382,7 +382,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSuppID.LostFocus
         Try
             ' Tabbing away also fills the supplier details. The lookup result is ignored here.
             GetSupplierInfo()
@@ -391,7 +391,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtGRNo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtGRNo.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowseGR()
@@ -404,7 +404,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGRNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGRNo.KeyPress
         Try
             If Asc(e.KeyChar) = 13 Then
                 If Trim(txtGRNo.Text) <> "" Then
@@ -421,7 +421,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtGRNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGRNo.LostFocus
         Try
             ' Leaving the GR number field loads the receipt details, and the result is ignored as
             ' for the supplier.
@@ -431,7 +431,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub dtpPRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dtpPRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpPRetDate.KeyPress
         Try
             ' Enter on the date moves on to the supplier ID, following the entry order date,
             ' supplier, GR, items.

@@ -1,7 +1,7 @@
 Partial Public Class frmTrn_PurchReturnDetail
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQty.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -14,7 +14,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQty.LostFocus
         Try
             Dim dDiscAmt As Double, dsubttl As Double, dprice As Double
             If IsNumeric(txtQty.Text) Then dprice = CDbl(txtQty.Text)
@@ -30,7 +30,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRateEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRateEdit.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -43,7 +43,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateEdit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRateEdit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRateEdit.LostFocus
         Try
             Dim dDiscAmt As Double, dsubttl As Double, dprice As Double
             If IsNumeric(txtDiscRateEdit.Text) Then dprice = CDbl(txtDiscRateEdit.Text)
@@ -57,7 +57,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRate.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -70,7 +70,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRate_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRate.LostFocus
         Try
             Dim dDiscRate As Double
             If IsNumeric(txtDiscRate.Text) Then dDiscRate = CDbl(txtDiscRate.Text)
@@ -81,7 +81,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscAmount.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -94,7 +94,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscAmount.LostFocus
         Try
             Dim dDiscAmount As Double
             If IsNumeric(txtDiscAmount.Text) Then dDiscAmount = CDbl(txtDiscAmount.Text)
@@ -107,7 +107,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnCancelAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancelAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelAdd.Click
         Try
 
             SetEditMode(False)
@@ -123,7 +123,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnAddItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnAddItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddItem.Click
         Try
             If Not btnAddItem.Enabled Then Exit Sub
 
@@ -146,7 +146,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtItemIDAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtItemIDAdd.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 BrowseItemGR()
@@ -163,7 +163,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtItemIDAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtItemIDAdd.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtItemIDAdd.Text) <> "" Then
@@ -185,7 +185,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtItemIDAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtItemIDAdd.LostFocus
         Try
             ' This runs after the Enter-key lookup as well, because moving focus to qty fires
             ' LostFocus, so the lookup runs twice on that path.
@@ -195,7 +195,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtQtyAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQtyAdd.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -208,7 +208,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtQtyAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQtyAdd.LostFocus
         Try
             Dim dDiscAmt As Double, dsubttl As Double, dprice As Double
             If IsNumeric(txtQtyAdd.Text) Then dprice = CDbl(txtQtyAdd.Text)
@@ -222,7 +222,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiscRateAdd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscRateAdd.KeyPress
         Try
             '-----allow only numeric
             If Asc(e.KeyChar) = Keys.Enter Then
@@ -235,7 +235,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub txtDiscRateAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiscRateAdd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiscRateAdd.LostFocus
         Try
             Dim dDiscAmt As Double, dsubttl As Double, dprice As Double
             If IsNumeric(txtDiscRateAdd.Text) Then dprice = CDbl(txtDiscRateAdd.Text)
@@ -250,7 +250,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
 
-    Private Sub btnProcessAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnProcessAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnProcessAdd.Click
         Try
             Dim dSubtotal As Double, dDiscAmount As Double
             Const pTitle As String = "Add Item Purchase Return"

@@ -175,7 +175,7 @@ Namespace CrystalDecisions.Windows.Forms
             Dim lines As New List(Of String) From {m_document.Name}
             lines.AddRange(ReportText.ParameterLines(m_document))
             m_header.Text = String.Join(Environment.NewLine, lines)
-            m_header.Height = (lines.Count * m_header.Font.Height) + m_header.Padding.Vertical + 2
+            m_header.Height = TextRenderer.MeasureText(m_header.Text, m_header.Font).Height + m_header.Padding.Vertical + 4
             AddGrid(m_document.Name, m_document.DataSource)
             For i = 0 To m_document.Subreports.Count - 1
                 Dim sr = m_document.Subreports(i)

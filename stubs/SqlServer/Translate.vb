@@ -48,6 +48,9 @@ Public Module Translate
     ' Words that PostgreSQL reserves but T-SQL lets the program use as bare column names.
     Private ReadOnly PgReserved As New HashSet(Of String)({"limit", "offset", "analyze", "analyse", "window", "returning", "lateral", "only", "array", "do", "placing", "symmetric", "variadic", "verbose", "asymmetric", "collation", "concurrently", "freeze", "ilike", "isnull", "notnull", "similar", "leading", "trailing", "both", "user", "end", "order", "group", "table", "select", "from", "where", "check", "default", "desc", "asc", "to", "column", "constraint", "current_user", "session_user", "primary", "references", "unique", "union", "all", "and", "or", "not", "in", "is", "as", "on", "case", "when", "then", "else", "for", "into", "having", "distinct", "create", "grant", "foreign", "fetch", "false", "true", "null", "initially", "deferrable", "except", "intersect", "cast", "localtime", "localtimestamp", "current_date", "current_time", "current_timestamp", "current_role", "current_catalog", "current_schema", "natural", "join", "inner", "left", "right", "full", "outer", "cross", "using", "over", "tablesample", "some", "any", "authorization", "binary", "like", "between", "overlaps", "with", "value"})
 
+    ' Reserved in PostgreSQL but plain names in T-SQL: always quoted when used as names.
+    Private ReadOnly AlwaysQuote As New HashSet(Of String)({"limit", "offset", "window", "returning", "lateral", "only", "array", "do", "placing", "variadic", "verbose", "analyze", "analyse", "freeze", "concurrently", "similar", "isnull", "notnull", "ilike", "symmetric", "asymmetric", "collation", "user", "value", "leading", "trailing", "both", "current_role", "authorization", "binary", "tablesample", "initially", "deferrable", "localtime", "localtimestamp", "current_catalog", "current_schema", "overlaps"})
+
     Public ReadOnly Starters As New HashSet(Of String)({"select", "insert", "update", "delete", "merge", "declare", "set", "if", "else", "while", "begin", "end", "return", "exec", "execute", "print", "create", "drop", "alter", "truncate", "commit", "rollback", "backup", "raiserror", "throw", "break", "continue", "use", "go", "open", "close", "fetch", "deallocate", "with", "save"})
 
     ' ---- tokenizer -------------------------------------------------------------------------------
@@ -322,7 +325,7 @@ Public Module Translate
                             If nx IsNot Nothing AndAlso nx.IsS(".") AndAlso i + 2 < b AndAlso t(i + 2).IsS(".") Then i += 3 : Continue While
                             If w.StartsWith("#") OrElse (PgReserved.Contains(w) AndAlso ((i > a AndAlso t(i - 1).IsS(".")) OrElse (nx IsNot Nothing AndAlso nx.IsS(".")))) Then
                                 Emit(o, Ident(k.Text))
-                            ElseIf {"limit", "offset", "window", "returning", "lateral", "only", "array", "do", "placing", "variadic", "verbose", "analyze", "analyse", "freeze", "concurrently", "similar", "isnull", "notnull", "ilike", "symmetric", "asymmetric", "collation", "user", "value", "leading", "trailing", "both", "current_role", "authorization", "binary", "tablesample", "initially", "deferrable", "localtime", "localtimestamp", "current_catalog", "current_schema", "overlaps"}.Contains(w) Then
+                            ElseIf AlwaysQuote.Contains(w) Then
                                 Emit(o, Ident(k.Text))
                             Else
                                 Emit(o, k.Text)
@@ -412,7 +415,7 @@ Public Module Translate
             Case "error_message" : Return "error_message()"
             Case "contains", "freetext" : Return "(" & A_(1) & " ILIKE " & A_(0) & ")"
             Case Else
-                Dim name = If(PgReserved.Contains(w) AndAlso Not {"left", "right", "cast", "coalesce", "exists", "any", "some", "all", "values", "in"}.Contains(w), Ident(w), w)
+                Dim name = If(AlwaysQuote.Contains(w), Ident(w), w)
                 If w.StartsWith("#") Then name = Ident(w)
                 Return name & "(" & Tr(t, a, b) & ")"
         End Select
