@@ -99,7 +99,7 @@ Partial Public Class clsReport
                             & ", NETSALES" _
                             & " FROM (SELECT a.POSDate, SUM(a.Amount)AS AMOUNT, SUM(a.TransactionCount) AS TransactionCount, SUM(a.BASKETSIZE) AS BASKETSIZE" _
                             & ", SUM(a.NETSALES) AS NETSALES" _
-                            & ", a." & "ClosingPeriod" _
+                            & ", MAX(a." & "ClosingPeriod" & ") AS ClosingPeriod" _
                             & " FROM vPOSSummary1 a" _
                             & IIf(ls_WCls = "", "", " WHERE " & ls_WCls) _
                             & " GROUP BY a." & "POSDate" _
@@ -200,7 +200,7 @@ Partial Public Class clsReport
                             & ", NETSALES" _
                             & " FROM (SELECT a.POSDate, SUM(a.Amount)AS AMOUNT, SUM(a.TransactionCount) AS TransactionCount, SUM(a.BASKETSIZE) AS BASKETSIZE" _
                             & ", SUM(a.NETSALES) AS NETSALES" _
-                            & ", a." & "ClosingPeriod" _
+                            & ", MAX(a." & "ClosingPeriod" & ") AS ClosingPeriod" _
                             & " FROM vPOSSummary1 a" _
                             & IIf(ls_WCls = "", "", " WHERE " & ls_WCls) _
                             & " GROUP BY a." & "POSDate" _

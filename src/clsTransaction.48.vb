@@ -117,8 +117,10 @@ Partial Public Class clsTransaction
             dtHeader = Nothing
 
             If CDbl(pi_dsData.Tables(0).Rows(0).Item("StsPosted")) = 0 Then
+                lsSQL = lsSQL & IIf(lsSQL = "", "", SQL_DELI) & "DELETE FROM T_CanvassingLoadDetail WHERE CanvassingLoadNo=" & pc_StrToSQL(pi_dsData.Tables(0).Rows(0).Item("CanvassingLoadNo")) _
+                        & SQL_DELI & "DELETE FROM T_CanvassingLoadBranch WHERE CanvassingLoadNo=" & pc_StrToSQL(pi_dsData.Tables(0).Rows(0).Item("CanvassingLoadNo"))
 
-                Dim dtBranch As DataTable = pi_dsBranch.Tables(0)
+                Dim dtBranch As DataTable = pi_dsDataDetail.Tables(0)
                 If dtBranch.Rows.Count > 0 Then
                     For i As Integer = 0 To dtBranch.Rows.Count - 1
                         lsSQL = lsSQL _
@@ -147,7 +149,7 @@ Partial Public Class clsTransaction
             End If
 
             If CDbl(pi_dsData.Tables(0).Rows(0).Item("StsPosted")) = 0 Then
-                Dim dtDetail As DataTable = pi_dsDataDetail.Tables(0)
+                Dim dtDetail As DataTable = pi_dsBranch.Tables(0)
                 With dtDetail
                     If .Rows.Count > 0 Then
                         For i As Integer = 0 To .Rows.Count - 1

@@ -74,6 +74,28 @@ Partial Public Class clsTransaction
     End Function
 
     ''' <summary>
+    ''' Average quantity sold a day (POS movements, in base units) of one item at one branch over
+    ''' the last pi_intDays days up to the server date.
+    ''' </summary>
+    Public Function GET_ITEMAVGDAY(ByVal pi_strBranchID As String, ByVal pi_strItemID As String, ByVal pi_intDays As Integer) As Double
+        Dim strSQL As String
+        Dim ds As DataSet
+        Try
+            If pi_intDays <= 0 Then Return 0
+            strSQL = "SELECT SUM(Qty) AS QtySold FROM R_StockMovement WHERE BranchID=" & pc_StrToSQL(pi_strBranchID) & _
+                     " AND ItemID=" & pc_StrToSQL(pi_strItemID) & " AND TransactionType IN ('POS', 'POS BOM')" & _
+                     " AND TransactionDate>" & pc_StrToSQL(DateAdd(DateInterval.Day, -pi_intDays, pc_GetServerDateTime.Date))
+            ds = da_GetDS(strSQL)
+            If ds.Tables(0).Rows.Count = 0 Then Return 0
+            ' Sales take stock out, so their quantities are negative.
+            Return -CDbl(pc_FixNull(ds.Tables(0).Rows(0).Item("QtySold"), 0)) / pi_intDays
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return 0
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Fills the R_Transaction template (dsPost, must be empty) and the R_StockMovement template
     ''' (dsPost2, must be empty) for one document, one movement per line of pi_dtDetail (columns
     ''' ItemID, ItemName, Qty, UOM, COGS in the document unit). pi_intSign is 1 for stock coming in
@@ -93,8 +115,10 @@ Partial Public Class clsTransaction
         Dim i As Integer
 
         Try
+            ' A second call for the same document (Production: components out, product in) keeps
+            ' the one transaction row and adds its movements after the first call's.
             With dsPost.Tables(0)
-                .Rows.Add()
+                If .Rows.Count = 0 Then .Rows.Add()
                 .Rows(0).Item("TransactionNo") = pi_strTrnNo
                 .Rows(0).Item("TransactionDate") = dtNow.Date
                 .Rows(0).Item("TransactionDateTime") = dtNow
@@ -108,8 +132,10 @@ Partial Public Class clsTransaction
             End With
 
             With dsPost2.Tables(0)
-                For i = 0 To pi_dtDetail.Rows.Count - 1
+                Dim intFirst As Integer = .Rows.Count
+                For j As Integer = 0 To pi_dtDetail.Rows.Count - 1
                     .Rows.Add()
+                    i = intFirst + j
                     .Rows(i).Item("TransactionNo") = pi_strTrnNo
                     .Rows(i).Item("TransactionDate") = dtNow.Date
                     .Rows(i).Item("TransactionDateTime") = dtNow
@@ -117,8 +143,8 @@ Partial Public Class clsTransaction
                     .Rows(i).Item("TransactionType") = pi_strTrnType
                     .Rows(i).Item("BranchID") = pi_strBranchID
                     .Rows(i).Item("BranchName") = pi_strBranchName
-                    .Rows(i).Item("ItemID") = pi_dtDetail.Rows(i).Item("ItemID")
-                    .Rows(i).Item("ItemName") = pi_dtDetail.Rows(i).Item("ItemName")
+                    .Rows(i).Item("ItemID") = pi_dtDetail.Rows(j).Item("ItemID")
+                    .Rows(i).Item("ItemName") = pi_dtDetail.Rows(j).Item("ItemName")
                     .Rows(i).Item("SalesPrice") = 0
                     dsTmp = clsMast.GET_ITEMDETAIL(.Rows(i).Item("ItemID"), pi_strBranchID, "", "", "", False)
                     If dsTmp.Tables(0).Rows.Count > 0 Then
@@ -129,9 +155,9 @@ Partial Public Class clsTransaction
                     .Rows(i).Item("PostedUser") = G_strUserID
                     .Rows(i).Item("PostedDateTime") = dtNow
                     .Rows(i).Item("BOM") = 0
-                    .Rows(i).Item("QtyDoc") = pi_dtDetail.Rows(i).Item("Qty")
-                    .Rows(i).Item("UOMDoc") = pi_dtDetail.Rows(i).Item("UOM")
-                    .Rows(i).Item("COGSDoc") = pi_dtDetail.Rows(i).Item("COGS")
+                    .Rows(i).Item("QtyDoc") = pi_dtDetail.Rows(j).Item("Qty")
+                    .Rows(i).Item("UOMDoc") = pi_dtDetail.Rows(j).Item("UOM")
+                    .Rows(i).Item("COGSDoc") = pi_dtDetail.Rows(j).Item("COGS")
 
                     ' A document unit with no unit row counts as the base unit.
                     dblFactor = 1
@@ -152,13 +178,13 @@ Partial Public Class clsTransaction
                     End If
 
                     If pi_blnLockOnly Then
-                        .Rows(i).Item("QtyLock") = .Rows(i).Item("QtyLock") + pi_dtDetail.Rows(i).Item("Qty") * dblFactor
+                        .Rows(i).Item("QtyLock") = .Rows(i).Item("QtyLock") + pi_dtDetail.Rows(j).Item("Qty") * dblFactor
                         .Rows(i).Item("Qty") = 0
                     Else
-                        .Rows(i).Item("Qty") = pi_dtDetail.Rows(i).Item("Qty") * dblFactor * pi_intSign
+                        .Rows(i).Item("Qty") = pi_dtDetail.Rows(j).Item("Qty") * dblFactor * pi_intSign
                     End If
                     If pi_intSign > 0 Then
-                        .Rows(i).Item("COGS") = pi_dtDetail.Rows(i).Item("COGS") / dblFactor
+                        .Rows(i).Item("COGS") = pi_dtDetail.Rows(j).Item("COGS") / dblFactor
                     Else
                         .Rows(i).Item("COGS") = .Rows(i).Item("COGSBefore")
                     End If
@@ -179,4 +205,41 @@ Partial Public Class clsTransaction
 
 #End Region
 
+End Class
+
+''' <summary>
+''' Column names of T_Reconcile that clsTransaction reads as FLD_T_RECON.x; each constant holds
+''' the name it is called by.
+''' </summary>
+Public Class FLD_T_RECON
+    Public Const ReconcileNo As String = "ReconcileNo"
+    Public Const ReconcileDate As String = "ReconcileDate"
+    Public Const BranchID As String = "BranchID"
+    Public Const BranchName As String = "BranchName"
+    Public Const Remark As String = "Remark"
+    Public Const Total As String = "Total"
+    Public Const StsPosted As String = "StsPosted"
+    Public Const EntryUser As String = "EntryUser"
+    Public Const EntryDate As String = "EntryDate"
+    Public Const UpdateUser As String = "UpdateUser"
+    Public Const UpdateDate As String = "UpdateDate"
+    Public Const PostedUser As String = "PostedUser"
+    Public Const PostedDate As String = "PostedDate"
+    Public Const SlocID As String = "SlocID"
+End Class
+
+''' <summary>
+''' Column names of T_ReconcileDetail that clsTransaction reads as FLD_T_RECON_DET.x.
+''' </summary>
+Public Class FLD_T_RECON_DET
+    Public Const ReconcileNo As String = "ReconcileNo"
+    Public Const ItemID As String = "ItemID"
+    Public Const ItemName As String = "ItemName"
+    Public Const UOM As String = "UOM"
+    Public Const Qty As String = "Qty"
+    Public Const COGS As String = "COGS"
+    Public Const QtyAfter As String = "QtyAfter"
+    Public Const COGSAfter As String = "COGSAfter"
+    Public Const QtyDiff As String = "QtyDiff"
+    Public Const SubTotal As String = "SubTotal"
 End Class

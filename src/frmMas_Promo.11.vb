@@ -75,18 +75,23 @@ Partial Public Class frmMas_Promo
     ''' A table named after a promo table, with PromoNo, DetailNo, the header's effective range and
     ''' the update stamp on every row, plus the given columns.
     ''' </summary>
-    Private Function PromoDetailTable(ByVal pi_strTable As String, ByVal pi_blnDetail As Boolean, ByVal ParamArray pi_strCols() As String) As DataTable
+    Private Function PromoDetailTable(ByVal pi_intFixed As Integer, ByVal pi_strTable As String, ByVal ParamArray pi_strCols() As String) As DataTable
+        ' pi_intFixed: 0 = PromoNo only, 1 = PromoNo and the effective range, 2 = PromoNo, DetailNo
+        ' and the effective range.
         Dim dt As New DataTable(pi_strTable)
         dt.Columns.Add("PromoNo", GetType(String))
-        If pi_blnDetail Then
-            dt.Columns.Add("DetailNo", GetType(Integer))
+        If pi_intFixed = 2 Then dt.Columns.Add("DetailNo", GetType(Integer))
+        If pi_intFixed >= 1 Then
             dt.Columns.Add("EffectiveDateFrom", GetType(Date))
             dt.Columns.Add("EffectiveDateTo", GetType(Date))
             dt.Columns.Add("EffectiveTimeFrom", GetType(Date))
             dt.Columns.Add("EffectiveTimeTo", GetType(Date))
         End If
+        dt.ExtendedProperties("Fixed") = dt.Columns.Count
         For Each c As String In pi_strCols
             Select Case c
+                Case "DetailNo"
+                    dt.Columns.Add(c, GetType(Integer))
                 Case "Qty", "DiscountRate", "DiscountAmount", "Price", "Amount", "PromoLimit", "PromoGroupMemberLimit"
                     dt.Columns.Add(c, GetType(Double))
                 Case Else
@@ -100,15 +105,14 @@ Partial Public Class frmMas_Promo
 
     Private Function PromoAddRow(ByVal po_dt As DataTable, ByVal po_hdr As DataRow, ByVal ParamArray pi_objVals() As Object) As DataRow
         Dim r As DataRow = po_dt.NewRow()
-        Dim k As Integer = 1
+        Dim k As Integer = po_dt.ExtendedProperties("Fixed")
         r("PromoNo") = po_hdr("PromoNo")
-        If po_dt.Columns.Contains("EffectiveDateFrom") Then
-            r("DetailNo") = po_dt.Rows.Count + 1
+        If k = 6 Then r("DetailNo") = po_dt.Rows.Count + 1
+        If k >= 5 Then
             r("EffectiveDateFrom") = po_hdr("EffectiveDateFrom")
             r("EffectiveDateTo") = po_hdr("EffectiveDateTo")
             r("EffectiveTimeFrom") = po_hdr("EffectiveTimeFrom")
             r("EffectiveTimeTo") = po_hdr("EffectiveTimeTo")
-            k = 6
         End If
         For Each v As Object In pi_objVals
             r(k) = v
@@ -196,67 +200,74 @@ Partial Public Class frmMas_Promo
             syncPromoCouponGrpDataset()
             Dim dt As DataTable
 
-            dt = PromoDetailTable("T_PromoBranch", False, "BranchID")
+            dt = PromoDetailTable(1, "T_PromoBranch", "BranchID")
             For Each r As DataRow In dsDataPromoBranch.Tables(0).Rows
                 If r("Selected") = 1 Then PromoAddRow(dt, hdr, r("BranchID"))
             Next
             ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoGroupMemberLimit", False, "GroupMemberID", "PromoGroupMemberLimit")
+            dt = PromoDetailTable(0, "T_PromoGroupMemberLimit", "GroupMemberID", "PromoGroupMemberLimit", "PromoGroupMemberCount")
+            dt.Columns("PromoGroupMemberCount").DataType = GetType(Double)
             For Each r As DataRow In dsDataPromoGroupM.Tables(0).Rows
                 If r("Selected") = 1 Then
-                    PromoAddRow(dt, hdr, r("GroupMemberID"), CDbl(txtPromoMemberLimit.Text))
+                    PromoAddRow(dt, hdr, r("GroupMemberID"), CDbl(txtPromoMemberLimit.Text), 0)
                     If hdr("GroupMemberID") = "" Then hdr("GroupMemberID") = r("GroupMemberID")
                 End If
             Next
             ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoCouponGroup", False, "CouponGroupID")
+            dt = PromoDetailTable(0, "T_PromoCouponGroup", "CouponGroupID")
             For Each r As DataRow In dsDataPromoCouponGrp.Tables(0).Rows
                 If r("Selected") = 1 Then PromoAddRow(dt, hdr, r("CouponGroupID"))
             Next
             ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoLimit", False, "PromoLimit")
-            PromoAddRow(dt, hdr, CDbl(txtPromoLimit.Text))
+            ' The used count of an edited promo is carried over; a new promo starts at 0.
+            Dim dblPromoCount As Double = 0
+            If m_FormMode = FormModeEnum.Enum_Edit Then
+                Dim dsLimit As DataSet = objTrans.GET_PROMOLIMIT(Trim(txtID.Text))
+                If dsLimit.Tables(0).Rows.Count > 0 Then dblPromoCount = pc_FixNull(dsLimit.Tables(0).Rows(0)("PromoCount"), 0)
+            End If
+            dt = PromoDetailTable(0, "T_PromoLimit", "PromoLimit", "PromoCount")
+            dt.Columns("PromoCount").DataType = GetType(Double)
+            PromoAddRow(dt, hdr, CDbl(txtPromoLimit.Text), dblPromoCount)
             ds.Tables.Add(dt)
 
             ' Item tabs
-            dt = PromoDetailTable("T_PromoDiscount", True, "ItemID", "ItemName", "UOM", "Qty", "DiscountRate")
+            dt = PromoDetailTable(2, "T_PromoDiscount", "ItemID", "ItemName", "UOM", "Qty", "DiscountRate")
             PromoGridRows(dg3, dt, hdr, 5) : ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoDiscountAmount", True, "ItemID", "ItemName", "UOM", "Qty", "DiscountAmount")
+            dt = PromoDetailTable(2, "T_PromoDiscountAmount", "ItemID", "ItemName", "UOM", "Qty", "DiscountAmount")
             PromoGridRows(dgDA, dt, hdr, 5) : ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoMultiLevelPrice", True, "ItemID", "ItemName", "UOM")
+            dt = PromoDetailTable(2, "T_PromoMultiLevelPrice", "ItemID", "ItemName", "UOM")
             For i As Integer = 0 To dg4.RowCount - 1
                 PromoAddRow(dt, hdr, Trim(dg4.Item(1, i).Value), Trim(dg4.Item(2, i).Value), Trim(dg4.Item(3, i).Value))
             Next
             ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoMultiLevelPriceDet", False, "DetailNo", "ItemID", "Qty", "Price")
-            dt.Columns("DetailNo").DataType = GetType(Integer)
+            dt = PromoDetailTable(0, "T_PromoMultiLevelPriceDet", "DetailNo", "ItemID", "Qty", "Price")
             For Each r As DataRow In dsDataMultiLevelPrice.Tables(0).Select("", "ItemID, Qty")
                 PromoAddRow(dt, hdr, dt.Rows.Count + 1, r("ItemID"), r("Qty"), r("Price"))
             Next
             ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoItemBuy", True, "ItemID", "ItemName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoItemBuy", "ItemID", "ItemName", "UOM", "Qty")
             PromoGridRows(dg6, dt, hdr, 4) : ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoItemGet", True, "ItemID", "ItemName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoItemGet", "ItemID", "ItemName", "UOM", "Qty")
             PromoGridRows(dg7, dt, hdr, 4) : ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoItemGroupBuy", True, "ItemGroupID", "ItemGroupName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoItemGroupBuy", "ItemGroupID", "ItemGroupName", "UOM", "Qty")
             PromoGridRows(dgBGB, dt, hdr, 4) : ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoItemGroupGet", True, "ItemGroupID", "ItemGroupName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoItemGroupGet", "ItemGroupID", "ItemGroupName", "UOM", "Qty")
             PromoGridRows(dgBGG, dt, hdr, 4) : ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoBundling", True, "Amount")
+            dt = PromoDetailTable(2, "T_PromoBundling", "Amount")
             If dg8.RowCount > 0 Then PromoAddRow(dt, hdr, CDbl(txt4_BundlingPrice.Text))
             ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoBundlingDetail", True, "ItemID", "ItemName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoBundlingDetail", "ItemID", "ItemName", "UOM", "Qty")
             PromoGridRows(dg8, dt, hdr, 4) : ds.Tables.Add(dt)
 
-            dt = PromoDetailTable("T_PromoPurchase", True, "ItemID", "ItemName", "UOM", "Qty")
+            dt = PromoDetailTable(2, "T_PromoPurchase", "ItemID", "ItemName", "UOM", "Qty")
             PromoGridRows(dg9, dt, hdr, 4) : ds.Tables.Add(dt)
-            dt = PromoDetailTable("T_PromoPurchaseSpecPrice", True, "ItemID", "ItemName", "UOM", "Qty", "Price")
+            dt = PromoDetailTable(2, "T_PromoPurchaseSpecPrice", "ItemID", "ItemName", "UOM", "Qty", "Price")
             PromoGridRows(dg10, dt, hdr, 5) : ds.Tables.Add(dt)
 
             SaveData = objTrans.SAVE_PROMO(m_FormMode = FormModeEnum.Enum_Add, ds)

@@ -194,7 +194,7 @@ Public Class frmTrn_PB
                 lo_clsTrans = New clsTransaction
 
                 ' A False result is reported as the request already being posted.
-                If lo_clsTrans.DELETE_OWNUSE(Trim(txtID.Text)) Then
+                If lo_clsTrans.DELETE_PB(Trim(txtID.Text)) Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
                 Else
                     MsgBox("Request Item Transaction can not Delete" + vbCr + "Request Item Transaction had been posted", MsgBoxStyle.Information)

@@ -1,13 +1,14 @@
 #!/bin/bash
-# Runs the test suite under Mono (in a virtual X display, since the program is Windows Forms)
-# against the database stand-in that stubs/SqlServer/start.sh has started.
+# Runs the test suite under Mono against the database stand-in that stubs/SqlServer/start.sh has
+# started. It runs without an X display, so a message box that a failing call would show throws
+# instead of waiting for a click, and the test fails rather than hangs.
 set -uo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build tests/QuadeTo.Tests.vbproj -nologo -v q || exit 1
 PKGS=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 RUNNER="$PKGS/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-xvfb-run -a mono "$RUNNER" tests/bin/Debug/net48/QuadeTo.Tests.dll -parallel none -noshadow -xml /tmp/quadeto-tests.xml "$@"
+env -u DISPLAY timeout 1200 mono "$RUNNER" tests/bin/Debug/net48/QuadeTo.Tests.dll -parallel none -noshadow -xml /tmp/quadeto-tests.xml "$@"
 rc=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET

@@ -175,6 +175,20 @@ DO $$BEGIN
     CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = double precision, FUNCTION = tsql_ts_sub);
   END IF;
 END$$;
+-- SQL Server compares a string with a number as numbers: varchar = 5
+DO $$DECLARE op text; fn text; t text; BEGIN
+  FOREACH t IN ARRAY ARRAY['integer', 'bigint', 'numeric'] LOOP
+    FOREACH op IN ARRAY ARRAY['=', '<>', '<', '>', '<=', '>='] LOOP
+      fn := 'tsql_' || CASE op WHEN '=' THEN 'eq' WHEN '<>' THEN 'ne' WHEN '<' THEN 'lt' WHEN '>' THEN 'gt' WHEN '<=' THEN 'le' ELSE 'ge' END;
+      EXECUTE format('CREATE OR REPLACE FUNCTION %s(text, %s) RETURNS boolean LANGUAGE sql IMMUTABLE AS $f$SELECT $1::numeric %s $2$f$', fn, t, op);
+      EXECUTE format('CREATE OR REPLACE FUNCTION %s(%s, text) RETURNS boolean LANGUAGE sql IMMUTABLE AS $f$SELECT $1 %s $2::numeric$f$', fn, t, op);
+      IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = op AND oprleft = 'text'::regtype AND oprright = t::regtype) THEN
+        EXECUTE format('CREATE OPERATOR %s (LEFTARG = text, RIGHTARG = %s, FUNCTION = %s)', op, t, fn);
+        EXECUTE format('CREATE OPERATOR %s (LEFTARG = %s, RIGHTARG = text, FUNCTION = %s)', op, t, fn);
+      END IF;
+    END LOOP;
+  END LOOP;
+END$$;
 "
         Using c As New NpgsqlConnection(Session.PgConnString)
             c.Open()

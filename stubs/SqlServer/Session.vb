@@ -45,6 +45,7 @@ Public Class Session
     Private Shared CatLoaded As Integer = 0
     Private Shared DeclNames As New Dictionary(Of String, String)
     Private Shared ColTypes As New Dictionary(Of String, String)
+    Private Shared TableColTypes As New Dictionary(Of String, String)
     Private ReadOnly Procs As New Dictionary(Of String, (Integer, ProcDef))
 
     Public Pg As NpgsqlConnection
@@ -83,17 +84,24 @@ Public Class Session
         SyncLock CatLock
             If CatLoaded = CatalogVersion Then Return
             Dim dn As New Dictionary(Of String, String), ct As New Dictionary(Of String, String)
-            Using c As New NpgsqlCommand("SELECT col, declname, typ FROM __tsql_columns ORDER BY tbl", Pg)
+            Dim tct As New Dictionary(Of String, String)
+            Using c As New NpgsqlCommand("SELECT col, declname, typ, tbl FROM __tsql_columns ORDER BY tbl", Pg)
                 Using r = c.ExecuteReader()
                     While r.Read()
                         Dim k = r.GetString(0)
                         If Not dn.ContainsKey(k) Then dn(k) = r.GetString(1)
                         Dim ty = If(r.IsDBNull(2), "", r.GetString(2))
                         If ty = "bit" OrElse ty = "tinyint" Then ct(k) = ty
+                        tct(r.GetString(3) & "." & k) = ty
                     End While
                 End Using
             End Using
-            DeclNames = dn : ColTypes = ct : CatLoaded = CatalogVersion
+            DeclNames = dn : ColTypes = ct : TableColTypes = tct : CatLoaded = CatalogVersion
+            Translate.ColumnType = Function(tb, co)
+                                       Dim ty As String = Nothing
+                                       TableColTypes.TryGetValue(Ident(tb).Trim(""""c) & "." & co.ToLowerInvariant(), ty)
+                                       Return ty
+                                   End Function
         End SyncLock
     End Sub
 
@@ -302,6 +310,7 @@ Public Class Session
             If x.IsS(";") Then Return j
             If x.Kind = TK.Word Then
                 Dim w = x.L
+                If w = "values" Then seenMain = True
                 If w = "case" Then
                     caseDepth += 1
                 ElseIf w = "end" Then
@@ -495,9 +504,15 @@ Public Class Session
                 If s.T.Count > 0 Then ctx.ReturnValue = CInt(ToType(Eval(s.T, ctx), "int"))
                 ctx.Returned = True
             Case "try"
+                Dim sp = TranCount > 0 AndAlso Not FmtOnly
+                _trySeq += 1
+                Dim spName = "__try" & _trySeq
+                If sp Then RunRaw("SAVEPOINT " & spName)
                 Try
                     RunStmt(s.Body, ctx)
+                    If sp Then RunRaw("RELEASE SAVEPOINT " & spName)
                 Catch ex As Exception
+                    If sp AndAlso TranCount > 0 Then Try : RunRaw("ROLLBACK TO SAVEPOINT " & spName) : Catch : End Try
                     Dim pe = TryCast(ex, PostgresException)
                     LastError = If(pe IsNot Nothing, pe.MessageText, ex.Message)
                     Try : Scalar("SELECT set_config('tsql.error_message', " & Lit(LastError) & ", false)") : Catch : End Try
@@ -534,6 +549,7 @@ Public Class Session
     End Sub
 
     Private ReadOnly _savepoints As New HashSet(Of String)
+    Private _trySeq As Integer
 
     ' ---- values -------------------------------------------------------------------------------
     Public Shared Function SqlLit(v As Object) As String
@@ -972,6 +988,7 @@ Public Class Session
     Private Sub ExecSql(t0 As List(Of Tok), ctx As Ctx)
         If t0.Count = 0 Then Return
         Dim f = t0(0).L
+        LoadCatalog()
         If f = "select" AndAlso TryAssignSelect(t0, ctx) Then Return
         Dim t = Subst(t0, ctx)
         Dim pg As String
@@ -1139,6 +1156,7 @@ Public Class Session
     ' ---- running PostgreSQL statements and sending results ------------------------------------------
     ''' <summary>Runs one translated statement; sends its rows (COLMETADATA/ROW) and DONE.</summary>
     Private Sub RunPg(sql As String, ctx As Ctx, curCmd As Integer, noDone As Boolean, Optional schemaOnly As Boolean = False)
+        LoadCatalog()
         Dim useSp = TranCount > 0 AndAlso Not FmtOnly
         Using batch As New NpgsqlBatch(Pg)
             batch.Timeout = 0
@@ -1167,7 +1185,6 @@ Public Class Session
     End Sub
 
     Private Sub SendRows(r As NpgsqlDataReader, ctx As Ctx, schemaOnly As Boolean)
-        LoadCatalog()
         Dim schema = r.GetColumnSchema()
         Dim cols As New List(Of TdsColumn)
         Dim unknownScale As New List(Of Integer)

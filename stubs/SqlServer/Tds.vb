@@ -58,6 +58,7 @@ Public Class TdsChannel
     Public Sub Flush(Optional type As Integer = 4)
         Dim data = Out.ToArray()
         Out = New MemoryStream
+        If data.Length = 0 Then Return
         Dim chunk = Math.Max(512, PacketSize) - 8
         Dim pos = 0, id = 1
         Do

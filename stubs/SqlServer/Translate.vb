@@ -268,7 +268,11 @@ Public Module Translate
                     End If
                     If nx IsNot Nothing AndAlso nx.IsS("(") AndAlso Not {"in", "exists", "as", "and", "or", "not", "on", "values", "over", "from", "into", "then", "else", "when", "select", "where", "is", "like", "between", "union", "all", "any", "some", "join", "table", "case", "with", "by", "set", "using", "returns", "default", "check", "key", "identity", "references", "unique", "precision", "cross", "apply"}.Contains(w) Then
                         Dim j = Match(t, i + 1, b)
-                        Emit(o, Func(t, w, i + 2, j))
+                        If w = "count" AndAlso Not (j + 1 < b AndAlso t(j + 1).IsW("over")) Then
+                            Emit(o, "CAST(" & Func(t, w, i + 2, j) & " AS integer)")
+                        Else
+                            Emit(o, Func(t, w, i + 2, j))
+                        End If
                         i = j + 1 : Continue While
                     End If
                     Select Case w
@@ -429,13 +433,47 @@ Public Module Translate
         Dim f = t(0).L
         If f = "insert" Then
             If n > 1 AndAlso Not t(1).IsW("into") Then t.Insert(1, New Tok(TK.Word, "INTO")) : n += 1
+            EmptyStrings(t)
             Return Tr(t, 0, n)
         End If
         If f = "update" Then Return TrUpdate(t)
         If f = "delete" Then Return TrDelete(t)
-        If f = "merge" Then Return TrMerge(t)
+        If f = "merge" Then
+            If n > 1 AndAlso Not t(1).IsW("into") Then t.Insert(1, New Tok(TK.Word, "INTO"))
+            Return TrMerge(t)
+        End If
         Return Tr(t, 0, n)
     End Function
+
+    ''' <summary>Declared T-SQL type of table.column (set by the session from its catalog).</summary>
+    Public ColumnType As Func(Of String, String, String) = Function(a, b) Nothing
+
+    ''' <summary>SQL Server turns '' into 0 for int/bit columns and 1900-01-01 for datetime: INSERT ... VALUES does the same here.</summary>
+    Private Sub EmptyStrings(t As List(Of Tok))
+        Dim i = 2
+        While i + 2 < t.Count AndAlso t(i + 1).IsS(".") : i += 2 : End While
+        Dim tbl = t(i).Text
+        If i + 1 >= t.Count OrElse Not t(i + 1).IsS("(") Then Return
+        Dim ce = Match(t, i + 1)
+        Dim cols = SplitTop(t, i + 2, ce).Select(Function(r) t(r.Item2 - 1).Text).ToList()
+        Dim v = ce + 1
+        If v >= t.Count OrElse Not t(v).IsW("values") Then Return
+        v += 1
+        While v < t.Count AndAlso t(v).IsS("(")
+            Dim ve = Match(t, v)
+            Dim k = 0
+            For Each r In SplitTop(t, v + 1, ve)
+                If r.Item2 - r.Item1 = 1 AndAlso t(r.Item1).Kind = TK.Str AndAlso t(r.Item1).Text.Trim() = "" AndAlso k < cols.Count Then
+                    Dim ty = If(ColumnType(tbl, cols(k)), "")
+                    If {"int", "bigint", "smallint", "tinyint", "bit", "float", "real"}.Contains(ty) Then t(r.Item1) = New Tok(TK.Num, "0")
+                    If ty.StartsWith("datetime") OrElse ty = "date" OrElse ty = "smalldatetime" Then t(r.Item1) = New Tok(TK.Str, "1900-01-01")
+                End If
+                k += 1
+            Next
+            v = ve + 1
+            If v < t.Count AndAlso t(v).IsS(",") Then v += 1
+        End While
+    End Sub
 
     ''' <summary>Strips "alias." from SET targets of the list [a,b).</summary>
     Private Function SetList(t As List(Of Tok), a As Integer, b As Integer) As String

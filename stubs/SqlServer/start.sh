@@ -37,16 +37,27 @@ dotnet build "$HERE/SqlServer.vbproj" -c Release -nologo -v q -p:BaseIntermediat
   || { grep -E "error" $OUT.build.log | sort -u; exit 1; }
 export QT_PG="Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=quadeto;Pooling=false;Include Error Detail=true"
 NEW=0
-if [ -n "$LOAD" ] || [ -z "$($PSQL -tAc "select 1 from pg_database where datname='quadeto'")" ]; then
+DEFAULT_SQL="$ROOT/src/Database/QuadeTo.sql"
+SUM=""; [ -f "$DEFAULT_SQL" ] && SUM=$(cat "$DEFAULT_SQL" "$HERE"/*.vb | md5sum | cut -d' ' -f1)
+if [ -n "$LOAD" ] || [ -z "$($PSQL -tAc "select 1 from pg_database where datname='quadeto'")" ] \
+   || { [ -n "$SUM" ] && [ "$SUM" != "$(cat "$PGDIR/quadeto.loaded" 2>/dev/null)" ]; }; then
   NEW=1
-  [ -n "$LOAD" ] || LOAD="$ROOT/src/Database/QuadeTo.sql"
+  [ -n "$LOAD" ] || LOAD="$DEFAULT_SQL"
 fi
 if [ "$NEW" = 1 ]; then
   # stop a running stand-in so nobody holds the database
-  if [ -f $OUT.pid ] && kill -0 "$(cat $OUT.pid)" 2>/dev/null; then kill "$(cat $OUT.pid)"; sleep 1; fi
-  $PSQL -c "drop database if exists quadeto" -c "create database quadeto" >/dev/null
+  if [ -f $OUT.pid ] && kill -0 "$(cat $OUT.pid)" 2>/dev/null; then
+    P=$(cat $OUT.pid); kill "$P"; for i in $(seq 1 50); do kill -0 "$P" 2>/dev/null || break; sleep 0.1; done
+  fi
+  rm -f $OUT.pid
+  $PSQL -c "drop database if exists quadeto" -c "create database quadeto" >/dev/null 2>&1
   if [ -f "$LOAD" ]; then
-    dotnet $OUT/bin/SqlServer.dll --load "$LOAD" || { echo "loading $LOAD failed"; exit 1; }
+    if dotnet $OUT/bin/SqlServer.dll --load "$LOAD"; then
+      if [ "$LOAD" = "$DEFAULT_SQL" ]; then echo "$SUM" > "$PGDIR/quadeto.loaded"; else rm -f "$PGDIR/quadeto.loaded"; fi
+    else
+      echo "WARNING: some batches of $LOAD failed (listed above); the stand-in starts anyway"
+      rm -f "$PGDIR/quadeto.loaded"
+    fi
   else
     echo "note: $LOAD not found; database left empty"
   fi

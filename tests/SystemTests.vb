@@ -1,0 +1,82 @@
+Imports System.IO
+
+''' <summary>System jobs: log in and out, menu rights, change password, attendance, backup.</summary>
+Public Class SystemTests
+    Public Sub New()
+        Database.Connect()
+    End Sub
+
+    <Fact>
+    Public Sub LogInFindsTheSeededUserAndRecordsTheLogin()
+        Dim dsUser As DataSet = New clsSystem().GET_USERLOGIN(BranchID, UserID, "")
+        Assert.Equal(1, dsUser.Tables(0).Rows.Count)
+        Assert.Equal(pc_Encryption(""), Trim(dsUser.Tables(0).Rows(0)("Password") & ""))
+
+        Dim strLoginNo As String = "TL" & Format(Now, "HHmmssfff")
+        Dim dsLogin As DataSet = pc_GetDSTemplate("T_Login")
+        dsLogin.Tables(0).Rows.Add(dsLogin.Tables(0).NewRow)
+        With dsLogin.Tables(0).Rows(0)
+            .Item("LoginNo") = strLoginNo
+            .Item("BranchId") = BranchID
+            .Item("LoginDate") = Now
+            .Item("ShiftID") = ""
+            .Item("UserID") = UserID
+            .Item("CashierID") = "01"
+        End With
+        Dim objTrans As New clsTransaction
+        Assert.True(objTrans.INSERT_LOGIN(dsLogin))
+        Assert.True(objTrans.UPDATE_LOGIN_LOGOUT(strLoginNo))
+        Assert.False(IsDBNull(objTrans.GET_LOGIN(strLoginNo).Tables(0).Rows(0)("LogoutDate")))
+    End Sub
+
+    <Fact>
+    Public Sub MenuRightsComeFromTheUsersAccessGroup()
+        Assert.True(pc_IsUserValid(UserID, "frmMas_Region", ProcessEnum.Enum_Read, False))
+        Assert.True(pc_IsUserValid(UserID, "frmSetting", ProcessEnum.Enum_Delete, False))
+        Assert.False(pc_IsUserValid("NOSUCHUSER", "frmMas_Region", ProcessEnum.Enum_Read, False))
+        Assert.False(pc_IsUserValid(UserID, "NoSuchForm", ProcessEnum.Enum_Read, False))
+    End Sub
+
+    <Fact>
+    Public Sub ChangePasswordStoresTheEncodedPassword()
+        da_ExecSQL("DELETE FROM M_User WHERE UserId='PWTEST'")
+        Assert.True(da_ExecSQL("INSERT INTO M_User (UserId, Username, Password, Active) VALUES ('PWTEST', 'Pw Test', '', 1)"))
+        Dim dsData As New DataSet
+        dsData.Tables.Add("M_User")
+        dsData.Tables(0).Columns.Add("UserId")
+        dsData.Tables(0).Columns.Add("Password")
+        dsData.Tables(0).Rows.Add("PWTEST", pc_Encryption("secret"))
+        Assert.True(New clsMaster().UPDATE_USER_CHANGEPASS(dsData))
+        Assert.Equal(1, New clsSystem().GET_USERLOGIN("", "PWTEST", pc_Encryption("secret")).Tables(0).Rows.Count)
+        Assert.Equal(0, New clsSystem().GET_USERLOGIN("", "PWTEST", pc_Encryption("other")).Tables(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AttendanceIsSavedForTheBranchAndUser()
+        Dim intBefore As Integer = CInt(Scalar("SELECT COUNT(*) FROM M_UserAttendance WHERE UserId='ADMIN' AND AttendanceType='IN'"))
+        Dim dsData As New DataSet
+        dsData.Tables.Add(M_UserAttendance.TableName)
+        With dsData.Tables(0)
+            .Columns.Add(M_UserAttendance.BranchId)
+            .Columns.Add(M_UserAttendance.UserId)
+            .Columns.Add(M_UserAttendance.AttendanceType)
+            .Columns.Add(M_UserAttendance.AttendanceDateTime, GetType(DateTime))
+            .Rows.Add(BranchID, UserID, "IN", Now)
+        End With
+        Assert.True(New clsSystem().INSERT_USERATT(dsData))
+        Assert.Equal(intBefore + 1, CInt(Scalar("SELECT COUNT(*) FROM M_UserAttendance WHERE UserId='ADMIN' AND AttendanceType='IN'")))
+    End Sub
+
+    <Fact>
+    Public Sub BackupDatabaseWritesTheBackupFile()
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "quadeto_test_" & Format(Now, "HHmmssfff") & ".bak")
+        Assert.True(New clsMaster().BACKUP_DB(strFile))
+        Assert.True(New FileInfo(strFile).Length > 0)
+        File.Delete(strFile)
+    End Sub
+
+    <Fact>
+    Public Sub ServerDateTimeComesFromTheDatabase()
+        Assert.InRange(pc_GetServerDateTime(), Now.AddMinutes(-5), Now.AddMinutes(5))
+    End Sub
+End Class
