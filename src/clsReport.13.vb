@@ -126,9 +126,9 @@ Partial Public Class clsReport
                 ' pi_intRepType 0 reports per branch. Any other value merges branches under the
                 ' label 'CONSOLIDATION' and groups by item only.
                 If pi_intRepType = 0 Then
-                    ' pi_dblMaxRow is written straight into the SQL. The default 0 returns no
-                    ' rows, and the value must be a whole number for the statement to run.
-                    ls_strSQL2 = "SELECT TOP " & pi_dblMaxRow & " " & _
+                    ' pi_dblMaxRow above 0 is written straight into the SQL as TOP n (a whole number);
+                    ' 0 or less returns every row.
+                    ls_strSQL2 = IIf(pi_dblMaxRow > 0, "SELECT TOP " & pi_dblMaxRow & " ", "SELECT ") & _
                                " a." & "BranchId" & ", " & _
                                "a." & "BranchName" & ", " & _
                                "a." & "ItemId" & ", " & _
@@ -147,7 +147,7 @@ Partial Public Class clsReport
                                "ItemName" & ", " & _
                                "CategoryName"
                 Else
-                    ls_strSQL2 = "SELECT TOP " & pi_dblMaxRow & " " & _
+                    ls_strSQL2 = IIf(pi_dblMaxRow > 0, "SELECT TOP " & pi_dblMaxRow & " ", "SELECT ") & _
                                "'CONSOLIDATION' AS " & "BranchID" & ", " & _
                                "'CONSOLIDATION' AS " & "BranchName" & ", " & _
                                "a." & "ItemId" & ", " & _
@@ -183,7 +183,7 @@ Partial Public Class clsReport
                 ' StockMovementID breaks ties within the same TransactionDate, and an item with no
                 ' movement gets 0.
                 If pi_intRepType = 0 Then
-                    ls_strSQL2 = "SELECT TOP " & pi_dblMaxRow & " " & _
+                    ls_strSQL2 = IIf(pi_dblMaxRow > 0, "SELECT TOP " & pi_dblMaxRow & " ", "SELECT ") & _
                                " a." & "BranchId" & ", " & _
                                "a." & "BranchName" & ", " & _
                                "a." & "ItemId" & ", " & _
@@ -213,7 +213,7 @@ Partial Public Class clsReport
                     ' The stock lookup matches on ItemID only, because BranchId is not grouped
                     ' here. It returns the single latest posted movement among the listed
                     ' branches, not a total across them.
-                    ls_strSQL2 = "SELECT TOP " & pi_dblMaxRow & " " & _
+                    ls_strSQL2 = IIf(pi_dblMaxRow > 0, "SELECT TOP " & pi_dblMaxRow & " ", "SELECT ") & _
                                "'CONSOLIDATION' AS " & "BranchID" & ", " & _
                                "'CONSOLIDATION' AS " & "BranchName" & ", " & _
                                "a." & "ItemId" & ", " & _

@@ -6,6 +6,12 @@ Partial Public Class frmMas_Supplier
         Try
             pnlSave.Top = pnlBtn.Top
             lblMode.Text = ""
+            ' The copy-price, area-tick and export handlers in frmMas_Supplier.5 carry no Handles.
+            AddHandler btnCopyPrice.Click, AddressOf btnCopyPrice_Click
+            AddHandler btnProcess.Click, AddressOf btnProcess_Click
+            AddHandler btnCancelCopy.Click, AddressOf btnCancelCopy_Click
+            AddHandler dg3.CellValueChanged, AddressOf dg3_CellValueChanged
+            AddHandler btnExport.Click, AddressOf btnExport_Click
             InsertCbo()
             InsertBlank()
             SetObjectMode(True)

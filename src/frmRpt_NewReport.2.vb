@@ -120,9 +120,7 @@ Partial Public Class frmRpt_NewReport
                     ds = clsR.GET_RPT_SLSPOSDAILYSUM1(m_dsBranchSelected, d1, d2, intITY, "", "")
 
                 End If
-                ' This branch needs at least two rows, so a one-row result shows "Data Not Found";
-                ' the other reports need only one.
-                If ds.Tables(0).Rows.Count > 1 Then
+                If ds.Tables(0).Rows.Count > 0 Then
                     Dim rptDoc As New rptSls_POSDailySum1
                     rptDoc.SetDataSource(ds.Tables(0))
                     rptDoc.SetParameterValue("Company", strCompany)

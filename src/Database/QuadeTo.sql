@@ -2080,6 +2080,7 @@ CREATE TABLE T_Reconcile (
     ReconcileDateTime datetime NULL,
     BranchID varchar(50) NULL,
     BranchName varchar(100) NULL,
+    SlocID varchar(50) NULL,
     Total decimal(18,4) NULL,
     Remark varchar(500) NULL,
     StsPosted int NULL DEFAULT 0,
