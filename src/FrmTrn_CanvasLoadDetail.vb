@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Entry form of one canvassing load sent from this branch: the loaded lines (entered through
 ''' frmTrn_TransferSendDetailItem, which calls Grid_Add and Grid_Edit back) and the branches the
-''' load goes to. A posted save writes the CANVASLOAD movement that takes the loaded stock out of
-''' this branch. Opened by FrmTrn_CanvasLoad through SetFormDetail.
+''' load goes to. Posting checks the loaded quantities against the stock available and closes the
+''' load for editing. Opened by FrmTrn_CanvasLoad through SetFormDetail.
 ''' </summary>
 Public Class FrmTrn_CanvasLoadDetail
 
@@ -289,7 +289,8 @@ Public Class FrmTrn_CanvasLoadDetail
                         dsTemplate.Tables(0).Rows(0)("StsPosted") = 1
                         dsTemplate.Tables(0).Rows(0)("PostedUser") = G_strUserID
                         dsTemplate.Tables(0).Rows(0)("PostedDate") = dtNow
-                        objTrans.FILL_STOCKPOST(strLoadNo, dtpCanvasLoadDate.Value.Date, "CANVASLOAD", G_strBranchID, G_strBranchNm, Trim(txtRemark.Text), dsTemplateDetail.Tables(0), -1, dsTemplateTrn, dsTemplateMvt)
+                        ' No movement here: the approval (FrmTrn_CanvasApprovalDtl) takes the goods out
+                        ' of this branch once the receiving branch has received them.
                         SaveData = objTrans.UPDATE_CANVASLOAD(dsTemplate, dsTemplateDetail, dsTemplateTrn, dsTemplateMvt, dsTemplateBranch)
                     End If
             End Select

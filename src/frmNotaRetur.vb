@@ -4,8 +4,8 @@
 ''' and pressing Enter loads it; a new note takes the next number from M_DocumentNumber (type NR).
 ''' </summary>
 Public Class frmNotaRetur
-    Private m_strNRID As String
-    Private m_strStatus As String
+    Private m_strNRID As String = ""
+    Private m_strStatus As String = "New"
     Private m_blnLoading As Boolean
 
 #Region "Method"

@@ -365,7 +365,7 @@ Public Class frmTrn_CreditNoteDetail
 
             Cursor = Cursors.Default
 
-            Return True
+            Return SaveData
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

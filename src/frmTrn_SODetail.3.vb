@@ -192,7 +192,7 @@ Partial Public Class frmTrn_SODetail
             dsHeader = Nothing
             Me.Cursor = Cursors.Default
 
-            Return True
+            Return isSaveSuccess
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             cTrans = Nothing

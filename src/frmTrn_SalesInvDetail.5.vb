@@ -177,7 +177,7 @@ Partial Public Class frmTrn_SalesInvDetail
             l_objTrans = Nothing
             dsT_SInv = Nothing
             Cursor = Cursors.Default
-            Return (True)
+            Return (p_blnResult)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             l_objTrans = Nothing

@@ -508,7 +508,7 @@ CREATE TABLE M_Zone (
     EntryDate datetime NULL,
     UpdateUser varchar(50) NULL,
     UpdateDate datetime NULL,
-    Active int NULL DEFAULT 0,
+    Active int NULL DEFAULT 1,
     PRIMARY KEY (ZoneID)
 );
 GO
@@ -3426,7 +3426,9 @@ GO
 
 /* One user in that group and branch. The password is stored as pc_Encryption leaves it; the
    encoding of the empty password is the empty string, so this user logs in with an empty password. */
-INSERT INTO M_User (UserId, Username, Password, Active, EntryUser, EntryDate) VALUES ('ADMIN', 'ADMINISTRATOR', '', 1, 'ADMIN', GETDATE());
+INSERT INTO M_User (UserId, Username, Password, JoinDate, Active, EntryUser, EntryDate) VALUES ('ADMIN', 'ADMINISTRATOR', '', GETDATE(), 1, 'ADMIN', GETDATE());
+-- Item categories are of a type; no form keeps the types, so the script gives the one that a store needs.
+INSERT INTO I_ItemCategoryType (CategoryType, CategoryTypeName, EntryUser, EntryDate) VALUES ('GENERAL', 'GENERAL', 'ADMIN', GETDATE());
 INSERT INTO M_UserBranch (UserId, BranchID, UpdateUser, UpdateDate) VALUES ('ADMIN', 'B001', 'ADMIN', GETDATE());
 INSERT INTO M_UserAccessGroup (UserId, AksesGroupCode, UpdateUser, UpdateDate) VALUES ('ADMIN', 'ADMIN', 'ADMIN', GETDATE());
 GO
