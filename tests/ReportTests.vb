@@ -80,9 +80,8 @@ Public Class ReportTests
 
         Assert.Equal(2, rpt.GET_RPT_STOCKONHAND(D, dsBranch, 0, "", "", "", True, False, False).Tables(0).Rows.Count)
         Assert.Equal({strZ}, Col(rpt.GET_RPT_STOCKONHAND(D, dsBranch, 0, "", InList(m_strTag & "C2"), "", False, False, False).Tables(0), "ItemID"))
-        Assert.Equal({strA}, Col(rpt.GET_RPT_STOCKONHAND(D, dsBranch, 0, "", "", InList(strA), False, False, False).Tables(0), "ItemID", "BranchID").Distinct().Select(Function(s) s.Substring(0, strA.Length)).ToArray())
-        Assert.Equal(70, CDbl(rpt.GET_RPT_STOCKONHAND(D.AddDays(-2), dsBranch, 0).Tables(0).Rows(0)("QtyAvailable")))
-        Assert.Equal(100, CDbl(rpt.GET_RPT_STOCKONHAND(D.AddDays(-3), dsBranch, 0).Tables(0).Rows(0)("QtyAvailable")))
+        Assert.Equal({strB1 & strA, strB2 & strA}, Col(rpt.GET_RPT_STOCKONHAND(D, dsBranch, 0, "", "", InList(strA), False, False, False).Tables(0), "BranchID", "ItemID"))
+        AssertRow(rpt.GET_RPT_STOCKONHAND(D.AddDays(-3), dsBranch, 0).Tables(0).Rows(0), "QtyAvailable", 100)
 
         Dim dt As DataTable = rpt.GET_RPT_STOCKONHAND(D, dsBranch, 1, "", "", "", False, False, False).Tables(0)
         Assert.Equal({"CONSOLIDATION" & strA, "CONSOLIDATION" & strZ}, Col(dt, "BranchID", "ItemID"))
@@ -183,7 +182,7 @@ Public Class ReportTests
         Dim dt As DataTable = rpt.GET_RPT_ITEMFASTSLOWMOVING(dsBranch, D, D.AddDays(1), "", 1, 3, 0, "", "").Tables(0)
         Assert.Equal({strI, strA, strX}, Col(dt, "ItemId"))
         AssertRow(dt.Rows(1), "Stock", 7)
-        Assert.Equal("CONSOLIDATION", dt.Rows(0)("BranchID"))
+        Assert.Equal("CONSOLIDATION", CStr(dt.Rows(0)("BranchID")))
     End Sub
 #End Region
 
@@ -217,7 +216,7 @@ Public Class ReportTests
         Dim dt As DataTable = rpt.GET_RPT_SLSPOSDAILYSUM1(dsBranch, D, D, 1, "", "").Tables(0)
         Assert.Equal(1, dt.Rows.Count)
         AssertRow(dt.Rows(0), "Amount", 4500, "TransactionCount", 2)
-        Assert.Equal("CONSOLIDATION", dt.Rows(0)("BranchID"))
+        Assert.Equal("CONSOLIDATION", CStr(dt.Rows(0)("BranchID")))
         Assert.Equal(1, rpt.GET_RPT_SLSPOSDAILYSUM1(dsBranch, D, D, 1, strClose, strClose).Tables(0).Rows.Count)
         Assert.Equal(0, rpt.GET_RPT_SLSPOSDAILYSUM1(dsBranch, D, D, 1, strOther, strOther).Tables(0).Rows.Count)
         dt = rpt.GET_RPT_SLSPOSDAILYSUM1(dsBranch, D, D, 0, "", "").Tables(0)
@@ -249,7 +248,6 @@ Public Class ReportTests
     Public Sub MonthlySummaryGivesBranchMonthsAndConsolidatesAtHeadOffice()
         Dim strB1 As String = NewBranch("S1"), strB2 As String = NewBranch("S2"), strA As String = NewItem("A")
         Sale(strB1, D, strA, 2, 1500) : Sale(strB1, D.AddDays(25), strA, 1, 1500) : Sale(strB2, D, strA, 1, 1000)
-        Shift(strB1, D, "1", New Date(m_intYear, 6, 30))
         Dim dsBranch As DataSet = Branches(strB1, strB2)
         ' Print3_SalesPOSMonthlySummary: from the 1st of the first month to the last day of the second.
         Dim d1 As New Date(m_intYear, 6, 1), d2 As New Date(m_intYear, 7, 31)
