@@ -126,8 +126,8 @@ Partial Public Class clsReport
                         Fields.Amount & ")AS AMOUNT , SUM(a." & _
                         Fields.NetSales & ")AS NETSALES , SUM(a." & _
                         Fields.TransactionCount & ")AS TRAFFIC , SUM(a." & _
-                        Fields.BasketSize & ")AS BASKET, a." & _
-                        Fields.ClosingPeriod & _
+                        Fields.BasketSize & ")AS BASKET, MAX(a." & _
+                        Fields.ClosingPeriod & ") AS ClosingPeriod" & _
                         " FROM vPOSSummary1 a" & IIf(Sf = "", "", " WHERE " & Sf) & " GROUP BY YEAR(a." & _
                         Fields.POSDate & "), MONTH(a." & _
                         Fields.POSDate & ")" & _

@@ -127,7 +127,7 @@ Partial Public Class clsReport
                              "SUM(a.NetSales)AS NETSALES , " & _
                              "SUM(a.TransactionCount)AS TRAFFIC , " & _
                              "SUM(a.BasketSize)AS BASKET, " & _
-                             "a." & "ClosingPeriod" & " " & _
+                             "MAX(a." & "ClosingPeriod" & ") AS ClosingPeriod " & _
                              "FROM " & "vPOSSummary1" & " " & "a" & _
                              IIf(strCrit = "", "", " WHERE " & strCrit) & " " & _
                              "GROUP BY YEAR(a." & "POSDate" & "), MONTH(a." & "POSDate" & ")" & _

@@ -84,10 +84,10 @@ Partial Public Class clsReport
 
             If pi_blnLst = False Then
                 If Not Trim(pi_strInIdItemCats1) = "" Then
-                    l_strBranchID = l_strBranchID & IIf(l_strBranchID = "", "", " AND ") & "z." & "CategoryType" & " in (" & pi_strInIdItemCats1 & ")"
+                    l_strBranchID = l_strBranchID & IIf(l_strBranchID = "", "", " AND ") & "a." & "CategoryType" & " in (" & pi_strInIdItemCats1 & ")"
                 End If
                 If Not Trim(pi_strInIdItemCats2) = "" Then
-                    l_strBranchID = l_strBranchID & IIf(l_strBranchID = "", "", " AND ") & "z." & "CategoryID" & " in (" & pi_strInIdItemCats2 & ")"
+                    l_strBranchID = l_strBranchID & IIf(l_strBranchID = "", "", " AND ") & "a." & "CategoryID" & " in (" & pi_strInIdItemCats2 & ")"
                 End If
             End If
 

@@ -51,7 +51,7 @@ Partial Public Class clsReport
                 strSQL = "SELECT a.BranchId, a.BranchName, a.POSDate, SUM(a.BKP - a.DiscBKP)AS BKP, SUM(a.BTKP - a.DiscBTKP)AS BTKP, SUM(a.TaxAmount)AS TaxAmount, SUM(a.ExtraCharge)AS ExtraCharge, SUM(a.TotalStruct)AS TotalStruct " & _
                         "FROM vPOSSummary2 a" & IIf(strFilter = "", "", " WHERE " & strFilter) & " GROUP BY a." & "BranchId" & ", a." & "BranchName" & ", a." & "POSDate" & " ORDER BY a." & "BranchId" & ", a." & "BranchName" & ", a." & "POSDate"
             Else
-                strSQL = "SELECT 'CONSOLIDATION' AS BranchId, 'CONSOLIDATION' AS BranchName, POSDate, BKP, BTKP, DiscBKP, DiscBTKP, TaxAmount, ExtraCharge, TotalStruct " & _
+                strSQL = "SELECT 'CONSOLIDATION' AS BranchId, 'CONSOLIDATION' AS BranchName, POSDate, BKP, BTKP, TaxAmount, ExtraCharge, TotalStruct " & _
                     "FROM (SELECT a.POSDate, SUM(a.BKP - a.DiscBKP)AS BKP, SUM(a.BTKP - a.DiscBTKP)AS BTKP, SUM(a.TaxAmount)AS TaxAmount, SUM(a.ExtraCharge)AS ExtraCharge, SUM(a.TotalStruct)AS TotalStruct " & _
                     "FROM vPOSSummary2 a" & IIf(strFilter = "", "", " WHERE " & strFilter) & " GROUP BY a." & "POSDate" & ") a" & " ORDER BY " & "BranchId" & ", " & "POSDate"
             End If

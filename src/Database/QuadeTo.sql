@@ -2858,6 +2858,20 @@ FROM T_PO p
 JOIN T_PODetail d ON p.PONo = d.PONo
 GO
 
+/* Service level per PO line: ordered against received (the lines behind vRptSLSupplier); FilterDate is the PO date. */
+CREATE VIEW vRptSLSupplierDetail AS
+SELECT p.PODate AS FilterDate, p.SupplierID AS SupplierId, p.SupplierName, p.BranchID AS BranchId, p.BranchName,
+       p.PONo, p.PODate, d.ItemID, d.ItemName, d.UOM,
+       d.Qty AS QtyOrder, COALESCE(g.QtyGR, 0) AS QtyGR,
+       (CASE WHEN d.Qty > 0 THEN COALESCE(g.QtyGR, 0) / d.Qty * 100 ELSE 0 END) AS SLQtyPersen,
+       g.LastGRDate
+FROM T_PO p
+JOIN T_PODetail d ON p.PONo = d.PONo
+LEFT JOIN (SELECT h.PONo, gd.ItemID, SUM(gd.Qty) AS QtyGR, MAX(h.GRDate) AS LastGRDate
+           FROM T_GRDetail gd JOIN T_GR h ON gd.GRNo = h.GRNo
+           GROUP BY h.PONo, gd.ItemID) g ON g.PONo = p.PONo AND g.ItemID = d.ItemID
+GO
+
 CREATE VIEW vRptGRsum AS
 SELECT g.GRNo, g.GRDate, g.SupplierID, g.SupplierName, g.BranchID, g.BranchName, g.PONo, g.PODate, g.RefNo,
        g.TotalTransaction, g.DiscAmount, g.TaxAmount, g.FinalTotal, g.StsPosted
@@ -2899,6 +2913,64 @@ SELECT r.ReconcileNo, r.ReconcileDate, r.BranchID, r.BranchName, d.ItemID, d.Ite
        d.Qty, d.QtyAfter, d.QtyDiff, d.COGS, d.SubTotal, r.StsPosted
 FROM T_Reconcile r
 JOIN T_ReconcileDetail d ON r.ReconcileNo = d.ReconcileNo
+GO
+
+/* Branch exports (report group 4): each row carries FilterDate (the document date) and BranchId. */
+CREATE VIEW vRptCOGSDiscVAT AS
+SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName,
+       SUM(d.Qty) AS Qty, SUM(d.Qty * d.Price) AS GrossSales, SUM(d.Discount) AS Discount,
+       SUM(d.Subtotal) AS NetSales, SUM(d.TaxAmount) AS TaxAmount, SUM(d.Qty * d.COGS) AS COGS
+FROM S_POSDetail d
+JOIN S_POS p ON d.POSNo = p.POSNo
+LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
+GROUP BY p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName
+GO
+
+/* BranchId is the sending branch. */
+CREATE VIEW vRptStockTransfers AS
+SELECT t.TransDate AS FilterDate, t.BranchIDKirim AS BranchId, t.BranchNameKirim AS BranchName,
+       t.TransNo, t.TransDate, t.BranchIDTerima AS ToBranchId, t.BranchNameTerima AS ToBranchName, t.TransTerimaDate,
+       d.ItemID, d.ItemName, d.UOM, d.Qty, d.COGS, d.SubTotal, t.StsPosted
+FROM T_Transfer t
+JOIN T_TransferDetail d ON t.TransNo = d.TransNo
+GO
+
+CREATE VIEW vRptInventory AS
+SELECT m.TransactionDate AS FilterDate, m.BranchID AS BranchId, m.BranchName, m.TransactionDate, m.TransactionNo,
+       m.TransactionType, m.ItemID, m.ItemName, m.QtyBefore, m.Qty, m.QtyAfter, m.QtyLock, m.QtyAvailable,
+       m.COGS, m.COGSAfter
+FROM R_StockMovement m
+WHERE m.Posted = 1
+GO
+
+/* Waste and own use lines. */
+CREATE VIEW vRptLosses AS
+SELECT w.WasteDate AS FilterDate, w.BranchID AS BranchId, w.BranchName, 'WASTE' AS LossType, w.WasteNo AS DocNo,
+       w.WasteDate AS DocDate, d.ItemID, d.ItemName, d.UOM, d.Qty, d.COGS, d.SubTotal, w.Remark, w.StsPosted
+FROM T_Waste w
+JOIN T_WasteDetail d ON w.WasteNo = d.WasteNo
+UNION ALL
+SELECT o.OwnUseDate, o.BranchID, o.BranchName, 'OWNUSE', o.OwnUseNo,
+       o.OwnUseDate, d.ItemID, d.ItemName, d.UOM, d.Qty, d.COGS, d.SubTotal, o.Remark, o.StsPosted
+FROM T_OwnUse o
+JOIN T_OwnUseDetail d ON o.OwnUseNo = d.OwnUseNo
+GO
+
+CREATE VIEW vRptSalesOrders AS
+SELECT s.SODate AS FilterDate, s.BranchID AS BranchId, s.BranchName, s.SONo, s.SODate, s.DeliveryDate,
+       s.CustomerID, s.CustomerName, s.SalesmanID, s.SalesmanName,
+       d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price, d.DiscAmount, d.SubTotal, s.StsPosted
+FROM T_SO s
+JOIN T_SODetail d ON s.SONo = d.SONo
+GO
+
+/* Purchase order lines with their supplier. */
+CREATE VIEW vRptPoSales AS
+SELECT p.PODate AS FilterDate, p.BranchID AS BranchId, p.BranchName, p.PONo, p.PODate, p.DeliveryDate,
+       p.SupplierID, p.SupplierName,
+       d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price, d.DiscAmount, d.SubTotal, p.StsPosted
+FROM T_PO p
+JOIN T_PODetail d ON p.PONo = d.PONo
 GO
 
 /* ---------------------------------------------------------------------------------------------
@@ -3240,6 +3312,10 @@ INSERT INTO Config (Item, Value) VALUES ('COMPANY_ADDR_3', 'Indonesia');
 INSERT INTO Config (Item, Value) VALUES ('COMPANY_FAX', '-');
 INSERT INTO Config (Item, Value) VALUES ('COMPANY_NAME', 'QuadeTo');
 INSERT INTO Config (Item, Value) VALUES ('COMPANY_TLPN', '-');
+GO
+
+/* Safety stock days of the Stock On Hand vs PB export. */
+INSERT INTO Config (Item, Value) VALUES ('AUTO_PR_SSD', '3');
 GO
 
 /* One branch (its ID goes into the setting form as Branch ID). */
