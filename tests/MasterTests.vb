@@ -80,62 +80,43 @@ Public Class MasterTests
 
     <Fact>
     Public Sub CodeAndNameMastersAreAddedEditedFoundAndDeleted()
-        ' Region, SubRegion, Bank, Branch Category, Item Category, Card Type, EDC, Salesman,
-        ' Coupon Group, Member: INSERT_x(template row) / UPDATE_x / GET_x(id) / DELETE_x(id).
-        Dim jobs As New List(Of Object())
-        jobs.Add({"M_Region", "RegionID", "RegionName", New Object() {},
-                  CType(AddressOf M.INSERT_REGION, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_REGION, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_REGION(id)), CType(AddressOf M.DELETE_REGION, Func(Of String, Boolean))})
-        jobs.Add({"M_SubRegion", "SubRegionID", "SubRegionName", New Object() {"RegionID", K & "X"},
-                  CType(AddressOf M.INSERT_SUBREGION, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_SUBREGION, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_SUBREGION(id)), CType(AddressOf M.DELETE_SUBREGION, Func(Of String, Boolean))})
-        jobs.Add({"M_Bank", "BankID", "BankName", New Object() {},
-                  CType(AddressOf M.INSERT_BANK, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_BANK, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_BANK(id)), CType(AddressOf M.DELETE_BANK, Func(Of String, Boolean))})
-        jobs.Add({"M_BranchCategory", "CategoryId", "CategoryName", New Object() {},
-                  CType(AddressOf M.INSERT_BRANCHCATEGORY, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_BRANCHCATEGORY, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_BRANCHCATEGORY(id)), CType(AddressOf M.DELETE_BRANCHCATEGORY, Func(Of String, Boolean))})
-        jobs.Add({"I_ItemCategory", "CategoryID", "CategoryName", New Object() {"CategoryType", "", "KomisiSalesmanRate", 1, "KomisiSalesmanAmount", 0},
-                  CType(AddressOf M.INSERT_ITEMCATEGORY, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_ITEMCATEGORY, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_ITEMCATEGORY(id)), CType(AddressOf M.DELETE_ITEMCATEGORY, Func(Of String, Boolean))})
-        jobs.Add({"M_CardType", "CardType", "SpecialCode", New Object() {"Remark", ""},
-                  CType(AddressOf M.INSERT_CARDTYPE, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_CARDTYPE, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_CARDTYPE(id)), CType(AddressOf M.DELETE_CARDTYPE, Func(Of String, Boolean))})
-        jobs.Add({"M_EDC", "EDCId", "EDCName", New Object() {"Active", 1},
-                  CType(AddressOf M.INSERT_EDC, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_EDC, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_EDC(id)), CType(AddressOf M.DELETE_EDC, Func(Of String, Boolean))})
-        jobs.Add({"M_Salesman", "SalesmanId", "SalesmanName", New Object() {"NoKTP", "1", "Address", "A", "Email", "", "Phone1", "", "Phone2", ""},
-                  CType(AddressOf M.INSERT_SALESMAN, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_SALESMAN, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_SALESMAN(id)), CType(AddressOf M.DELETE_SALESMAN, Func(Of String, Boolean))})
-        jobs.Add({"M_CouponGroup", "CouponGroupID", "CouponGroupName", New Object() {"Multiple", 0},
-                  CType(AddressOf M.INSERT_COUPONGROUP, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_COUPONGROUP, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_COUPONGROUP(id)), CType(AddressOf M.DELETE_COUPONGROUP, Func(Of String, Boolean))})
-        jobs.Add({"M_Member", "MemberID", "MemberName", New Object() {"BarcodeNo", K, "GroupMemberID", "", "RegisterDate", Today,
-                  "ExpDate", Today.AddYears(1), "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "",
-                  "DiscountRate", 5, "Plafond", 0, "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1},
-                  CType(AddressOf M.INSERT_MEMBER, Func(Of DataSet, Boolean)), CType(AddressOf M.UPDATE_MEMBER, Func(Of DataSet, Boolean)),
-                  New Func(Of String, DataSet)(Function(id) M.GET_MEMBER(id)), CType(AddressOf M.DELETE_MEMBER, Func(Of String, Boolean))})
-
-        For Each j As Object() In jobs
-            Dim table As String = j(0), idCol As String = j(1), nameCol As String = j(2), extra As Object() = j(3)
-            Dim ins As Func(Of DataSet, Boolean) = j(4), upd As Func(Of DataSet, Boolean) = j(5)
-            Dim find As Func(Of String, DataSet) = j(6), del As Func(Of String, Boolean) = j(7)
-            Dim id As String = K & "X"
-            Dim kv As New List(Of Object)(New Object() {idCol, id, nameCol, "First " & table})
-            kv.AddRange(extra)
-
-            Assert.True(ins(Row(table, kv.ToArray())), table & " insert")
-            Assert.Equal("First " & table, Trim(find(id).Tables(0).Rows(0)(nameCol) & ""))
-            kv(3) = "Second " & table
-            Assert.True(upd(Row(table, kv.ToArray())), table & " update")
-            Dim ds As DataSet = find(id)
-            Assert.Equal(1, N(ds))
-            Assert.Equal("Second " & table, Trim(ds.Tables(0).Rows(0)(nameCol) & ""))
-        Next
-        For i As Integer = jobs.Count - 1 To 0 Step -1   ' the sub-region goes before its region
-            Dim find As Func(Of String, DataSet) = jobs(i)(6), del As Func(Of String, Boolean) = jobs(i)(7)
-            Assert.True(del(K & "X"), jobs(i)(0) & " delete")
-            Assert.Equal(0, N(find(K & "X")))
+        ' Region, SubRegion, Bank, Branch Category, Item Category, Card Type, EDC, Salesman, Coupon
+        ' Group, Member: INSERT_x(template row) / GET_x(id) / UPDATE_x / DELETE_x(id), as their forms call them.
+        Dim id As String = K & "X"
+        Dim deletes As New List(Of Func(Of Boolean))
+        Dim Job = Sub(table As String, idCol As String, nameCol As String, extra As Object(), ins As Func(Of DataSet, Boolean),
+                      upd As Func(Of DataSet, Boolean), find As Func(Of String, DataSet), del As Func(Of String, Boolean))
+                      Dim kv As New List(Of Object)({idCol, id, nameCol, "First " & table})
+                      kv.AddRange(extra)
+                      Assert.True(ins(Row(table, kv.ToArray())), table & " insert")
+                      Assert.Equal("First " & table, Trim(find(id).Tables(0).Rows(0)(nameCol) & ""))
+                      kv(3) = "Second " & table
+                      Assert.True(upd(Row(table, kv.ToArray())), table & " update")
+                      Assert.Equal("Second " & table, Trim(find(id).Tables(0).Rows(0)(nameCol) & ""))
+                      Assert.Equal(1, N(find(id)))
+                      deletes.Insert(0, Function() del(id) AndAlso N(find(id)) = 0)   ' the sub-region goes before its region
+                  End Sub
+        Job("M_Region", "RegionID", "RegionName", {}, AddressOf M.INSERT_REGION, AddressOf M.UPDATE_REGION, Function(x) M.GET_REGION(x), AddressOf M.DELETE_REGION)
+        Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf M.INSERT_SUBREGION, AddressOf M.UPDATE_SUBREGION,
+            Function(x) M.GET_SUBREGION(x), AddressOf M.DELETE_SUBREGION)
+        Job("M_Bank", "BankID", "BankName", {}, AddressOf M.INSERT_BANK, AddressOf M.UPDATE_BANK, Function(x) M.GET_BANK(x), AddressOf M.DELETE_BANK)
+        Job("M_BranchCategory", "CategoryId", "CategoryName", {}, AddressOf M.INSERT_BRANCHCATEGORY, AddressOf M.UPDATE_BRANCHCATEGORY,
+            Function(x) M.GET_BRANCHCATEGORY(x), AddressOf M.DELETE_BRANCHCATEGORY)
+        Job("I_ItemCategory", "CategoryID", "CategoryName", {"CategoryType", "", "KomisiSalesmanRate", 1, "KomisiSalesmanAmount", 0},
+            AddressOf M.INSERT_ITEMCATEGORY, AddressOf M.UPDATE_ITEMCATEGORY, Function(x) M.GET_ITEMCATEGORY(x), AddressOf M.DELETE_ITEMCATEGORY)
+        Job("M_CardType", "CardType", "SpecialCode", {"Remark", ""}, AddressOf M.INSERT_CARDTYPE, AddressOf M.UPDATE_CARDTYPE,
+            Function(x) M.GET_CARDTYPE(x), AddressOf M.DELETE_CARDTYPE)
+        Job("M_EDC", "EDCId", "EDCName", {"Active", 1}, AddressOf M.INSERT_EDC, AddressOf M.UPDATE_EDC, Function(x) M.GET_EDC(x), AddressOf M.DELETE_EDC)
+        Job("M_Salesman", "SalesmanId", "SalesmanName", {"NoKTP", "1", "Address", "A", "Email", "", "Phone1", "", "Phone2", ""},
+            AddressOf M.INSERT_SALESMAN, AddressOf M.UPDATE_SALESMAN, Function(x) M.GET_SALESMAN(x), AddressOf M.DELETE_SALESMAN)
+        Job("M_CouponGroup", "CouponGroupID", "CouponGroupName", {"Multiple", 0}, AddressOf M.INSERT_COUPONGROUP, AddressOf M.UPDATE_COUPONGROUP,
+            Function(x) M.GET_COUPONGROUP(x), AddressOf M.DELETE_COUPONGROUP)
+        Job("M_Member", "MemberID", "MemberName", {"BarcodeNo", id, "GroupMemberID", "", "RegisterDate", Today, "ExpDate", Today.AddYears(1),
+            "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 5, "Plafond", 0,
+            "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf M.INSERT_MEMBER, AddressOf M.UPDATE_MEMBER,
+            Function(x) M.GET_MEMBER(x), AddressOf M.DELETE_MEMBER)
+        For Each d As Func(Of Boolean) In deletes
+            Assert.True(d())
         Next
     End Sub
 
@@ -197,3 +178,528 @@ Public Class MasterTests
                   "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr), "DELETE FROM M_Region WHERE RegionID=" & Q(reg))
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ItemIsSavedWithUnitsZonePricesAndRegionsAndCannotBeDeletedOnceItHasBranchPrices()
+        Dim item As String = K & "I", zone As String = K & "Z", br As String = K & "B", reg As String = K & "R"
+        Try
+            Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & K, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z", "Active", 1), Row("M_Branch", "BranchId", br, "ZoneID", zone),
+                                      pc_GetDSTemplate("I_ItemZone")))
+            ' frmMas_Item: units from dg2, ticked zones with their price, ticked regions; then MappingZoneItem.
+            Dim units As DataSet = UnitRow(UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1), item, "BOX", 12)
+            Dim zones As DataSet = Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2500, "StsPO", 1, "StsSO", 1)
+            Assert.True(M.INSERT_ITEM(ItemRow(item, "Item " & K, "", "PCS"), units, zones, Row("I_ItemRegion", "ItemId", item, "RegionID", reg)))
+            da_ExecSQL2("exec MappingZoneItem " & Q(item))
+
+            Assert.Equal("Item " & K, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal(12.0, CDbl(M.GET_ITEMUNIT(item, "BOX").Tables(0).Rows(0)("Factor")))
+            Assert.Equal(1, N(M.GET_ITEMREGION(item, True)))
+            Assert.Equal(2500.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
+
+            ' Edit replaces units, zones and regions; the new zone price reaches the branch.
+            zones.Tables(0).Rows(0)("SellingPrice") = 2750
+            Assert.True(M.UPDATE_ITEM(ItemRow(item, "Item B " & K, "", "PCS"), UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1),
+                                      zones, pc_GetDSTemplate("I_ItemRegion")))
+            da_ExecSQL2("exec MappingZoneItem " & Q(item))
+            Assert.Equal("Item B " & K, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal(1, N(M.GET_ITEMUNIT(item)))
+            Assert.Equal(0, N(M.GET_ITEMREGION(item, True)))
+            Assert.Equal(2750.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
+
+            Assert.False(M.DELETE_ITEM(item))           ' a branch carries it
+            Assert.Equal(1, N(M.GET_ITEM(item)))
+            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item))
+            Assert.True(M.DELETE_ITEM(item))
+            Assert.Equal(0, N(M.GET_ITEM(item)))
+            Assert.Equal(0, N(M.GET_ITEMUNIT(item)))
+        Finally
+            M.DELETE_ZONE(zone)
+            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item), "DELETE FROM I_ItemUnit WHERE ItemId=" & Q(item),
+                  "DELETE FROM I_ItemZone WHERE ItemId=" & Q(item), "DELETE FROM I_ItemRegion WHERE ItemId=" & Q(item),
+                  "DELETE FROM I_Item WHERE ItemId=" & Q(item), "DELETE FROM M_Branch WHERE BranchId=" & Q(br), "DELETE FROM M_Region WHERE RegionID=" & Q(reg))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZoneLinksBranchesAndItemPricesAndMapsThePricesToItsBranches()
+        Dim item As String = K & "I", zone As String = K & "Z", b1 As String = K & "B1", b2 As String = K & "B2"
+        Try
+            Assert.True(NewItem(item, "Item " & K))
+            For Each b As String In {b1, b2}
+                Assert.True(M.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+            Next
+            ' frmMas_Zone: zone row, ticked branches as M_Branch rows, ticked items with price; then MappingZone.
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & K, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
+                                      Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2000, "StsSO", 1, "StsPO", 1)))
+            da_ExecSQL2("exec MappingZone " & Q(zone))
+            Assert.Equal(1, N(M.GET_ZONE(zone)))
+            Assert.Equal(2000.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b1))))
+
+            ' Edit: b1 unticked, b2 ticked, new price.
+            Assert.True(M.UPDATE_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone 2 " & K, "Active", 1), Row("M_Branch", "BranchId", b2, "ZoneID", zone),
+                                      Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2600, "StsSO", 1, "StsPO", 1)))
+            da_ExecSQL2("exec MappingZone " & Q(zone))
+            Dim dsBranch As DataSet = M.GET_ZONE_BRANCH(zone, True)
+            Assert.Equal(1, N(dsBranch))
+            Assert.Equal(b2, Trim(dsBranch.Tables(0).Rows(0)("BranchId") & ""))
+            Assert.Equal("Zone 2 " & K, Trim(M.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)))
+            Assert.Equal(2600.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b2))))
+
+            Assert.True(M.DELETE_ZONE(zone))
+            Assert.Equal(0, N(M.GET_ZONE(zone)))
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)) + Count("SELECT COUNT(*) FROM M_BranchZone WHERE ZoneID=" & Q(zone)))
+        Finally
+            M.DELETE_ZONE(zone)
+            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item), "DELETE FROM I_ItemUnit WHERE ItemId=" & Q(item),
+                  "DELETE FROM I_Item WHERE ItemId=" & Q(item), "DELETE FROM M_Branch WHERE BranchId IN (" & Q(b1) & "," & Q(b2) & ")")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StoresWarehousesAndBranchGroupsAreSavedAndTheBranchSearchesFilterThem()
+        Dim sr As String = K & "S", s1 As String = K & "S1", s2 As String = K & "S2", s3 As String = K & "S3", wh As String = K & "W",
+            ho As String = K & "O", grp As String = K & "G"
+        Dim strOldBranch As String = Global.QuadeTo.My.MySettings.Default.BranchID
+        Dim Detail = Function(store As String) Row("M_BranchDetail", "BranchWarehouseID", wh, "BranchStoreID", store, "Monday", 1, "Tuesday", 0,
+                                                    "Wednesday", 1, "Thurday", 0, "Friday", 1, "Saturday", 0, "Sunday", 0)
+        Try
+            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "Sub " & K, "RegionID", "")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(s1, "Store 1", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(s2, "Store 2", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(s3, "Store 3", "STORE", sr, 0), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(ho, "Office", "OFFICE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(wh, "Warehouse", "WAREHOUSE", sr), Detail(s1)))
+            Assert.Equal(1, N(M.GET_BRANCHDET(wh, True)))
+
+            ' Store list of frmMas_BranchST (type filter, active only) and the warehouse edit that
+            ' replaces the stores it serves.
+            Assert.Equal(3, N(M.GET_BRANCH1("", "", "STORE", "", "", K)))
+            Assert.Equal(2, N(M.GET_BRANCH1("", "1", "STORE", "", "", K)))
+            Dim dsWh As DataSet = BranchRow(wh, "Warehouse 2", "WAREHOUSE", sr)
+            Assert.True(M.UPDATE_BRANCH1(dsWh, Detail(s2), pc_GetDSTemplate("I_ItemDetail")))
+            Assert.Equal("Warehouse 2", Trim(M.GET_BRANCH1(wh).Tables(0).Rows(0)("BranchName") & ""))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh)))
+            Assert.Equal(s2, Trim(Scalar("SELECT BranchStoreID FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh)) & ""))
+
+            ' Branch group: s1 first, the edit makes it s1 and s2.
+            Dim hdr As DataSet = Row("M_BranchGroup", "BranchGroupID", grp, "BranchGroupName", "Group " & K, "ServiceCharge", 0, "PPN", 10,
+                                     "PB1", 0, "StsQueue", 0, "StsIsmart", 0)
+            Assert.True(M.INSERT_BRANCHGROUP(hdr, Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1)))
+            Assert.True(M.UPDATE_BRANCHGROUP(hdr, Add(Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1), "BranchGroupID", grp, "BranchID", s2)))
+            Assert.Equal(2, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
+            Assert.True(M.INSERT_BRANCHGROUP(Row("M_BranchGroup", "BranchGroupID", grp & "2", "BranchGroupName", "Group 2 " & K, "ServiceCharge", 0,
+                                                 "PPN", 10, "PB1", 0, "StsQueue", 0, "StsIsmart", 0), Row("M_BranchGrouping", "BranchGroupID", grp & "2", "BranchID", wh)))
+
+            ' frmSearch_Branch: active only, by type, by the reference branch's groups and warehouses, warehouses only.
+            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", K)))
+            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", "Sub " & K)))   ' matched by sub-region name
+            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("STORE", K)))
+            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("", K, s1, True, False)))
+            Assert.Equal(3, N(M.GET_BRANCH_SEARCH("", K, s2, True, False)))   ' plus the warehouse serving s2
+            Dim dsLock As DataSet = M.GET_BRANCH_SEARCH("", K, "", False, True)
+            Assert.Equal(1, N(dsLock))
+            Assert.Equal(wh, Trim(dsLock.Tables(0).Rows(0)("BranchId") & ""))
+
+            ' GET_BRANCH1 forced local: a store or warehouse program sees only itself.
+            Global.QuadeTo.My.MySettings.Default.BranchID = s1
+            Assert.Equal(1, N(M.GET_BRANCH1("", "", "", "", "", K, "", "", True)))
+            Global.QuadeTo.My.MySettings.Default.BranchID = ho
+            Assert.Equal(5, N(M.GET_BRANCH1("", "", "", "", "", K, "", "", True)))
+
+            Assert.True(M.DELETE_BRANCHGROUP(grp))
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
+            Assert.True(M.DELETE_BRANCH(s3))
+            Assert.Equal(0, N(M.GET_BRANCH1(s3)))
+        Finally
+            Global.QuadeTo.My.MySettings.Default.BranchID = strOldBranch
+            M.DELETE_BRANCHGROUP(grp) : M.DELETE_BRANCHGROUP(grp & "2")
+            Clean("DELETE FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh), "DELETE FROM M_Branch WHERE BranchId LIKE " & Q(K & "%"),
+                  "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UserTakesItsRightsFromItsAccessGroupWhichCannotBeDeletedWhileHeld()
+        Dim ag As String = K & "A", usr As String = K & "U"
+        Dim Rights = Function(del As Integer) Add(Add(pc_GetDSTemplate("M_AksesGroupDetail"), "AccessGroupID", ag, "FormName", "frmMas_Region",
+                                                      "AccessView", 1, "AccessInsert", 1, "AccessUpdate", 1, "AccessDelete", del, "AccessPrint", 0,
+                                                      "AccessApprove", 0, "AccessSpecial", 0),
+                                                  "AccessGroupID", ag, "FormName", "frmMas_Item", "AccessView", 0, "AccessInsert", 0,
+                                                  "AccessUpdate", 0, "AccessDelete", 0, "AccessPrint", 0, "AccessApprove", 0, "AccessSpecial", 0)
+        Dim UserRow = Function(name As String) Row("M_User", "UserId", usr, "Username", name, "Password", pc_Encryption("pw"), "JoinDate", Today,
+                                                   "NoKTP", "", "Address", "", "Phone1", "", "Phone2", "", "Active", 1)
+        Try
+            Dim hdr As DataSet = Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & K)
+            Assert.True(M.INSERT_ACCESSGRP(hdr, Rights(0)))
+            Assert.True(M.INSERT_USER(UserRow("User " & K), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
+                                      Row("M_UserAccessGroup", "UserId", usr, "AksesGroupCode", ag)))
+            Assert.Equal(1, N(M.GET_USER("", usr)))
+            Assert.Equal(1, N(M.GET_USERBRANCH(usr, True)))
+            Assert.Equal(1, N(New clsSystem().GET_USERLOGIN(BranchID, usr, pc_Encryption("pw"))))
+            Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Insert, False))
+            Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
+            Assert.False(pc_IsUserValid(usr, "frmMas_Item", ProcessEnum.Enum_Read, False))
+
+            ' Editing the group's rights reaches the user.
+            Assert.True(M.UPDATE_ACCESSGRP(hdr, Rights(1)))
+            Assert.Equal(2, Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
+            Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
+
+            Assert.False(M.DELETE_ACCESSGRP(ag))        ' the user holds it
+            Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
+
+            ' The user edited without the group (and without branches) no longer holds it.
+            Assert.True(M.UPDATE_USER(UserRow("User B " & K), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
+            Assert.Equal("User B " & K, Trim(M.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
+            Assert.Equal(0, N(M.GET_USERBRANCH(usr, True)))
+            Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Read, False))
+            Assert.True(M.DELETE_ACCESSGRP(ag))
+            Assert.Equal(0, N(M.GET_ACCESSGRP(ag)) + Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
+
+            Assert.True(M.DELETE_USER(usr))
+            Assert.Equal(0, N(M.GET_USER("", usr)))
+        Finally
+            Clean("DELETE FROM M_UserBranch WHERE UserId=" & Q(usr), "DELETE FROM M_UserAccessGroup WHERE UserId=" & Q(usr),
+                  "DELETE FROM M_User WHERE UserId=" & Q(usr), "DELETE FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag),
+                  "DELETE FROM M_AksesGroup WHERE AccessGroupID=" & Q(ag))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SupplierIsSavedWithPriceListAndAreasAndThePriceListIsReplacedOnEdit()
+        Dim sup As String = K & "P", i1 As String = K & "I1", i2 As String = K & "I2", sr As String = K & "S"
+        Dim Price = Function(ds As DataSet, item As String, p As Double) Add(ds, "SupplierID", sup, "ItemId", item, "StartDate", Today.AddDays(-1),
+                                                                            "EndDate", Today.AddDays(30), "DiscountRate", 0, "Price", p,
+                                                                            "QtyMultiplyOrder", 1, "UOMOrder", "PCS")
+        Dim SupRow = Function(name As String) Row("M_Supplier", "SupplierId", sup, "SupplierName", name, "RegisterDate", Today, "ContractDate", Today,
+                                                  "PICName", "P", "Address", "A", "SubRegionID", sr, "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "",
+                                                  "Email1", "", "Email2", "", "Email3", "", "NPWPNo", "", "NPWPName", "", "NPWPAddress", "",
+                                                  "BankId", "", "NoRekening", "", "NamaRekening", "", "TermOfPayment", 30, "Discount", 0, "PPN", 10,
+                                                  "Active", 1, "Remark", "")
+        Dim Area = Row("M_SupplierArea", "SupplierId", sup, "SubRegionID", sr, "RegionID", sr, "Active", 1)
+        Try
+            Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", sr, "RegionName", "R")))
+            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", sr)))
+            Assert.True(NewItem(i1, "Item 1 " & K) And NewItem(i2, "Item 2 " & K))
+            Assert.True(M.INSERT_SUPPLIER(SupRow("Supplier " & K), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
+            Assert.Equal(1, N(M.GET_SUPPLIER(sup)))
+            Assert.Equal(1500.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, N(M.GET_SUPPLIERAREA(sup, True)))
+
+            ' frmSearch_Item for a supplier: its price-listed items that the branch carries.
+            Clean("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(BranchID) & ", 0, 2000)")
+            Dim dsFound As DataSet = M.GET_ITEM_SEARCH("", "1", "", "", "", "", "", "", "", sup, Today, BranchID)
+            Assert.Equal(1, N(dsFound))
+            Assert.Equal(i1, Trim(dsFound.Tables(0).Rows(0)("ItemId") & ""))
+
+            ' Edit replaces the price list and the areas.
+            Assert.True(M.UPDATE_SUPPLIER(SupRow("Supplier B " & K), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
+            Assert.Equal("Supplier B " & K, Trim(M.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
+            Assert.Equal(1, N(M.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(1700.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
+
+            ' Price List job: the supplier's list replaced; then the pending automatic list swapped in.
+            Assert.True(M.UPDATE_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
+            Assert.Equal(2, N(M.GET_SUPPLIER_PRICELIST(sup)))
+            Clean("INSERT INTO M_PriceListAuto (SupplierID, ItemId, StartDate, EndDate, DiscountRate, Price, QtyMultiplyOrder, Active, UOMOrder) VALUES (" &
+                  Q(sup) & ", " & Q(i2) & ", " & pc_StrToSQL(Today) & ", " & pc_StrToSQL(Today.AddDays(10)) & ", 0, 950, 1, 0, 'PCS')")
+            Assert.True(M.UPDATE_PRICELIST_AUTO(sup))
+            Dim dsList As DataSet = M.GET_SUPPLIER_PRICELIST(sup)
+            Assert.Equal(1, N(dsList))
+            Assert.Equal(950.0, CDbl(dsList.Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM M_PriceListAuto WHERE Active=1 AND SupplierID=" & Q(sup)))
+
+            Assert.True(M.DELETE_SUPPLIER(sup))
+            Assert.Equal(0, N(M.GET_SUPPLIER(sup)) + N(M.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
+        Finally
+            Clean("DELETE FROM M_PriceListAuto WHERE SupplierID=" & Q(sup), "DELETE FROM M_PriceList WHERE SupplierID=" & Q(sup),
+                  "DELETE FROM M_SupplierArea WHERE SupplierID=" & Q(sup), "DELETE FROM M_Supplier WHERE SupplierId=" & Q(sup),
+                  "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr), "DELETE FROM M_Region WHERE RegionID=" & Q(sr),
+                  "DELETE FROM I_ItemDetail WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
+                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerIsSavedWithItsBranchesAndEditReplacesTheBranches()
+        Dim cust As String = K & "C"
+        Dim CustRow As DataSet = Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
+                                     "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
+                                     "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
+        Try
+            Assert.True(M.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
+            Assert.Equal(1, N(M.GET_CUSTOMER(cust)))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+            Assert.True(M.UPDATE_CUSTOMER(CustRow, Add(Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID), "CustomerId", cust, "BranchId", K & "B")))
+            Assert.Equal(2, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+            Assert.True(M.DELETE_CUSTOMER(cust))
+            Assert.Equal(0, N(M.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+        Finally
+            Clean("DELETE FROM M_CustomerBranch WHERE CustomerId=" & Q(cust), "DELETE FROM M_Customer WHERE CustomerId=" & Q(cust))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MemberGroupsItemGroupsAndBillsOfMaterialReplaceTheirLinesOnEdit()
+        Dim g1 As String = K & "G1", g2 As String = K & "G2", ig As String = K & "IG", i1 As String = K & "I1", i2 As String = K & "I2", bom As String = K & "BM"
+        Dim oldDefaults As DataSet = da_GetDS("SELECT GroupMemberID FROM M_GroupMember WHERE StsDefault=1")
+        Dim Grp = Function(id As String, def As Integer) Row("M_GroupMember", "GroupMemberID", id, "GroupMemberName", "Group " & id, "StsDefault", def)
+        Try
+            ' Member group: access groups replaced; only one group is the default.
+            Assert.True(M.INSERT_MEMBERGROUP(Grp(g1, 1), Row("M_AksesGroupMember", "GroupMemberID", g1, "AccessGroupID", "AG1")))
+            Assert.True(M.INSERT_MEMBERGROUP(Grp(g2, 0), pc_GetDSTemplate("M_AksesGroupMember")))
+            Assert.True(M.UPDATE_MEMBERGROUP(Grp(g2, 1), Add(Row("M_AksesGroupMember", "GroupMemberID", g2, "AccessGroupID", "AG1"), "GroupMemberID", g2, "AccessGroupID", "AG2")))
+            Assert.Equal(2, Count("SELECT COUNT(*) FROM M_AksesGroupMember WHERE GroupMemberID=" & Q(g2)))
+            Assert.Equal(0, CInt(M.GET_MEMBERGROUP(g1).Tables(0).Rows(0)("StsDefault")))
+            Assert.Equal(1, CInt(M.GET_MEMBERGROUP(g2).Tables(0).Rows(0)("StsDefault")))
+            Assert.True(M.UPDATE_MEMBERGROUP(Grp(g1, 0), pc_GetDSTemplate("M_AksesGroupMember")))
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM M_AksesGroupMember WHERE GroupMemberID=" & Q(g1)))
+            Assert.True(M.DELETE_MEMBERGROUP(g1) And M.DELETE_MEMBERGROUP(g2))
+            Assert.Equal(0, N(M.GET_MEMBERGROUP(g2)))
+
+            ' Item group, found by frmSearch_ItemGroup's search; its items replaced on edit.
+            Assert.True(NewItem(i1, "Item 1 " & K) And NewItem(i2, "Item 2 " & K) And NewItem(bom, "Bom " & K))
+            Dim hdr As DataSet = Row("I_ItemGroup", "ItemGroupID", ig, "ItemGroupName", "Item group " & K)
+            Assert.True(M.INSERT_ITEMGROUP(hdr, Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1)))
+            Assert.Equal(1, N(M.GET_ITEMGROUP("", "", "", "Item group " & K)))
+            Assert.True(M.UPDATE_ITEMGROUP(hdr, Add(Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1), "ItemGroupID", ig, "ItemId", i2)))
+            Assert.Equal(2, N(M.GET_ITEMGRPING(ig, True)))
+            Assert.True(M.DELETE_ITEMGROUP(ig))
+            Assert.Equal(0, N(M.GET_ITEMGROUP(ig)) + Count("SELECT COUNT(*) FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig)))
+
+            ' BOM: frmMas_BOM saves the component lines of an item (edit mode), replacing the old ones.
+            Dim Lines = Function(src() As String)
+                            Dim ds As DataSet = pc_GetDSTemplate("I_BOM")
+                            For Each s As String In src
+                                Add(ds, "ItemID", bom, "ItemIDSrc", s, "Qty", 1, "UOM", "PCS", "QtySrc", 2, "UOMSrc", "PCS")
+                            Next
+                            Return ds
+                        End Function
+            Assert.True(M.UPDATE_BOM(Lines({i1, i2})))
+            Assert.Equal(2, N(M.GET_BOM(bom)))
+            Assert.True(M.UPDATE_BOM(Lines({i2})))
+            Dim dsBom As DataSet = M.GET_BOM(bom)
+            Assert.Equal(1, N(dsBom))
+            Assert.Equal("Item 2 " & K, Trim(dsBom.Tables(0).Rows(0)("ItemName") & ""))
+            Assert.True(M.DELETE_BOM(bom))
+            Assert.Equal(0, N(M.GET_BOM(bom)))
+        Finally
+            Clean("DELETE FROM M_AksesGroupMember WHERE GroupMemberID LIKE " & Q(K & "%"), "DELETE FROM M_GroupMember WHERE GroupMemberID LIKE " & Q(K & "%"),
+                  "DELETE FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig), "DELETE FROM I_ItemGroup WHERE ItemGroupID=" & Q(ig),
+                  "DELETE FROM I_BOM WHERE ItemID=" & Q(bom), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
+                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+            For Each r As DataRow In oldDefaults.Tables(0).Rows
+                Clean("UPDATE M_GroupMember SET StsDefault=1 WHERE GroupMemberID=" & Q(r(0)))
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CouponMovesToAnotherGroupAndIsDeletedUnderItsGroup()
+        Dim ga As String = K & "A", gb As String = K & "B", cpn As String = K & "N"
+        Dim Coupon = Function(grp As String) Row("M_Coupon", "CouponNo", cpn, "CouponGroupID", grp, "CreateDate", Today,
+                                                 "ExpireDate", Today.AddDays(30), "BranchID", BranchID)
+        Try
+            Assert.True(M.INSERT_COUPON(Coupon(ga)))
+            Assert.Equal(1, N(M.GET_COUPON("", K)))
+            Assert.Equal(1, N(M.GET_COUPON("", "", ga)))
+            ' frmMas_Coupon edits with the group the coupon was loaded under.
+            Assert.True(M.UPDATE_COUPON(Coupon(gb), ga))
+            Assert.Equal(gb, Trim(M.GET_COUPON(cpn).Tables(0).Rows(0)("CouponGroupID") & ""))
+            Assert.True(M.DELETE_COUPON(cpn, ga))
+            Assert.Equal(1, N(M.GET_COUPON(cpn)))       ' no longer in group A
+            Assert.True(M.DELETE_COUPON(cpn, gb))
+            Assert.Equal(0, N(M.GET_COUPON(cpn)))
+        Finally
+            Clean("DELETE FROM M_Coupon WHERE CouponNo=" & Q(cpn))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PriceChangeIsNumberedSavedEditedAndDeletedWithItsLines()
+        ' frmMas_Price numbers a new price change "PC" + yyMM + the next 4-digit number.
+        Dim strPrefix As String = "PC" & Format(pc_GetServerDateTime(), "yyMM")
+        Dim strNo As String = strPrefix & pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)
+        Dim Lines = Function(p As Double) Add(Row("T_PriceChangeDetail", "PriceChangeNo", strNo, "ItemId", K & "I1", "ZoneId", K & "Z", "SellingPrice", p),
+                                             "PriceChangeNo", strNo, "ItemId", K & "I2", "ZoneId", K & "Z", "SellingPrice", p + 100)
+        Dim hdr As DataSet = Row("T_PriceChange", "PriceChangeNo", strNo, "PriceChangeDate", Today, "EffectiveDate", Today.AddDays(1), "StsPosted", 0)
+        Try
+            Assert.True(NewItem(K & "I1", "Item 1") And NewItem(K & "I2", "Item 2"))
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", K & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
+            Assert.True(M.INSERT_PRICECHANGE_1(hdr, Lines(1000)))
+            Assert.Equal(CLng(Right(strNo, 4)) + 1, CLng(pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)))
+            Assert.Equal(1, N(M.GET_PRICECHANGE_1(strNo)))
+            Assert.Equal(2, N(M.GET_PRICE(strNo)))
+
+            hdr.Tables(0).Rows(0)("EffectiveDate") = Today.AddDays(2)
+            Dim dsLines As DataSet = Lines(1500)
+            dsLines.Tables(0).Rows.RemoveAt(1)
+            Assert.True(M.UPDATE_PRICE(hdr, dsLines))
+            Dim dsPrice As DataSet = M.GET_PRICE(strNo)
+            Assert.Equal(1, N(dsPrice))
+            Assert.Equal(1500.0, CDbl(dsPrice.Tables(0).Rows(0)("SellingPrice")))
+            Assert.Equal(Today.AddDays(2), CDate(M.GET_PRICECHANGE_1(strNo).Tables(0).Rows(0)("EffectiveDate")).Date)
+
+            Assert.True(M.DELETE_PRICECHANGE(strNo))
+            Assert.Equal(0, N(M.GET_PRICECHANGE_1(strNo)) + N(M.GET_PRICE(strNo)))
+        Finally
+            M.DELETE_ZONE(K & "Z")
+            Clean("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo),
+                  "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+        End Try
+    End Sub
+
+    ''' <summary>A promo table the way frmMas_Promo.PromoDetailTable shapes it (0: key only, 1: + effective range, 2: + line number).</summary>
+    Private Shared Function PromoTable(ByVal name As String, ByVal fixedCols As Integer, ByVal ParamArray cols() As String) As DataTable
+        Dim dt As New DataTable(name)
+        dt.Columns.Add("PromoNo", GetType(String))
+        If fixedCols = 2 Then dt.Columns.Add("DetailNo", GetType(Integer))
+        If fixedCols >= 1 Then
+            For Each c As String In {"EffectiveDateFrom", "EffectiveDateTo", "EffectiveTimeFrom", "EffectiveTimeTo"}
+                dt.Columns.Add(c, GetType(Date))
+            Next
+        End If
+        For Each c As String In cols
+            dt.Columns.Add(c, If({"Qty", "DiscountRate", "DiscountAmount", "PromoLimit", "PromoCount"}.Contains(c), GetType(Double), GetType(String)))
+        Next
+        dt.Columns.Add("UpdateUser", GetType(String))
+        dt.Columns.Add("UpdateDate", GetType(Date))
+        Return dt
+    End Function
+
+    Private Shared Sub PromoLine(ByVal ds As DataSet, ByVal table As String, ByVal ParamArray vals() As Object)
+        Dim dt As DataTable = ds.Tables(table), hdr As DataRow = ds.Tables("T_Promo").Rows(0), r As DataRow = dt.NewRow()
+        r("PromoNo") = hdr("PromoNo")
+        If dt.Columns.Contains("DetailNo") Then r("DetailNo") = dt.Rows.Count + 1
+        If dt.Columns.Contains("EffectiveDateFrom") Then
+            For Each c As String In {"EffectiveDateFrom", "EffectiveDateTo", "EffectiveTimeFrom", "EffectiveTimeTo"}
+                r(c) = hdr(c)
+            Next
+        End If
+        Dim k As Integer = dt.Columns.Count - 2 - vals.Length
+        For Each v As Object In vals
+            r(k) = v : k += 1
+        Next
+        r("UpdateUser") = UserID : r("UpdateDate") = Now
+        dt.Rows.Add(r)
+    End Sub
+
+    Private Function PromoDataSet(ByVal strNo As String, ByVal name As String) As DataSet
+        Dim ds As New DataSet
+        Dim h As New DataTable("T_Promo")
+        For Each c As String In {"PromoNo", "PromoName", "PromoStructName", "Remark", "ZoneID", "GroupMemberID", "EntryUser", "UpdateUser"}
+            h.Columns.Add(c, GetType(String))
+        Next
+        For Each c As String In {"EffectiveDateFrom", "EffectiveDateTo", "EffectiveTimeFrom", "EffectiveTimeTo", "EntryDate", "UpdateDate"}
+            h.Columns.Add(c, GetType(Date))
+        Next
+        For Each c As String In {"Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday"}
+            h.Columns.Add(c, GetType(Integer))
+        Next
+        h.Columns.Add("MaksimalKelipatan", GetType(Double))
+        h.Rows.Add(strNo, name, name, "", "", "", UserID, UserID, Today, Today.AddDays(7), Today.AddHours(1), Today.AddHours(23), Now, Now,
+                   1, 1, 1, 1, 1, 1, 1, 0)
+        ds.Tables.Add(h)
+        ds.Tables.Add(PromoTable("T_PromoBranch", 1, "BranchID"))
+        ds.Tables.Add(PromoTable("T_PromoLimit", 0, "PromoLimit", "PromoCount"))
+        ds.Tables.Add(PromoTable("T_PromoDiscount", 2, "ItemID", "ItemName", "UOM", "Qty", "DiscountRate"))
+        ds.Tables.Add(PromoTable("T_PromoDiscountAmount", 2, "ItemID", "ItemName", "UOM", "Qty", "DiscountAmount"))
+        ds.Tables.Add(PromoTable("T_PromoItemBuy", 2, "ItemID", "ItemName", "UOM", "Qty"))
+        ds.Tables.Add(PromoTable("T_PromoItemGet", 2, "ItemID", "ItemName", "UOM", "Qty"))
+        PromoLine(ds, "T_PromoBranch", BranchID)
+        PromoLine(ds, "T_PromoLimit", 10, 0)
+        PromoLine(ds, "T_PromoDiscount", K & "I1", "Item 1", "PCS", 1, 10)
+        PromoLine(ds, "T_PromoDiscountAmount", K & "I2", "Item 2", "PCS", 1, 500)
+        PromoLine(ds, "T_PromoItemBuy", K & "I1", "Item 1", "PCS", 2)
+        PromoLine(ds, "T_PromoItemGet", K & "I2", "Item 2", "PCS", 1)
+        Return ds
+    End Function
+
+    <Fact>
+    Public Sub PromoIsSavedWithItsTabsEditedAndDeletedWithAllItsLines()
+        ' frmMas_Promo numbers a new promo "PRM" + yyMM + the next 4-digit number.
+        Dim strPrefix As String = "PRM" & Format(pc_GetServerDateTime(), "yyMM")
+        Dim strNo As String = strPrefix & pc_GetTableAutoNo("T_Promo", "PromoNo", 4, strPrefix)
+        Dim T As New clsTransaction
+        Dim lineTables() As String = {"T_PromoBranch", "T_PromoLimit", "T_PromoDiscount", "T_PromoDiscountAmount", "T_PromoItemBuy", "T_PromoItemGet"}
+        Try
+            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & K)
+            Assert.True(T.SAVE_PROMO(True, ds))
+            Assert.Equal(1, N(T.GET_PROMO(strNo)))
+            Assert.Equal(10.0, CDbl(T.GET_PROMODISC(strNo).Tables(0).Rows(0)("DiscountRate")))
+            Assert.Equal(500.0, CDbl(T.GET_PROMODISCAMOUNT(strNo).Tables(0).Rows(0)("DiscountAmount")))
+            Assert.Equal(10, CInt(T.GET_PROMOLIMIT(strNo).Tables(0).Rows(0)("PromoLimit")))
+            Assert.Equal(1, N(T.GET_PROMOBUY(strNo)) * N(T.GET_PROMOGET(strNo)))
+
+            ' Edit: every tab's lines are replaced, not added to.
+            ds.Tables("T_Promo").Rows(0)("PromoName") = "Promo B " & K
+            ds.Tables("T_PromoDiscount").Rows(0)("DiscountRate") = 15
+            PromoLine(ds, "T_PromoDiscount", K & "I3", "Item 3", "PCS", 1, 5)
+            Assert.True(T.SAVE_PROMO(False, ds))
+            Assert.Equal("Promo B " & K, Trim(T.GET_PROMO(strNo).Tables(0).Rows(0)("PromoName") & ""))
+            Assert.Equal(2, N(T.GET_PROMODISC(strNo)))
+            Assert.Equal(15.0, CDbl(T.GET_PROMODISC(strNo, K & "I1").Tables(0).Rows(0)("DiscountRate")))
+            For Each tb As String In lineTables
+                Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = If(tb = "T_PromoDiscount", 2, 1), tb)
+            Next
+
+            ' Delete leaves no line behind, so the number (the next one again) can be saved anew.
+            Assert.True(T.DELETE_PROMO(strNo))
+            Assert.Equal(0, N(T.GET_PROMO(strNo)))
+            For Each tb As String In lineTables
+                Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = 0, tb & " keeps lines of a deleted promo")
+            Next
+            Assert.Equal(strNo, strPrefix & pc_GetTableAutoNo("T_Promo", "PromoNo", 4, strPrefix))
+            Assert.True(T.SAVE_PROMO(True, PromoDataSet(strNo, "Promo C " & K)))
+            Assert.Equal(1, N(T.GET_PROMODISC(strNo)))
+        Finally
+            T.DELETE_PROMO(strNo)
+            For Each tb As String In lineTables
+                Clean("DELETE FROM " & tb & " WHERE PromoNo=" & Q(strNo))
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ItemSearchFiltersByTextBarcodeStatusAndTheTargetBranchesItems()
+        ' frmSearch_Item's query (GET_ITEM_SEARCH) as frmMas_Promo, frmMas_BOM and the transfer screens set it.
+        Dim i1 As String = K & "I1", i2 As String = K & "I2", i3 As String = K & "I3", zone As String = K & "Z", rb As String = K & "R", tb As String = K & "T"
+        Try
+            Assert.True(NewItem(i1, "Alpha " & K, K & "B1"))
+            Assert.True(NewItem(i2, "Beta " & K, "", "NONSTOCK"))
+            Dim ds3 As DataSet = ItemRow(i3, "Gamma " & K, K & "C", "PCS")
+            ds3.Tables(0).Rows(0)("Active") = 0
+            Assert.True(M.INSERT_ITEM(ds3, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
+
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K)))
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=K)))
+            Assert.Equal(1, N(M.GET_ITEM_SEARCH(pi_strCari:="Alpha " & K)))
+            Assert.Equal(0, N(M.GET_ITEM_SEARCH(pi_strCari:="lpha " & K)))             ' prefix, not contains
+            Assert.Equal(i1, Trim(M.GET_ITEM_SEARCH(pi_strBarcodeNo:=K & "B1").Tables(0).Rows(0)("ItemId") & ""))
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=K & "B1")))   ' code or barcode
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strStsItem1:="STOCK")))
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
+
+            ' Locked to the target branch: items the reference branch carries and the target's zones list.
+            For Each b As String In {rb, tb}
+                Assert.True(M.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+            Next
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z"), Row("M_Branch", "BranchId", tb, "ZoneID", zone),
+                                      Row("I_ItemZone", "ItemId", i1, "ZoneID", zone, "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
+            Clean("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
+                  "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
+            Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
+            Assert.Equal(1, N(dsLock))
+            Assert.Equal(i1, Trim(dsLock.Tables(0).Rows(0)("ItemId") & ""))
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
+        Finally
+            M.DELETE_ZONE(zone)
+            Clean("DELETE FROM I_ItemDetail WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
+                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM M_Branch WHERE BranchId LIKE " & Q(K & "%"))
+        End Try
+    End Sub
+End Class

@@ -2185,7 +2185,7 @@ CREATE TABLE R_StockOnHand (
     COGS decimal(18,4) NULL,
     ExpireDate datetime NULL,
     Remark varchar(500) NULL,
-    StockMovementID bigint IDENTITY(1,1) NOT NULL,
+    StockMovementID bigint NULL,
     TransactionNo varchar(50) NULL,
     TransactionDate datetime NULL,
     TransactionDateTime datetime NULL,

@@ -165,6 +165,26 @@ Public Module Translate
         Return "'" & s.Replace("'", "''") & "'"
     End Function
 
+    ''' <summary>
+    ''' SQL Server ignores trailing blanks when it compares strings, PostgreSQL's varchar does not: a
+    ''' literal that is compared (after a comparison operator, or in an IN list) loses them.
+    ''' </summary>
+    Private Function Compared(t As List(Of Tok), i As Integer) As Boolean
+        If i = 0 OrElse t(i).Text.Trim() = "" Then Return False
+        Dim p = t(i - 1)
+        If p.Kind = TK.Sym AndAlso (p.Text = "=" OrElse p.Text = "<>" OrElse p.Text = "!=") Then Return True
+        If Not (p.IsS("(") OrElse p.IsS(",")) Then Return False
+        Dim depth = 0
+        For j = i - 1 To 1 Step -1
+            If t(j).IsS(")") Then depth += 1
+            If t(j).IsS("(") Then
+                If depth = 0 Then Return t(j - 1).IsW("in")
+                depth -= 1
+            End If
+        Next
+        Return False
+    End Function
+
     ''' <summary>PostgreSQL spelling of an identifier (lower case, quoted where needed).</summary>
     Public Function Ident(name As String) As String
         Dim l = name.ToLowerInvariant()
@@ -219,6 +239,8 @@ Public Module Translate
         Dim o As New StringBuilder
         Dim limit As String = Nothing
         Dim inSelect = False, itemStart = False
+        ' After a UNION, SQL Server lets ORDER BY name a column as alias.column; PostgreSQL wants the bare name.
+        Dim sawUnion = False, unionOrder = False
         Dim i = a
         While i < b
             Dim k = t(i)
@@ -243,7 +265,7 @@ Public Module Translate
                         Emit(o, k.Text)
                     End If
                 Case TK.Str
-                    Emit(o, Lit(k.Text))
+                    Emit(o, Lit(If(Compared(t, i), k.Text.TrimEnd(" "c), k.Text)))
                 Case TK.Num, TK.Raw
                     Emit(o, k.Text)
                 Case TK.Var
@@ -263,6 +285,9 @@ Public Module Translate
                     Emit(o, Ident(k.Text))
                 Case TK.Word
                     Dim w = k.L
+                    If w = "union" Then sawUnion = True
+                    If w = "order" AndAlso sawUnion AndAlso nx IsNot Nothing AndAlso nx.IsW("by") Then unionOrder = True
+                    If unionOrder AndAlso nx IsNot Nothing AndAlso nx.IsS(".") AndAlso i + 2 < b AndAlso t(i + 2).IsName Then i += 2 : Continue While
                     If startedItem AndAlso inSelect AndAlso nx IsNot Nothing AndAlso nx.IsS("=") Then
                         i = AliasItem(t, i, b, o) : Continue While
                     End If
