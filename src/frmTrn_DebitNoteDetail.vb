@@ -346,7 +346,7 @@ Public Class frmTrn_DebitNoteDetail
             cTran = Nothing
             rsTemplate = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             cTran = Nothing

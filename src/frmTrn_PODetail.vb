@@ -591,7 +591,6 @@ Public Class frmTrn_PODetail
             clsTrn = Nothing
             dsT_PO = Nothing
             Me.Cursor = Cursors.Default
-            SaveData = True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -353,7 +353,7 @@ Partial Public Class frmTrn_PurchInvDetail
             objBPClass = Nothing
             ds = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return blnResult
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objBPClass = Nothing

@@ -12,14 +12,15 @@ Public Class MasterTests
         Database.Connect()
     End Sub
 
+    Private Shared ReadOnly N As Func(Of DataSet, Integer) = Function(ds) ds.Tables(0).Rows.Count
+    Private Shared ReadOnly Count As Func(Of String, Integer) = Function(sql) CInt(Scalar(sql))
+    Private Shared ReadOnly Q As Func(Of Object, String) = Function(v) pc_StrToSQL(v)
+
     ''' <summary>Adds one row to the template's table, stamped with the user and time as the forms do.</summary>
     Private Shared Function Add(ByVal ds As DataSet, ByVal ParamArray kv() As Object) As DataSet
         Dim r As DataRow = ds.Tables(0).NewRow()
-        For Each c As String In New String() {"EntryUser", "UpdateUser"}
-            If ds.Tables(0).Columns.Contains(c) Then r(c) = UserID
-        Next
-        For Each c As String In New String() {"EntryDate", "UpdateDate"}
-            If ds.Tables(0).Columns.Contains(c) Then r(c) = Now
+        For Each c As String In {"EntryUser", "UpdateUser", "EntryDate", "UpdateDate"}
+            If ds.Tables(0).Columns.Contains(c) Then r(c) = If(c.EndsWith("User"), CObj(UserID), Now)
         Next
         For i As Integer = 0 To kv.Length - 1 Step 2
             r(CStr(kv(i))) = kv(i + 1)
@@ -30,18 +31,6 @@ Public Class MasterTests
 
     Private Shared Function Row(ByVal table As String, ByVal ParamArray kv() As Object) As DataSet
         Return Add(pc_GetDSTemplate(table), kv)
-    End Function
-
-    Private Shared Function N(ByVal ds As DataSet) As Integer
-        Return ds.Tables(0).Rows.Count
-    End Function
-
-    Private Shared Function Count(ByVal sql As String) As Integer
-        Return CInt(Scalar(sql))
-    End Function
-
-    Private Shared Function Q(ByVal v As String) As String
-        Return pc_StrToSQL(v)
     End Function
 
     ''' <summary>An item as frmMas_Item.SaveData fills it (stock item, active, the given category and base unit).</summary>
@@ -72,9 +61,16 @@ Public Class MasterTests
                    "BranchCategory", IIf(type = "WAREHOUSE", "DC", ""), "Active", active, "FreeTax", 0, "OldBranchId", "", "LeadTime", 0)
     End Function
 
-    Private Sub Clean(ByVal ParamArray sql() As String)
+    Private Shared Sub Exec(ByVal ParamArray sql() As String)
         For Each s As String In sql
             da_ExecSQL(s)
+        Next
+    End Sub
+
+    ''' <summary>Removes this test's rows (keys starting with K) from each "Table.Column".</summary>
+    Private Sub Purge(ByVal ParamArray tableCols() As String)
+        For Each tc As String In tableCols
+            da_ExecSQL("DELETE FROM " & Split(tc, ".")(0) & " WHERE " & Split(tc, ".")(1) & " LIKE " & Q(K & "%"))
         Next
     End Sub
 
@@ -83,7 +79,7 @@ Public Class MasterTests
         ' Region, SubRegion, Bank, Branch Category, Item Category, Card Type, EDC, Salesman, Coupon
         ' Group, Member: INSERT_x(template row) / GET_x(id) / UPDATE_x / DELETE_x(id), as their forms call them.
         Dim id As String = K & "X"
-        Dim deletes As New List(Of Func(Of Boolean))
+        Dim deletes As New List(Of Action)
         Dim Job = Sub(table As String, idCol As String, nameCol As String, extra As Object(), ins As Func(Of DataSet, Boolean),
                       upd As Func(Of DataSet, Boolean), find As Func(Of String, DataSet), del As Func(Of String, Boolean))
                       Dim kv As New List(Of Object)({idCol, id, nameCol, "First " & table})
@@ -94,7 +90,7 @@ Public Class MasterTests
                       Assert.True(upd(Row(table, kv.ToArray())), table & " update")
                       Assert.Equal("Second " & table, Trim(find(id).Tables(0).Rows(0)(nameCol) & ""))
                       Assert.Equal(1, N(find(id)))
-                      deletes.Insert(0, Function() del(id) AndAlso N(find(id)) = 0)   ' the sub-region goes before its region
+                      deletes.Insert(0, Sub() Assert.True(del(id) AndAlso N(find(id)) = 0, table & " delete"))   ' sub-region before region
                   End Sub
         Job("M_Region", "RegionID", "RegionName", {}, AddressOf M.INSERT_REGION, AddressOf M.UPDATE_REGION, Function(x) M.GET_REGION(x), AddressOf M.DELETE_REGION)
         Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf M.INSERT_SUBREGION, AddressOf M.UPDATE_SUBREGION,
@@ -115,9 +111,7 @@ Public Class MasterTests
             "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 5, "Plafond", 0,
             "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf M.INSERT_MEMBER, AddressOf M.UPDATE_MEMBER,
             Function(x) M.GET_MEMBER(x), AddressOf M.DELETE_MEMBER)
-        For Each d As Func(Of Boolean) In deletes
-            Assert.True(d())
-        Next
+        deletes.ForEach(Sub(d) d())
     End Sub
 
     <Fact>
@@ -162,20 +156,15 @@ Public Class MasterTests
             Assert.False(M.DELETE_SUBREGION(sr))        ' a branch lies in it
             Assert.False(M.DELETE_ITEMCATEGORY(cat))    ' an item has it
             Assert.False(M.DELETE_MEMBERGROUP(grp))     ' a member is in it
-            Assert.Equal(1, N(M.GET_REGION(reg)))
-            Assert.Equal(1, N(M.GET_SUBREGION(sr)))
-            Assert.Equal(1, N(M.GET_ITEMCATEGORY(cat)))
-            Assert.Equal(1, N(M.GET_MEMBERGROUP(grp)))
+            Assert.Equal(4, N(M.GET_REGION(reg)) + N(M.GET_SUBREGION(sr)) + N(M.GET_ITEMCATEGORY(cat)) + N(M.GET_MEMBERGROUP(grp)))
 
             Assert.True(M.DELETE_MEMBER(K & "M") And M.DELETE_MEMBERGROUP(grp))
             Assert.True(M.DELETE_ITEM(K & "I") And M.DELETE_ITEMCATEGORY(cat))
             Assert.True(M.DELETE_BRANCH(br) And M.DELETE_SUBREGION(sr) And M.DELETE_REGION(reg))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_Region WHERE RegionID=" & Q(reg)))
         Finally
-            Clean("DELETE FROM M_Member WHERE MemberID=" & Q(K & "M"), "DELETE FROM M_GroupMember WHERE GroupMemberID=" & Q(grp),
-                  "DELETE FROM I_ItemUnit WHERE ItemId=" & Q(K & "I"), "DELETE FROM I_Item WHERE ItemId=" & Q(K & "I"),
-                  "DELETE FROM I_ItemCategory WHERE CategoryID=" & Q(cat), "DELETE FROM M_Branch WHERE BranchId=" & Q(br),
-                  "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr), "DELETE FROM M_Region WHERE RegionID=" & Q(reg))
+            Purge("M_Member.MemberID", "M_GroupMember.GroupMemberID", "I_ItemUnit.ItemId", "I_Item.ItemId", "I_ItemCategory.CategoryID",
+                  "M_Branch.BranchId", "M_SubRegion.SubRegionID", "M_Region.RegionID")
         End Try
     End Sub
 
@@ -210,15 +199,13 @@ Public Class MasterTests
 
             Assert.False(M.DELETE_ITEM(item))           ' a branch carries it
             Assert.Equal(1, N(M.GET_ITEM(item)))
-            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item))
+            Exec("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item))
             Assert.True(M.DELETE_ITEM(item))
             Assert.Equal(0, N(M.GET_ITEM(item)))
             Assert.Equal(0, N(M.GET_ITEMUNIT(item)))
         Finally
             M.DELETE_ZONE(zone)
-            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item), "DELETE FROM I_ItemUnit WHERE ItemId=" & Q(item),
-                  "DELETE FROM I_ItemZone WHERE ItemId=" & Q(item), "DELETE FROM I_ItemRegion WHERE ItemId=" & Q(item),
-                  "DELETE FROM I_Item WHERE ItemId=" & Q(item), "DELETE FROM M_Branch WHERE BranchId=" & Q(br), "DELETE FROM M_Region WHERE RegionID=" & Q(reg))
+            Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId", "M_Region.RegionID")
         End Try
     End Sub
 
@@ -253,8 +240,7 @@ Public Class MasterTests
             Assert.Equal(0, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)) + Count("SELECT COUNT(*) FROM M_BranchZone WHERE ZoneID=" & Q(zone)))
         Finally
             M.DELETE_ZONE(zone)
-            Clean("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item), "DELETE FROM I_ItemUnit WHERE ItemId=" & Q(item),
-                  "DELETE FROM I_Item WHERE ItemId=" & Q(item), "DELETE FROM M_Branch WHERE BranchId IN (" & Q(b1) & "," & Q(b2) & ")")
+            Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId", "M_Region.RegionID")
         End Try
     End Sub
 
@@ -316,8 +302,7 @@ Public Class MasterTests
         Finally
             Global.QuadeTo.My.MySettings.Default.BranchID = strOldBranch
             M.DELETE_BRANCHGROUP(grp) : M.DELETE_BRANCHGROUP(grp & "2")
-            Clean("DELETE FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh), "DELETE FROM M_Branch WHERE BranchId LIKE " & Q(K & "%"),
-                  "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr))
+            Purge("M_BranchDetail.BranchWarehouseID", "M_Branch.BranchId", "M_SubRegion.SubRegionID")
         End Try
     End Sub
 
@@ -362,9 +347,7 @@ Public Class MasterTests
             Assert.True(M.DELETE_USER(usr))
             Assert.Equal(0, N(M.GET_USER("", usr)))
         Finally
-            Clean("DELETE FROM M_UserBranch WHERE UserId=" & Q(usr), "DELETE FROM M_UserAccessGroup WHERE UserId=" & Q(usr),
-                  "DELETE FROM M_User WHERE UserId=" & Q(usr), "DELETE FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag),
-                  "DELETE FROM M_AksesGroup WHERE AccessGroupID=" & Q(ag))
+            Purge("M_UserBranch.UserId", "M_UserAccessGroup.UserId", "M_User.UserId", "M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
         End Try
     End Sub
 
@@ -390,7 +373,7 @@ Public Class MasterTests
             Assert.Equal(1, N(M.GET_SUPPLIERAREA(sup, True)))
 
             ' frmSearch_Item for a supplier: its price-listed items that the branch carries.
-            Clean("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(BranchID) & ", 0, 2000)")
+            Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(BranchID) & ", 0, 2000)")
             Dim dsFound As DataSet = M.GET_ITEM_SEARCH("", "1", "", "", "", "", "", "", "", sup, Today, BranchID)
             Assert.Equal(1, N(dsFound))
             Assert.Equal(i1, Trim(dsFound.Tables(0).Rows(0)("ItemId") & ""))
@@ -402,10 +385,15 @@ Public Class MasterTests
             Assert.Equal(1700.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
 
-            ' Price List job: the supplier's list replaced; then the pending automatic list swapped in.
-            Assert.True(M.UPDATE_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
+            ' Price List job: deleted, added anew, replaced on edit; then the pending automatic list swapped in.
+            Assert.True(M.DELETE_PRICELIST(sup))
+            Assert.Equal(0, N(M.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.True(M.INSERT_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
             Assert.Equal(2, N(M.GET_SUPPLIER_PRICELIST(sup)))
-            Clean("INSERT INTO M_PriceListAuto (SupplierID, ItemId, StartDate, EndDate, DiscountRate, Price, QtyMultiplyOrder, Active, UOMOrder) VALUES (" &
+            Assert.True(M.UPDATE_PRICELIST(Price(pc_GetDSTemplate("M_PriceList"), i1, 1850)))
+            Assert.Equal(1850.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, N(M.GET_SUPPLIER_PRICELIST(sup)))
+            Exec("INSERT INTO M_PriceListAuto (SupplierID, ItemId, StartDate, EndDate, DiscountRate, Price, QtyMultiplyOrder, Active, UOMOrder) VALUES (" &
                   Q(sup) & ", " & Q(i2) & ", " & pc_StrToSQL(Today) & ", " & pc_StrToSQL(Today.AddDays(10)) & ", 0, 950, 1, 0, 'PCS')")
             Assert.True(M.UPDATE_PRICELIST_AUTO(sup))
             Dim dsList As DataSet = M.GET_SUPPLIER_PRICELIST(sup)
@@ -416,11 +404,8 @@ Public Class MasterTests
             Assert.True(M.DELETE_SUPPLIER(sup))
             Assert.Equal(0, N(M.GET_SUPPLIER(sup)) + N(M.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
         Finally
-            Clean("DELETE FROM M_PriceListAuto WHERE SupplierID=" & Q(sup), "DELETE FROM M_PriceList WHERE SupplierID=" & Q(sup),
-                  "DELETE FROM M_SupplierArea WHERE SupplierID=" & Q(sup), "DELETE FROM M_Supplier WHERE SupplierId=" & Q(sup),
-                  "DELETE FROM M_SubRegion WHERE SubRegionID=" & Q(sr), "DELETE FROM M_Region WHERE RegionID=" & Q(sr),
-                  "DELETE FROM I_ItemDetail WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
-                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+            Purge("M_PriceListAuto.SupplierID", "M_PriceList.SupplierID", "M_SupplierArea.SupplierID", "M_Supplier.SupplierId", "M_SubRegion.SubRegionID",
+                  "M_Region.RegionID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
     End Sub
 
@@ -439,7 +424,7 @@ Public Class MasterTests
             Assert.True(M.DELETE_CUSTOMER(cust))
             Assert.Equal(0, N(M.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
         Finally
-            Clean("DELETE FROM M_CustomerBranch WHERE CustomerId=" & Q(cust), "DELETE FROM M_Customer WHERE CustomerId=" & Q(cust))
+            Purge("M_CustomerBranch.CustomerId", "M_Customer.CustomerId")
         End Try
     End Sub
 
@@ -488,12 +473,10 @@ Public Class MasterTests
             Assert.True(M.DELETE_BOM(bom))
             Assert.Equal(0, N(M.GET_BOM(bom)))
         Finally
-            Clean("DELETE FROM M_AksesGroupMember WHERE GroupMemberID LIKE " & Q(K & "%"), "DELETE FROM M_GroupMember WHERE GroupMemberID LIKE " & Q(K & "%"),
-                  "DELETE FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig), "DELETE FROM I_ItemGroup WHERE ItemGroupID=" & Q(ig),
-                  "DELETE FROM I_BOM WHERE ItemID=" & Q(bom), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
-                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+            Purge("M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "I_ItemGrouping.ItemGroupID", "I_ItemGroup.ItemGroupID",
+                  "I_BOM.ItemID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
             For Each r As DataRow In oldDefaults.Tables(0).Rows
-                Clean("UPDATE M_GroupMember SET StsDefault=1 WHERE GroupMemberID=" & Q(r(0)))
+                Exec("UPDATE M_GroupMember SET StsDefault=1 WHERE GroupMemberID=" & Q(r(0)))
             Next
         End Try
     End Sub
@@ -515,7 +498,7 @@ Public Class MasterTests
             Assert.True(M.DELETE_COUPON(cpn, gb))
             Assert.Equal(0, N(M.GET_COUPON(cpn)))
         Finally
-            Clean("DELETE FROM M_Coupon WHERE CouponNo=" & Q(cpn))
+            Purge("M_Coupon.CouponNo")
         End Try
     End Sub
 
@@ -548,8 +531,8 @@ Public Class MasterTests
             Assert.Equal(0, N(M.GET_PRICECHANGE_1(strNo)) + N(M.GET_PRICE(strNo)))
         Finally
             M.DELETE_ZONE(K & "Z")
-            Clean("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo),
-                  "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"))
+            Exec("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo))
+            Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
     End Sub
 
@@ -636,11 +619,14 @@ Public Class MasterTests
             Assert.Equal(1, N(T.GET_PROMOBUY(strNo)) * N(T.GET_PROMOGET(strNo)))
 
             ' Edit: every tab's lines are replaced, not added to.
+            Assert.Equal(1, N(T.GET_PROMO("", "", "", "Promo " & K, True)))     ' frmMas_Promo's search, active only
             ds.Tables("T_Promo").Rows(0)("PromoName") = "Promo B " & K
+            ds.Tables("T_Promo").Rows(0)("EffectiveDateTo") = Today.AddDays(-1)
             ds.Tables("T_PromoDiscount").Rows(0)("DiscountRate") = 15
             PromoLine(ds, "T_PromoDiscount", K & "I3", "Item 3", "PCS", 1, 5)
             Assert.True(T.SAVE_PROMO(False, ds))
             Assert.Equal("Promo B " & K, Trim(T.GET_PROMO(strNo).Tables(0).Rows(0)("PromoName") & ""))
+            Assert.Equal(0, N(T.GET_PROMO("", "", "", "Promo B " & K, True)))   ' ended yesterday
             Assert.Equal(2, N(T.GET_PROMODISC(strNo)))
             Assert.Equal(15.0, CDbl(T.GET_PROMODISC(strNo, K & "I1").Tables(0).Rows(0)("DiscountRate")))
             For Each tb As String In lineTables
@@ -659,7 +645,7 @@ Public Class MasterTests
         Finally
             T.DELETE_PROMO(strNo)
             For Each tb As String In lineTables
-                Clean("DELETE FROM " & tb & " WHERE PromoNo=" & Q(strNo))
+                Exec("DELETE FROM " & tb & " WHERE PromoNo=" & Q(strNo))
             Next
         End Try
     End Sub
@@ -690,7 +676,7 @@ Public Class MasterTests
             Next
             Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z"), Row("M_Branch", "BranchId", tb, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", i1, "ZoneID", zone, "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
-            Clean("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
+            Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
                   "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
             Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
             Assert.Equal(1, N(dsLock))
@@ -698,8 +684,7 @@ Public Class MasterTests
             Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
         Finally
             M.DELETE_ZONE(zone)
-            Clean("DELETE FROM I_ItemDetail WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM I_ItemUnit WHERE ItemId LIKE " & Q(K & "%"),
-                  "DELETE FROM I_Item WHERE ItemId LIKE " & Q(K & "%"), "DELETE FROM M_Branch WHERE BranchId LIKE " & Q(K & "%"))
+            Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId")
         End Try
     End Sub
 End Class
