@@ -111,7 +111,9 @@ Public Class FrmTrn_CanvasLoadDetail
             End With
 
             ' The receiving branches are kept in T_CanvassingLoadBranch.
-            ds = da_GetDS("SELECT a.BranchIDReceive, b.BranchName FROM T_CanvassingLoadBranch a LEFT JOIN M_Branch b ON a.BranchIDReceive = b.BranchID WHERE a.CanvassingLoadNo=" & pc_StrToSQL(m_strCanvasLoadNo))
+            Dim b As New clsSqlBatch
+            b.Add("SELECT a.BranchIDReceive, b.BranchName FROM T_CanvassingLoadBranch a LEFT JOIN M_Branch b ON a.BranchIDReceive = b.BranchID WHERE a.CanvassingLoadNo=" & b.P(m_strCanvasLoadNo))
+            ds = b.GetDS()
             With ds.Tables(0)
                 For i As Integer = 0 To .Rows.Count - 1
                     dg2.Rows.Add()

@@ -15,9 +15,10 @@ Partial Public Class clsReport
         Dim strSQL As String = ""
         Dim strCriteria As String = ""
         Dim dtDate As Date = pi_dtDate.Date
+        Dim b As New clsSqlBatch
         Try
-            If Trim(pi_strBranchID) <> "" Then strCriteria = strCriteria & " AND m.BranchID=" & pc_StrToSQL(Trim(pi_strBranchID))
-            If Trim(pi_strItemID) <> "" Then strCriteria = strCriteria & " AND m.ItemID=" & pc_StrToSQL(Trim(pi_strItemID))
+            If Trim(pi_strBranchID) <> "" Then strCriteria = strCriteria & " AND m.BranchID=" & b.P(Trim(pi_strBranchID))
+            If Trim(pi_strItemID) <> "" Then strCriteria = strCriteria & " AND m.ItemID=" & b.P(Trim(pi_strItemID))
 
             strSQL = "SELECT " & IIf(pi_intTop > 0, "TOP " & pi_intTop & " ", "") & _
                      "a.BranchId, a.BranchName, a.ItemId, a.ItemName, a.QtyAvailable, a.AvgSales," & _
@@ -28,14 +29,15 @@ Partial Public Class clsReport
                      " JOIN M_Branch d ON m.BranchID = d.BranchId" & _
                      " JOIN I_Item b ON m.ItemID = b.ItemId" & _
                      " LEFT JOIN (SELECT x.BranchId, x.ItemID, SUM(x.Qty) AS QtySales FROM vRptSalesPerItem x" & _
-                     " WHERE x.POSDate>=" & pc_StrToSQL(dtDate.AddDays(1 - RPT_AVG_DAYS)) & " AND x.POSDate<=" & pc_StrToSQL(dtDate) & _
+                     " WHERE x.POSDate>=" & b.P(dtDate.AddDays(1 - RPT_AVG_DAYS)) & " AND x.POSDate<=" & b.P(dtDate) & _
                      " GROUP BY x.BranchId, x.ItemID) s ON s.BranchId = m.BranchID AND s.ItemID = m.ItemID" & _
                      " WHERE m.StockMovementID = (SELECT MAX(y.StockMovementID) FROM R_StockMovement y" & _
-                     " WHERE y.BranchID = m.BranchID AND y.ItemID = m.ItemID AND y.Posted = 1 AND y.TransactionDate<=" & pc_StrToSQL(dtDate) & ")" & _
+                     " WHERE y.BranchID = m.BranchID AND y.ItemID = m.ItemID AND y.Posted = 1 AND y.TransactionDate<=" & b.P(dtDate) & ")" & _
                      " AND b.StatusItem='STOCK'" & strCriteria & ") a" & _
                      IIf(Trim(pi_strOrderBy) = "", " ORDER BY a.BranchId, a.ItemId", " ORDER BY " & pi_strOrderBy)
 
-            Return da_GetDS(strSQL)
+            b.Add(strSQL)
+            Return b.GetDS()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return Nothing
@@ -53,13 +55,14 @@ Partial Public Class clsReport
         Dim strCriteria As String = ""
         Dim dtDate As Date = pi_dtDate.Date
         Dim intCou As Integer
+        Dim b As New clsSqlBatch
         Try
             If pi_dsBranch IsNot Nothing AndAlso pi_dsBranch.Tables.Count > 0 Then
                 With pi_dsBranch.Tables(0)
                     If .Rows.Count > 0 Then
                         strCriteria = " AND m.BranchID IN("
                         For intCou = 0 To .Rows.Count - 1
-                            strCriteria = strCriteria & pc_StrToSQL(.Rows(intCou).Item("BranchID")) & IIf(intCou = .Rows.Count - 1, "", ", ")
+                            strCriteria = strCriteria & b.P(.Rows(intCou).Item("BranchID")) & IIf(intCou = .Rows.Count - 1, "", ", ")
                         Next
                         strCriteria = strCriteria & ")"
                     End If
@@ -73,19 +76,20 @@ Partial Public Class clsReport
                      " JOIN I_Item b ON m.ItemID = b.ItemId" & _
                      " JOIN I_ItemCategory z ON b.CategoryId = z.CategoryID" & _
                      " LEFT JOIN (SELECT x.BranchID, x.ItemID, SUM(0 - x.Qty) AS Outbound FROM R_StockMovement x" & _
-                     " WHERE x.Posted = 1 AND x.Qty < 0 AND x.TransactionDate>=" & pc_StrToSQL(dtDate.AddDays(1 - RPT_AVG_DAYS)) & _
-                     " AND x.TransactionDate<=" & pc_StrToSQL(dtDate) & _
+                     " WHERE x.Posted = 1 AND x.Qty < 0 AND x.TransactionDate>=" & b.P(dtDate.AddDays(1 - RPT_AVG_DAYS)) & _
+                     " AND x.TransactionDate<=" & b.P(dtDate) & _
                      " GROUP BY x.BranchID, x.ItemID) o ON o.BranchID = m.BranchID AND o.ItemID = m.ItemID" & _
                      " LEFT JOIN (SELECT h.BranchID, q.ItemID, SUM(q.Qty - COALESCE((SELECT SUM(gd.Qty) FROM T_GRDetail gd" & _
                      " JOIN T_GR g ON gd.GRNo = g.GRNo WHERE g.PONo = h.PONo AND gd.ItemID = q.ItemID), 0)) AS OutsPO" & _
                      " FROM T_PO h JOIN T_PODetail q ON h.PONo = q.PONo WHERE h.StsPosted = 1" & _
                      " GROUP BY h.BranchID, q.ItemID) p ON p.BranchID = m.BranchID AND p.ItemID = m.ItemID" & _
                      " WHERE m.StockMovementID = (SELECT MAX(y.StockMovementID) FROM R_StockMovement y" & _
-                     " WHERE y.BranchID = m.BranchID AND y.ItemID = m.ItemID AND y.Posted = 1 AND y.TransactionDate<=" & pc_StrToSQL(dtDate) & ")" & _
+                     " WHERE y.BranchID = m.BranchID AND y.ItemID = m.ItemID AND y.Posted = 1 AND y.TransactionDate<=" & b.P(dtDate) & ")" & _
                      " AND b.StatusItem='STOCK'" & strCriteria & _
                      " ORDER BY m.BranchID, m.ItemID"
 
-            Return da_GetDS(strSQL)
+            b.Add(strSQL)
+            Return b.GetDS()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return Nothing

@@ -1,11 +1,13 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 ''' <summary>
 ''' A batch of statements whose values travel to the server as parameters (@p0, @p1, ...) rather
-''' than inside the text. Exec runs it as one committed transaction as da_ExecSQL does, GetDS reads
-''' it as da_GetDS does; both show an error in a message box.
+''' than inside the text. Exec runs the statements one by one in one committed transaction, as
+''' da_ExecSQL runs a batch, so no request carries more parameters than its own statement; GetDS
+''' reads a query as da_GetDS does. Both show an error in a message box.
 ''' </summary>
 Public Class clsSqlBatch
-    Private m_strSQL As String = ""
+    Private ReadOnly m_lstStatements As New List(Of String)
     Private ReadOnly m_lstValues As New List(Of Object)
 
     ''' <summary>Returns the parameter name that stands for the value in the text.</summary>
@@ -14,31 +16,33 @@ Public Class clsSqlBatch
         Return "@p" & (m_lstValues.Count - 1)
     End Function
 
-    ''' <summary>Adds a statement, with SQL_DELI between statements.</summary>
     Public Sub Add(ByVal pi_strQuery As String)
-        m_strSQL &= IIf(m_strSQL = "", "", SQL_DELI) & pi_strQuery
+        m_lstStatements.Add(pi_strQuery)
     End Sub
 
-    Private Function NewCommand(ByVal pi_cn As SqlConnection) As SqlCommand
-        Dim cmd As New SqlCommand(m_strSQL, pi_cn)
-        For i As Integer = 0 To m_lstValues.Count - 1
-            cmd.Parameters.AddWithValue("@p" & i, m_lstValues(i))
+    ''' <summary>A command for the text, with the parameters that the text names.</summary>
+    Private Function NewCommand(ByVal pi_strQuery As String, ByVal pi_cn As SqlConnection) As SqlCommand
+        Dim cmd As New SqlCommand(pi_strQuery, pi_cn)
+        For Each m As Match In Regex.Matches(pi_strQuery, "@p(\d+)\b")
+            If Not cmd.Parameters.Contains(m.Value) Then cmd.Parameters.AddWithValue(m.Value, m_lstValues(CInt(m.Groups(1).Value)))
         Next
         Return cmd
     End Function
 
     ''' <summary>An empty batch returns True without opening a connection.</summary>
     Public Function Exec() As Boolean
-        If m_strSQL = "" Then Return True
+        If m_lstStatements.Count = 0 Then Return True
         Dim cn As New SqlConnection(G_strConn)
         Dim sqlTran As SqlTransaction = Nothing
         Try
             cn.Open()
             sqlTran = cn.BeginTransaction
-            Dim cmd As SqlCommand = NewCommand(cn)
-            cmd.Transaction = sqlTran
-            cmd.CommandTimeout = 300
-            cmd.ExecuteNonQuery()
+            For Each strQuery As String In m_lstStatements
+                Dim cmd As SqlCommand = NewCommand(strQuery, cn)
+                cmd.Transaction = sqlTran
+                cmd.CommandTimeout = 300
+                cmd.ExecuteNonQuery()
+            Next
             sqlTran.Commit()
             sqlTran = Nothing
             cn.Close()
@@ -51,11 +55,11 @@ Public Class clsSqlBatch
         End Try
     End Function
 
-    ''' <summary>Returns Nothing after an error.</summary>
+    ''' <summary>Reads the statements as one query; returns Nothing after an error.</summary>
     Public Function GetDS() As DataSet
         Dim dts As New DataSet
         Dim cn As New SqlConnection(G_strConn)
-        Dim dta As New SqlDataAdapter(NewCommand(cn))
+        Dim dta As New SqlDataAdapter(NewCommand(String.Join(SQL_DELI, m_lstStatements), cn))
         Try
             dta.FillSchema(dts, SchemaType.Source)
             dta.SelectCommand.CommandTimeout = 3600

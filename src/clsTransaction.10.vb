@@ -3,8 +3,9 @@ Partial Public Class clsTransaction
     Public Function DELETE_PROMO(pi_strID As String) As Boolean
         Dim lo_strSQL As String = ""
         Try
-            ' All deletes go into one batch separated by SQL_DELI and are sent in a single
-            ' da_ExecSQL call. The IIf leaves out the separator before the first statement.
+            ' All deletes go into one batch separated by SQL_DELI and are sent in one transaction
+            ' with the deletes of the other tabs below. The IIf leaves out the separator before the
+            ' first statement.
             lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " DELETE FROM " & "T_PromoBranch" & _
                                     " WHERE " & "PromoNo" & "=" & pc_StrToSQL(pi_strID)
             lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " DELETE FROM " & "T_PromoDiscount" & _
@@ -27,10 +28,17 @@ Partial Public Class clsTransaction
                                    " WHERE " & "PromoNo" & "=" & pc_StrToSQL(pi_strID)
             lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " DELETE FROM " & "T_PromoPurchaseSpecPrice" & _
                                   " WHERE " & "PromoNo" & "=" & pc_StrToSQL(pi_strID)
+            ' The promo form saves these tabs too, so their lines go with the promo; otherwise a
+            ' new promo that reuses the number would find them.
+            Dim lo_batch As New clsSqlBatch
+            For Each lo_strTable As String In {"T_PromoDiscountAmount", "T_PromoItemGroupBuy", "T_PromoItemGroupGet", "T_PromoCouponGroup", "T_PromoGroupMemberLimit", "T_PromoLimit"}
+                lo_batch.Add("DELETE FROM " & lo_strTable & " WHERE PromoNo=" & lo_batch.P(pi_strID))
+            Next
             ' T_Promo goes last, after every table keyed by the same PromoNo.
             lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & "DELETE FROM " & "T_Promo" & _
                                     " WHERE " & "PromoNo" & "=" & pc_StrToSQL(pi_strID)
-            Return da_ExecSQL(lo_strSQL)
+            lo_batch.Add(lo_strSQL)
+            Return lo_batch.Exec()
         Catch ex As Exception
             ' On error the user sees a message box and the caller gets False.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

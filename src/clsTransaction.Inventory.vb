@@ -4,12 +4,13 @@ Partial Public Class clsTransaction
 
     ''' <summary>
     ''' Saves a new transfer send: one header row in T_Transfer and its item lines in
-    ''' T_TransferDetail, sent in one da_ExecSQL call. Only row 0 of the header table is read.
+    ''' T_TransferDetail, sent as one clsSqlBatch. Only row 0 of the header table is read.
     ''' </summary>
     Public Function INSERT_TRANSFER(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet) As Boolean
         Dim strSQL As String = ""
         Dim dtTemp As DataTable
         Dim i As Integer
+        Dim b As New clsSqlBatch
 
         Try
             dtTemp = pi_dsData.Tables(0)
@@ -17,20 +18,20 @@ Partial Public Class clsTransaction
                 With dtTemp.Rows(0)
                     strSQL = "INSERT INTO T_Transfer(TransNo, TransDate, BranchIDKirim, BranchNameKirim, BranchIDTerima, BranchNameTerima, " & _
                             "PBNo, DeliveryBy, VehicleNo, Amount, Remark, StsPosted, StsApprove, StsCancel, EntryUser, EntryDate, SlocID) VALUES (" & _
-                            pc_StrToSQL(.Item("TransNo")) & ", " & pc_StrToSQL(.Item("TransDate")) & ", " & _
-                            pc_StrToSQL(.Item("BranchIDKirim")) & ", " & pc_StrToSQL(.Item("BranchNameKirim")) & ", " & _
-                            pc_StrToSQL(.Item("BranchIDTerima")) & ", " & pc_StrToSQL(.Item("BranchNameTerima")) & ", " & _
-                            pc_StrToSQL(.Item("PBNo")) & ", " & pc_StrToSQL(.Item("DeliveryBy")) & ", " & _
-                            pc_StrToSQL(.Item("VehicleNo")) & ", " & pc_StrToSQL(.Item("Amount")) & ", " & _
-                            pc_StrToSQL(.Item("Remark")) & ", " & pc_StrToSQL(.Item("StsPosted")) & ", 0, 0, " & _
-                            pc_StrToSQL(.Item("EntryUser")) & ", " & pc_StrToSQL(.Item("EntryDate")) & ", " & _
-                            pc_StrToSQL(.Item("SlocID")) & ")"
+                            b.P(.Item("TransNo")) & ", " & b.P(.Item("TransDate")) & ", " & _
+                            b.P(.Item("BranchIDKirim")) & ", " & b.P(.Item("BranchNameKirim")) & ", " & _
+                            b.P(.Item("BranchIDTerima")) & ", " & b.P(.Item("BranchNameTerima")) & ", " & _
+                            b.P(.Item("PBNo")) & ", " & b.P(.Item("DeliveryBy")) & ", " & _
+                            b.P(.Item("VehicleNo")) & ", " & b.P(.Item("Amount")) & ", " & _
+                            b.P(.Item("Remark")) & ", " & b.P(.Item("StsPosted")) & ", 0, 0, " & _
+                            b.P(.Item("EntryUser")) & ", " & b.P(.Item("EntryDate")) & ", " & _
+                            b.P(.Item("SlocID")) & ")"
                 End With
             End If
             ' A transfer made from an item request marks that request as transferred.
             If dtTemp.Rows.Count > 0 AndAlso Trim(pc_FixNull(dtTemp.Rows(0).Item("PBNo"), "")) <> "" Then
-                strSQL = strSQL & SQL_DELI & " UPDATE T_PermintaanBarang SET StsTransfer=1, TransNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("TransNo")) & _
-                        " WHERE PBNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("PBNo"))
+                strSQL = strSQL & SQL_DELI & " UPDATE T_PermintaanBarang SET StsTransfer=1, TransNo=" & b.P(dtTemp.Rows(0).Item("TransNo")) & _
+                        " WHERE PBNo=" & b.P(dtTemp.Rows(0).Item("PBNo"))
             End If
             dtTemp = Nothing
 
@@ -38,18 +39,19 @@ Partial Public Class clsTransaction
             For i = 0 To dtTemp.Rows.Count - 1
                 strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) _
                         & " INSERT INTO T_TransferDetail(TransNo, ItemID, ItemName, UOM, Qty, COGS, SubTotal, ExpireDate) VALUES (" _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("TransNo")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("ItemID")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("ItemName")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("UOM")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("Qty")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("COGS")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("SubTotal")) & ", " _
-                        & pc_StrToSQL(dtTemp.Rows(i).Item("ExpireDate")) & ")"
+                        & b.P(dtTemp.Rows(i).Item("TransNo")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("ItemID")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("ItemName")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("UOM")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("Qty")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("COGS")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("SubTotal")) & ", " _
+                        & b.P(dtTemp.Rows(i).Item("ExpireDate")) & ")"
             Next
             dtTemp = Nothing
 
-            Return da_ExecSQL(strSQL)
+            b.Add(strSQL)
+            Return b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
@@ -62,11 +64,13 @@ Partial Public Class clsTransaction
     ''' </summary>
     Public Function GET_TRANSFER_RCV_NOTPOSTED() As DataSet
         Dim strSQL As String
+        Dim b As New clsSqlBatch
         Try
-            strSQL = "SELECT a.TransNo FROM T_Transfer a WHERE a.BranchIDKirim=" & pc_StrToSQL(G_strBranchID) & _
+            strSQL = "SELECT a.TransNo FROM T_Transfer a WHERE a.BranchIDKirim=" & b.P(G_strBranchID) & _
                      " AND a.StsPosted=1 AND a.TransTerimaDate IS NOT NULL" & _
                      " AND (SELECT COUNT(*) FROM R_StockMovement m WHERE m.TransactionNo=a.TransNo AND m.TransactionType='UNLOCKTRFSEND')=0"
-            Return da_GetDS(strSQL)
+            b.Add(strSQL)
+            Return b.GetDS()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return Nothing
@@ -80,12 +84,14 @@ Partial Public Class clsTransaction
     Public Function GET_ITEMAVGDAY(ByVal pi_strBranchID As String, ByVal pi_strItemID As String, ByVal pi_intDays As Integer) As Double
         Dim strSQL As String
         Dim ds As DataSet
+        Dim b As New clsSqlBatch
         Try
             If pi_intDays <= 0 Then Return 0
-            strSQL = "SELECT SUM(Qty) AS QtySold FROM R_StockMovement WHERE BranchID=" & pc_StrToSQL(pi_strBranchID) & _
-                     " AND ItemID=" & pc_StrToSQL(pi_strItemID) & " AND TransactionType IN ('POS', 'POS BOM')" & _
-                     " AND TransactionDate>" & pc_StrToSQL(DateAdd(DateInterval.Day, -pi_intDays, pc_GetServerDateTime.Date))
-            ds = da_GetDS(strSQL)
+            strSQL = "SELECT SUM(Qty) AS QtySold FROM R_StockMovement WHERE BranchID=" & b.P(pi_strBranchID) & _
+                     " AND ItemID=" & b.P(pi_strItemID) & " AND TransactionType IN ('POS', 'POS BOM')" & _
+                     " AND TransactionDate>" & b.P(DateAdd(DateInterval.Day, -pi_intDays, pc_GetServerDateTime.Date))
+            b.Add(strSQL)
+            ds = b.GetDS()
             If ds.Tables(0).Rows.Count = 0 Then Return 0
             ' Sales take stock out, so their quantities are negative.
             Return -CDbl(pc_FixNull(ds.Tables(0).Rows(0).Item("QtySold"), 0)) / pi_intDays

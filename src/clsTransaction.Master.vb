@@ -13,6 +13,7 @@ Partial Public Class clsTransaction
         Dim lo_strCols As String
         Dim lo_strVals As String
         Dim lo_strPromoNo As String
+        Dim b As New clsSqlBatch
 
         Try
             With pi_dsPromo.Tables("T_Promo")
@@ -21,7 +22,7 @@ Partial Public Class clsTransaction
                     lo_strCols = "" : lo_strVals = ""
                     For Each lo_col As DataColumn In .Columns
                         lo_strCols = lo_strCols & IIf(lo_strCols = "", "", ", ") & lo_col.ColumnName
-                        lo_strVals = lo_strVals & IIf(lo_strVals = "", "", ", ") & pc_StrToSQL(.Rows(0).Item(lo_col.ColumnName))
+                        lo_strVals = lo_strVals & IIf(lo_strVals = "", "", ", ") & b.P(.Rows(0).Item(lo_col.ColumnName))
                     Next
                     lo_strSQL = " INSERT INTO T_Promo(" & lo_strCols & ") VALUES (" & lo_strVals & ")"
                 Else
@@ -30,29 +31,30 @@ Partial Public Class clsTransaction
                         Select Case lo_col.ColumnName
                             Case "PromoNo", "EntryUser", "EntryDate"
                             Case Else
-                                lo_strSet = lo_strSet & IIf(lo_strSet = "", "", ", ") & lo_col.ColumnName & "=" & pc_StrToSQL(.Rows(0).Item(lo_col.ColumnName))
+                                lo_strSet = lo_strSet & IIf(lo_strSet = "", "", ", ") & lo_col.ColumnName & "=" & b.P(.Rows(0).Item(lo_col.ColumnName))
                         End Select
                     Next
-                    lo_strSQL = " UPDATE T_Promo SET " & lo_strSet & " WHERE PromoNo=" & pc_StrToSQL(lo_strPromoNo)
+                    lo_strSQL = " UPDATE T_Promo SET " & lo_strSet & " WHERE PromoNo=" & b.P(lo_strPromoNo)
                 End If
             End With
 
             For Each lo_dt As DataTable In pi_dsPromo.Tables
                 If lo_dt.TableName = "T_Promo" Then Continue For
                 If Not pi_blnNew Then
-                    lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " DELETE FROM " & lo_dt.TableName & " WHERE PromoNo=" & pc_StrToSQL(lo_strPromoNo)
+                    lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " DELETE FROM " & lo_dt.TableName & " WHERE PromoNo=" & b.P(lo_strPromoNo)
                 End If
                 For Each lo_row As DataRow In lo_dt.Rows
                     lo_strCols = "" : lo_strVals = ""
                     For Each lo_col As DataColumn In lo_dt.Columns
                         lo_strCols = lo_strCols & IIf(lo_strCols = "", "", ", ") & lo_col.ColumnName
-                        lo_strVals = lo_strVals & IIf(lo_strVals = "", "", ", ") & pc_StrToSQL(lo_row.Item(lo_col.ColumnName))
+                        lo_strVals = lo_strVals & IIf(lo_strVals = "", "", ", ") & b.P(lo_row.Item(lo_col.ColumnName))
                     Next
                     lo_strSQL = lo_strSQL & IIf(lo_strSQL = "", "", SQL_DELI) & " INSERT INTO " & lo_dt.TableName & "(" & lo_strCols & ") VALUES (" & lo_strVals & ")"
                 Next
             Next
 
-            Return da_ExecSQL(lo_strSQL)
+            b.Add(lo_strSQL)
+            Return b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False

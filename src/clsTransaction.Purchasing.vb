@@ -49,14 +49,14 @@ Partial Public Class clsTransaction
 #Region "Purchasing: inserts the purchasing forms call"
 
     ''' <summary>
-    ''' One INSERT statement for row pi_intRow of pi_dtData with the named columns, values through
-    ''' pc_StrToSQL like the neighbouring functions.
+    ''' One INSERT statement for row pi_intRow of pi_dtData with the named columns, values as
+    ''' parameters of pi_batch.
     ''' </summary>
-    Private Function PurchInsertSQL(ByVal pi_strTable As String, ByVal pi_dtData As DataTable, ByVal pi_intRow As Integer, _
+    Private Function PurchInsertSQL(ByVal pi_batch As clsSqlBatch, ByVal pi_strTable As String, ByVal pi_dtData As DataTable, ByVal pi_intRow As Integer, _
                                     ByVal ParamArray pi_strColumns() As String) As String
         Dim lo_values As New List(Of String)
         For Each lo_col As String In pi_strColumns
-            lo_values.Add(pc_StrToSQL(pi_dtData.Rows(pi_intRow)(lo_col)))
+            lo_values.Add(pi_batch.P(pi_dtData.Rows(pi_intRow)(lo_col)))
         Next
         Return " INSERT INTO " & pi_strTable & "(" & String.Join(", ", pi_strColumns) & ") VALUES (" & String.Join(", ", lo_values) & ")"
     End Function
@@ -67,17 +67,18 @@ Partial Public Class clsTransaction
     Public Function INSERT_PO(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet) As Boolean
         Dim strSQL As String = ""
         Dim intCtr As Integer
+        Dim b As New clsSqlBatch
         Try
             With pi_dsData.Tables(0)
                 If .Rows.Count > 0 Then
                     ' Posted user and date are written only when the order is posted, as UPDATE_PO does.
                     If .Rows(0).Item("StsPosted") = 1 Then
-                        strSQL = PurchInsertSQL("T_PO", pi_dsData.Tables(0), 0, "PONo", "PODate", "ExpDate", "DeliveryDate", _
+                        strSQL = PurchInsertSQL(b, "T_PO", pi_dsData.Tables(0), 0, "PONo", "PODate", "ExpDate", "DeliveryDate", _
                                     "SupplierID", "SupplierName", "BranchID", "BranchName", "DelAddress", "StsFreeGoods", "StsPartial", _
                                     "Remark", "TotalTransaction", "DiscRate", "DiscAmount", "DiscAmount1", "TaxRate", "TaxAmount", _
                                     "FinalTotal", "StsActive", "StsPosted", "EntryUser", "EntryDate", "PostedUser", "PostedDate")
                     Else
-                        strSQL = PurchInsertSQL("T_PO", pi_dsData.Tables(0), 0, "PONo", "PODate", "ExpDate", "DeliveryDate", _
+                        strSQL = PurchInsertSQL(b, "T_PO", pi_dsData.Tables(0), 0, "PONo", "PODate", "ExpDate", "DeliveryDate", _
                                     "SupplierID", "SupplierName", "BranchID", "BranchName", "DelAddress", "StsFreeGoods", "StsPartial", _
                                     "Remark", "TotalTransaction", "DiscRate", "DiscAmount", "DiscAmount1", "TaxRate", "TaxAmount", _
                                     "FinalTotal", "StsActive", "StsPosted", "EntryUser", "EntryDate")
@@ -88,12 +89,13 @@ Partial Public Class clsTransaction
             With pi_dsDataDetail.Tables(0)
                 For intCtr = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PODetail", pi_dsDataDetail.Tables(0), intCtr, "PONo", "ItemID", "ItemName", "UOM", "Qty", _
+                             PurchInsertSQL(b, "T_PODetail", pi_dsDataDetail.Tables(0), intCtr, "PONo", "ItemID", "ItemName", "UOM", "Qty", _
                                             "Price", "DiscRate1", "DiscRate2", "DiscAmount", "SubTotal")
                 Next
             End With
 
-            INSERT_PO = da_ExecSQL(strSQL)
+            b.Add(strSQL)
+            INSERT_PO = b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             INSERT_PO = False
@@ -103,14 +105,14 @@ Partial Public Class clsTransaction
     ''' <summary>
     ''' The goods receipt header, its lines and its consignment lines (when given) as statements.
     ''' </summary>
-    Private Function GRInsertSQL(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet, ByVal pi_dsDataCons As DataSet) As String
+    Private Function GRInsertSQL(ByVal pi_batch As clsSqlBatch, ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet, ByVal pi_dsDataCons As DataSet) As String
         Dim strSQL As String = ""
         Dim intCtr As Integer
 
         With pi_dsDataDetail.Tables(0)
             For intCtr = 0 To .Rows.Count - 1
                 strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                         PurchInsertSQL("T_GRDetail", pi_dsDataDetail.Tables(0), intCtr, "GRNo", "ItemID", "ItemName", "UOM", "Qty", _
+                         PurchInsertSQL(pi_batch, "T_GRDetail", pi_dsDataDetail.Tables(0), intCtr, "GRNo", "ItemID", "ItemName", "UOM", "Qty", _
                                         "Price", "DiscRate1", "DiscRate2", "DiscAmount", "SubTotal", "ExpireDate")
             Next
         End With
@@ -119,7 +121,7 @@ Partial Public Class clsTransaction
             With pi_dsDataCons.Tables(0)
                 For intCtr = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_GRDetailCons", pi_dsDataCons.Tables(0), intCtr, "GRNo", "ItemID", "ItemName", "UOM", "Qty", _
+                             PurchInsertSQL(pi_batch, "T_GRDetailCons", pi_dsDataCons.Tables(0), intCtr, "GRNo", "ItemID", "ItemName", "UOM", "Qty", _
                                             "Price", "SubTotal", "BranchID", "BranchName")
                 Next
             End With
@@ -133,19 +135,21 @@ Partial Public Class clsTransaction
     ''' </summary>
     Public Function INSERT_GR(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet, ByVal pi_dsDataCons As DataSet) As Boolean
         Dim strSQL As String = ""
+        Dim b As New clsSqlBatch
         Try
             If pi_dsData.Tables(0).Rows.Count > 0 Then
-                strSQL = PurchInsertSQL("T_GR", pi_dsData.Tables(0), 0, "GRNo", "GRDate", "SupplierID", "SupplierName", _
+                strSQL = PurchInsertSQL(b, "T_GR", pi_dsData.Tables(0), 0, "GRNo", "GRDate", "SupplierID", "SupplierName", _
                             "BranchID", "BranchName", "PONo", "PODate", "RefNo", "DeliveryBy", "VehicleNo", "ReceiveBy", "Remark", _
                             "Consigment", "ConsBeginDate", "ConsEndDate", "TotalTransaction", "DiscRate", "DiscAmount", "DiscAmount1", _
                             "TaxRate", "TaxAmount", "FinalTotal", "StsActive", "StsPReturn", "StsPInv", "StsPosted", _
                             "EntryUser", "EntryDate", "PostedUser", "PostedDate", "SlocID")
             End If
 
-            Dim lo_lines As String = GRInsertSQL(pi_dsData, pi_dsDataDetail, pi_dsDataCons)
+            Dim lo_lines As String = GRInsertSQL(b, pi_dsData, pi_dsDataDetail, pi_dsDataCons)
             If lo_lines <> "" Then strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & lo_lines
 
-            INSERT_GR = da_ExecSQL(strSQL)
+            b.Add(strSQL)
+            INSERT_GR = b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             INSERT_GR = False
@@ -161,49 +165,50 @@ Partial Public Class clsTransaction
                               Optional ByVal dsPost As DataSet = Nothing, Optional ByVal dsPost2 As DataSet = Nothing) As Boolean
         Dim strSQL As String = ""
         Dim dtTemp As DataTable
+        Dim b As New clsSqlBatch
         Try
             dtTemp = pi_dsData.Tables(0)
             If dtTemp.Rows.Count > 0 Then
                 strSQL = "UPDATE T_GR SET " & _
-                 "GRDate=" & pc_StrToSQL(dtTemp.Rows(0).Item("GRDate")) & ", " & _
-                 "SupplierID=" & pc_StrToSQL(dtTemp.Rows(0).Item("SupplierID")) & ", " & _
-                 "SupplierName=" & pc_StrToSQL(dtTemp.Rows(0).Item("SupplierName")) & ", " & _
-                 "BranchID=" & pc_StrToSQL(dtTemp.Rows(0).Item("BranchID")) & ", " & _
-                 "BranchName=" & pc_StrToSQL(dtTemp.Rows(0).Item("BranchName")) & ", " & _
-                 "PONo=" & pc_StrToSQL(dtTemp.Rows(0).Item("PONo")) & ", " & _
-                 "PODate=" & pc_StrToSQL(dtTemp.Rows(0).Item("PODate")) & ", " & _
-                 "RefNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("RefNo")) & ", " & _
-                 "DeliveryBy=" & pc_StrToSQL(dtTemp.Rows(0).Item("DeliveryBy")) & ", " & _
-                 "VehicleNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("VehicleNo")) & ", " & _
-                 "ReceiveBy=" & pc_StrToSQL(dtTemp.Rows(0).Item("ReceiveBy")) & ", " & _
-                 "Remark=" & pc_StrToSQL(dtTemp.Rows(0).Item("Remark")) & ", " & _
-                 "Consigment=" & pc_StrToSQL(dtTemp.Rows(0).Item("Consigment")) & ", " & _
-                 "ConsBeginDate=" & pc_StrToSQL(dtTemp.Rows(0).Item("ConsBeginDate")) & ", " & _
-                 "ConsEndDate=" & pc_StrToSQL(dtTemp.Rows(0).Item("ConsEndDate")) & ", " & _
-                 "TotalTransaction=" & pc_StrToSQL(dtTemp.Rows(0).Item("TotalTransaction")) & ", " & _
-                 "DiscRate=" & pc_StrToSQL(dtTemp.Rows(0).Item("DiscRate")) & ", " & _
-                 "DiscAmount=" & pc_StrToSQL(dtTemp.Rows(0).Item("DiscAmount")) & ", " & _
-                 "DiscAmount1=" & pc_StrToSQL(dtTemp.Rows(0).Item("DiscAmount1")) & ", " & _
-                 "TaxRate=" & pc_StrToSQL(dtTemp.Rows(0).Item("TaxRate")) & ", " & _
-                 "TaxAmount=" & pc_StrToSQL(dtTemp.Rows(0).Item("TaxAmount")) & ", " & _
-                 "FinalTotal=" & pc_StrToSQL(dtTemp.Rows(0).Item("FinalTotal")) & ", " & _
-                 "StsActive=" & pc_StrToSQL(dtTemp.Rows(0).Item("StsActive")) & ", " & _
-                 "StsPosted=" & pc_StrToSQL(dtTemp.Rows(0).Item("StsPosted")) & ", " & _
-                 "PostedUser=" & pc_StrToSQL(dtTemp.Rows(0).Item("PostedUser")) & ", " & _
-                 "PostedDate=" & pc_StrToSQL(dtTemp.Rows(0).Item("PostedDate")) & ", " & _
-                 "UpdateUser=" & pc_StrToSQL(dtTemp.Rows(0).Item("UpdateUser")) & ", " & _
-                 "UpdateDate=" & pc_StrToSQL(dtTemp.Rows(0).Item("UpdateDate")) & ", " & _
-                 "SlocID=" & pc_StrToSQL(dtTemp.Rows(0).Item("SlocID"))
-                strSQL &= " WHERE GRNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("GRNo"))
+                 "GRDate=" & b.P(dtTemp.Rows(0).Item("GRDate")) & ", " & _
+                 "SupplierID=" & b.P(dtTemp.Rows(0).Item("SupplierID")) & ", " & _
+                 "SupplierName=" & b.P(dtTemp.Rows(0).Item("SupplierName")) & ", " & _
+                 "BranchID=" & b.P(dtTemp.Rows(0).Item("BranchID")) & ", " & _
+                 "BranchName=" & b.P(dtTemp.Rows(0).Item("BranchName")) & ", " & _
+                 "PONo=" & b.P(dtTemp.Rows(0).Item("PONo")) & ", " & _
+                 "PODate=" & b.P(dtTemp.Rows(0).Item("PODate")) & ", " & _
+                 "RefNo=" & b.P(dtTemp.Rows(0).Item("RefNo")) & ", " & _
+                 "DeliveryBy=" & b.P(dtTemp.Rows(0).Item("DeliveryBy")) & ", " & _
+                 "VehicleNo=" & b.P(dtTemp.Rows(0).Item("VehicleNo")) & ", " & _
+                 "ReceiveBy=" & b.P(dtTemp.Rows(0).Item("ReceiveBy")) & ", " & _
+                 "Remark=" & b.P(dtTemp.Rows(0).Item("Remark")) & ", " & _
+                 "Consigment=" & b.P(dtTemp.Rows(0).Item("Consigment")) & ", " & _
+                 "ConsBeginDate=" & b.P(dtTemp.Rows(0).Item("ConsBeginDate")) & ", " & _
+                 "ConsEndDate=" & b.P(dtTemp.Rows(0).Item("ConsEndDate")) & ", " & _
+                 "TotalTransaction=" & b.P(dtTemp.Rows(0).Item("TotalTransaction")) & ", " & _
+                 "DiscRate=" & b.P(dtTemp.Rows(0).Item("DiscRate")) & ", " & _
+                 "DiscAmount=" & b.P(dtTemp.Rows(0).Item("DiscAmount")) & ", " & _
+                 "DiscAmount1=" & b.P(dtTemp.Rows(0).Item("DiscAmount1")) & ", " & _
+                 "TaxRate=" & b.P(dtTemp.Rows(0).Item("TaxRate")) & ", " & _
+                 "TaxAmount=" & b.P(dtTemp.Rows(0).Item("TaxAmount")) & ", " & _
+                 "FinalTotal=" & b.P(dtTemp.Rows(0).Item("FinalTotal")) & ", " & _
+                 "StsActive=" & b.P(dtTemp.Rows(0).Item("StsActive")) & ", " & _
+                 "StsPosted=" & b.P(dtTemp.Rows(0).Item("StsPosted")) & ", " & _
+                 "PostedUser=" & b.P(dtTemp.Rows(0).Item("PostedUser")) & ", " & _
+                 "PostedDate=" & b.P(dtTemp.Rows(0).Item("PostedDate")) & ", " & _
+                 "UpdateUser=" & b.P(dtTemp.Rows(0).Item("UpdateUser")) & ", " & _
+                 "UpdateDate=" & b.P(dtTemp.Rows(0).Item("UpdateDate")) & ", " & _
+                 "SlocID=" & b.P(dtTemp.Rows(0).Item("SlocID"))
+                strSQL &= " WHERE GRNo=" & b.P(dtTemp.Rows(0).Item("GRNo"))
 
-                strSQL = strSQL & SQL_DELI & "DELETE FROM T_GRDetail WHERE GRNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("GRNo"))
+                strSQL = strSQL & SQL_DELI & "DELETE FROM T_GRDetail WHERE GRNo=" & b.P(dtTemp.Rows(0).Item("GRNo"))
                 If pi_dsDataCons IsNot Nothing Then
-                    strSQL = strSQL & SQL_DELI & "DELETE FROM T_GRDetailCons WHERE GRNo=" & pc_StrToSQL(dtTemp.Rows(0).Item("GRNo"))
+                    strSQL = strSQL & SQL_DELI & "DELETE FROM T_GRDetailCons WHERE GRNo=" & b.P(dtTemp.Rows(0).Item("GRNo"))
                 End If
             End If
             dtTemp = Nothing
 
-            Dim lo_lines As String = GRInsertSQL(pi_dsData, pi_dsDataDetail, pi_dsDataCons)
+            Dim lo_lines As String = GRInsertSQL(b, pi_dsData, pi_dsDataDetail, pi_dsDataCons)
             If lo_lines <> "" Then strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & lo_lines
 
             If dsPost IsNot Nothing AndAlso dsPost2 IsNot Nothing Then
@@ -211,7 +216,8 @@ Partial Public Class clsTransaction
                 If lo_post <> "" Then strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & lo_post
             End If
 
-            UPDATE_GR = da_ExecSQL(strSQL)
+            b.Add(strSQL)
+            UPDATE_GR = b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             UPDATE_GR = False
@@ -225,15 +231,16 @@ Partial Public Class clsTransaction
     Public Function INSERT_PRET(ByVal pi_dsData As DataSet, ByVal pi_dsDataDetail As DataSet) As Boolean
         Dim ls_Sql As String = ""
         Dim nCtr As Integer
+        Dim b As New clsSqlBatch
         Try
             With pi_dsData.Tables(0)
                 If .Rows.Count > 0 Then
-                    ls_Sql = PurchInsertSQL("T_PurchaseReturn", pi_dsData.Tables(0), 0, "PRetNo", "PRetDate", "SupplierID", "SupplierName", _
+                    ls_Sql = PurchInsertSQL(b, "T_PurchaseReturn", pi_dsData.Tables(0), 0, "PRetNo", "PRetDate", "SupplierID", "SupplierName", _
                                 "BranchID", "BranchName", "GRNo", "GRDate", "Remark", "TotalTransaction", "DiscRate", "DiscAmount", _
                                 "DiscAmount1", "TaxRate", "TaxAmount", "FinalAmount", "StsActive", "StsPInv", "StsPosted", _
                                 "EntryUser", "EntryDate", "PostedUser", "PostedDate", "SlocID")
                     If Trim(.Rows(0).Item("GRNo") & "") <> "" Then
-                        ls_Sql = ls_Sql & SQL_DELI & " UPDATE T_GR SET StsPReturn= 1 WHERE GRNo=" & pc_StrToSQL(.Rows(0).Item("GRNo"))
+                        ls_Sql = ls_Sql & SQL_DELI & " UPDATE T_GR SET StsPReturn= 1 WHERE GRNo=" & b.P(.Rows(0).Item("GRNo"))
                     End If
                 End If
             End With
@@ -241,12 +248,13 @@ Partial Public Class clsTransaction
             With pi_dsDataDetail.Tables(0)
                 For nCtr = 0 To .Rows.Count - 1
                     ls_Sql = ls_Sql & IIf(ls_Sql = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PurchaseReturnDetail", pi_dsDataDetail.Tables(0), nCtr, "PRetNo", "ItemID", "ItemName", "UOM", _
+                             PurchInsertSQL(b, "T_PurchaseReturnDetail", pi_dsDataDetail.Tables(0), nCtr, "PRetNo", "ItemID", "ItemName", "UOM", _
                                             "Qty", "Price", "DiscRate", "DiscAmount", "DetailAmount")
                 Next
             End With
 
-            INSERT_PRET = da_ExecSQL(ls_Sql)
+            b.Add(ls_Sql)
+            INSERT_PRET = b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             INSERT_PRET = False
@@ -260,17 +268,18 @@ Partial Public Class clsTransaction
     Public Function INSERT_PINV(ByVal pi_dsData As DataSet, ByVal pi_dsDataGR As DataSet, ByVal pi_dsDataGRDet As DataSet, ByVal pi_dsDataPRet As DataSet, ByVal pi_dsDataPRetDet As DataSet) As Boolean
         Dim strSQL As String = ""
         Dim lnRow As Integer
+        Dim b As New clsSqlBatch
         Try
             With pi_dsData.Tables(0)
                 If .Rows.Count > 0 Then
                     If .Rows(0).Item("StsPosted") = 1 Then
-                        strSQL = PurchInsertSQL("T_PInv", pi_dsData.Tables(0), 0, "PInvNo", "PInvDate", "SupplierID", "SupplierName", _
+                        strSQL = PurchInsertSQL(b, "T_PInv", pi_dsData.Tables(0), 0, "PInvNo", "PInvDate", "SupplierID", "SupplierName", _
                                     "BranchID", "BranchName", "NoInvSupplier1", "NoInvTax", "TermOfPayment", "TotalTransactionGR", _
                                     "TotalTransactionPRet", "DiscRate", "DiscAmount", "TaxRate", "TaxAmount", "PPHRate", "PPHAmount", _
                                     "MailerRefNo", "MailerBillNo", "MailerCharge", "BankID", "BankCharge", "FinalAmountPInv", _
                                     "FinalAmountDN", "FinalAmount", "Remark", "StsPosted", "EntryUser", "EntryDate", "PostedUser", "PostedDate")
                     Else
-                        strSQL = PurchInsertSQL("T_PInv", pi_dsData.Tables(0), 0, "PInvNo", "PInvDate", "SupplierID", "SupplierName", _
+                        strSQL = PurchInsertSQL(b, "T_PInv", pi_dsData.Tables(0), 0, "PInvNo", "PInvDate", "SupplierID", "SupplierName", _
                                     "BranchID", "BranchName", "NoInvSupplier1", "NoInvTax", "TermOfPayment", "TotalTransactionGR", _
                                     "TotalTransactionPRet", "DiscRate", "DiscAmount", "TaxRate", "TaxAmount", "PPHRate", "PPHAmount", _
                                     "MailerRefNo", "MailerBillNo", "MailerCharge", "BankID", "BankCharge", "FinalAmountPInv", _
@@ -282,17 +291,17 @@ Partial Public Class clsTransaction
             With pi_dsDataGR.Tables(0)
                 For lnRow = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PInvGR", pi_dsDataGR.Tables(0), lnRow, "PInvNo", "GRNo", "GRDate", "BranchID", "BranchName", _
+                             PurchInsertSQL(b, "T_PInvGR", pi_dsDataGR.Tables(0), lnRow, "PInvNo", "GRNo", "GRDate", "BranchID", "BranchName", _
                                             "RefNo", "DeliveryBy", "VehicleNo", "ReceiveBy", "Remark", "StsTaxInclude", "TotalTransaction", _
                                             "DiscRate", "DiscAmount", "DiscAmount1", "TaxRate", "TaxAmount", "FinalTotal")
-                    strSQL = strSQL & SQL_DELI & " UPDATE T_GR SET StsPInv= 1 WHERE GRNo=" & pc_StrToSQL(.Rows(lnRow).Item("GRNo"))
+                    strSQL = strSQL & SQL_DELI & " UPDATE T_GR SET StsPInv= 1 WHERE GRNo=" & b.P(.Rows(lnRow).Item("GRNo"))
                 Next
             End With
 
             With pi_dsDataGRDet.Tables(0)
                 For lnRow = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PInvGRDetail", pi_dsDataGRDet.Tables(0), lnRow, "PInvNo", "GRNo", "ItemID", "ItemName", "UOM", _
+                             PurchInsertSQL(b, "T_PInvGRDetail", pi_dsDataGRDet.Tables(0), lnRow, "PInvNo", "GRNo", "ItemID", "ItemName", "UOM", _
                                             "Qty", "Price", "DiscRate1", "DiscRate2", "DiscAmount", "Total")
                 Next
             End With
@@ -300,22 +309,23 @@ Partial Public Class clsTransaction
             With pi_dsDataPRet.Tables(0)
                 For lnRow = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PInvReturn", pi_dsDataPRet.Tables(0), lnRow, "PInvNo", "PRetNo", "PRetDate", "BranchID", "BranchName", _
+                             PurchInsertSQL(b, "T_PInvReturn", pi_dsDataPRet.Tables(0), lnRow, "PInvNo", "PRetNo", "PRetDate", "BranchID", "BranchName", _
                                             "GRNo", "GRDate", "Remark", "Amount", "DiscRate", "DiscAmount", "DiscAmount1", "TaxRate", _
                                             "TaxAmount", "FinalTotal")
-                    strSQL = strSQL & SQL_DELI & " UPDATE T_PurchaseReturn SET StsPInv= 1 WHERE PRetNo=" & pc_StrToSQL(.Rows(lnRow).Item("PRetNo"))
+                    strSQL = strSQL & SQL_DELI & " UPDATE T_PurchaseReturn SET StsPInv= 1 WHERE PRetNo=" & b.P(.Rows(lnRow).Item("PRetNo"))
                 Next
             End With
 
             With pi_dsDataPRetDet.Tables(0)
                 For lnRow = 0 To .Rows.Count - 1
                     strSQL = strSQL & IIf(strSQL = "", "", SQL_DELI) & _
-                             PurchInsertSQL("T_PInvReturnDetail", pi_dsDataPRetDet.Tables(0), lnRow, "PInvNo", "PRetNo", "ItemID", "ItemName", _
+                             PurchInsertSQL(b, "T_PInvReturnDetail", pi_dsDataPRetDet.Tables(0), lnRow, "PInvNo", "PRetNo", "ItemID", "ItemName", _
                                             "UOM", "Qty", "Price", "DiscRate", "DiscAmount", "Total")
                 Next
             End With
 
-            INSERT_PINV = da_ExecSQL(strSQL)
+            b.Add(strSQL)
+            INSERT_PINV = b.Exec()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             INSERT_PINV = False

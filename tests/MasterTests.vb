@@ -92,47 +92,55 @@ Public Class MasterTests
                       Assert.Equal(1, N(find(id)))
                       deletes.Insert(0, Sub() Assert.True(del(id) AndAlso N(find(id)) = 0, table & " delete"))   ' sub-region before region
                   End Sub
-        Job("M_Region", "RegionID", "RegionName", {}, AddressOf M.INSERT_REGION, AddressOf M.UPDATE_REGION, Function(x) M.GET_REGION(x), AddressOf M.DELETE_REGION)
-        Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf M.INSERT_SUBREGION, AddressOf M.UPDATE_SUBREGION,
-            Function(x) M.GET_SUBREGION(x), AddressOf M.DELETE_SUBREGION)
-        Job("M_Bank", "BankID", "BankName", {}, AddressOf M.INSERT_BANK, AddressOf M.UPDATE_BANK, Function(x) M.GET_BANK(x), AddressOf M.DELETE_BANK)
-        Job("M_BranchCategory", "CategoryId", "CategoryName", {}, AddressOf M.INSERT_BRANCHCATEGORY, AddressOf M.UPDATE_BRANCHCATEGORY,
-            Function(x) M.GET_BRANCHCATEGORY(x), AddressOf M.DELETE_BRANCHCATEGORY)
-        Job("I_ItemCategory", "CategoryID", "CategoryName", {"CategoryType", "", "KomisiSalesmanRate", 1, "KomisiSalesmanAmount", 0},
-            AddressOf M.INSERT_ITEMCATEGORY, AddressOf M.UPDATE_ITEMCATEGORY, Function(x) M.GET_ITEMCATEGORY(x), AddressOf M.DELETE_ITEMCATEGORY)
-        Job("M_CardType", "CardType", "SpecialCode", {"Remark", ""}, AddressOf M.INSERT_CARDTYPE, AddressOf M.UPDATE_CARDTYPE,
-            Function(x) M.GET_CARDTYPE(x), AddressOf M.DELETE_CARDTYPE)
-        Job("M_EDC", "EDCId", "EDCName", {"Active", 1}, AddressOf M.INSERT_EDC, AddressOf M.UPDATE_EDC, Function(x) M.GET_EDC(x), AddressOf M.DELETE_EDC)
-        Job("M_Salesman", "SalesmanId", "SalesmanName", {"NoKTP", "1", "Address", "A", "Email", "", "Phone1", "", "Phone2", ""},
-            AddressOf M.INSERT_SALESMAN, AddressOf M.UPDATE_SALESMAN, Function(x) M.GET_SALESMAN(x), AddressOf M.DELETE_SALESMAN)
-        Job("M_CouponGroup", "CouponGroupID", "CouponGroupName", {"Multiple", 0}, AddressOf M.INSERT_COUPONGROUP, AddressOf M.UPDATE_COUPONGROUP,
-            Function(x) M.GET_COUPONGROUP(x), AddressOf M.DELETE_COUPONGROUP)
-        Job("M_Member", "MemberID", "MemberName", {"BarcodeNo", id, "GroupMemberID", "", "RegisterDate", Today, "ExpDate", Today.AddYears(1),
-            "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 5, "Plafond", 0,
-            "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf M.INSERT_MEMBER, AddressOf M.UPDATE_MEMBER,
-            Function(x) M.GET_MEMBER(x), AddressOf M.DELETE_MEMBER)
-        deletes.ForEach(Sub(d) d())
+        Try
+            Job("M_Region", "RegionID", "RegionName", {}, AddressOf M.INSERT_REGION, AddressOf M.UPDATE_REGION, Function(x) M.GET_REGION(x), AddressOf M.DELETE_REGION)
+            Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf M.INSERT_SUBREGION, AddressOf M.UPDATE_SUBREGION,
+                Function(x) M.GET_SUBREGION(x), AddressOf M.DELETE_SUBREGION)
+            Job("M_Bank", "BankID", "BankName", {}, AddressOf M.INSERT_BANK, AddressOf M.UPDATE_BANK, Function(x) M.GET_BANK(x), AddressOf M.DELETE_BANK)
+            Job("M_BranchCategory", "CategoryId", "CategoryName", {}, AddressOf M.INSERT_BRANCHCATEGORY, AddressOf M.UPDATE_BRANCHCATEGORY,
+                Function(x) M.GET_BRANCHCATEGORY(x), AddressOf M.DELETE_BRANCHCATEGORY)
+            Job("I_ItemCategory", "CategoryID", "CategoryName", {"CategoryType", "", "KomisiSalesmanRate", 1, "KomisiSalesmanAmount", 0},
+                AddressOf M.INSERT_ITEMCATEGORY, AddressOf M.UPDATE_ITEMCATEGORY, Function(x) M.GET_ITEMCATEGORY(x), AddressOf M.DELETE_ITEMCATEGORY)
+            Job("M_CardType", "CardType", "SpecialCode", {"Remark", ""}, AddressOf M.INSERT_CARDTYPE, AddressOf M.UPDATE_CARDTYPE,
+                Function(x) M.GET_CARDTYPE(x), AddressOf M.DELETE_CARDTYPE)
+            Job("M_EDC", "EDCId", "EDCName", {"Active", 1}, AddressOf M.INSERT_EDC, AddressOf M.UPDATE_EDC, Function(x) M.GET_EDC(x), AddressOf M.DELETE_EDC)
+            Job("M_Salesman", "SalesmanId", "SalesmanName", {"NoKTP", "1", "Address", "A", "Email", "", "Phone1", "", "Phone2", ""},
+                AddressOf M.INSERT_SALESMAN, AddressOf M.UPDATE_SALESMAN, Function(x) M.GET_SALESMAN(x), AddressOf M.DELETE_SALESMAN)
+            Job("M_CouponGroup", "CouponGroupID", "CouponGroupName", {"Multiple", 0}, AddressOf M.INSERT_COUPONGROUP, AddressOf M.UPDATE_COUPONGROUP,
+                Function(x) M.GET_COUPONGROUP(x), AddressOf M.DELETE_COUPONGROUP)
+            Job("M_Member", "MemberID", "MemberName", {"BarcodeNo", id, "GroupMemberID", "", "RegisterDate", Today, "ExpDate", Today.AddYears(1),
+                "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 5, "Plafond", 0,
+                "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf M.INSERT_MEMBER, AddressOf M.UPDATE_MEMBER,
+                Function(x) M.GET_MEMBER(x), AddressOf M.DELETE_MEMBER)
+            deletes.ForEach(Sub(d) d())
+        Finally
+            Purge("M_Member.MemberID", "M_CouponGroup.CouponGroupID", "M_Salesman.SalesmanId", "M_EDC.EDCId", "M_CardType.CardType",
+                  "I_ItemCategory.CategoryID", "M_BranchCategory.CategoryId", "M_Bank.BankID", "M_SubRegion.SubRegionID", "M_Region.RegionID")
+        End Try
     End Sub
 
     <Fact>
     Public Sub UnitsOfMeasureAndIsmartItemsAreAddedAndDeleted()
         ' frmMas_UOM only adds and deletes; frmMas_IsmartItem keys a row by product, voucher type and amount.
-        Assert.True(M.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", K)))
-        Assert.Equal(1, N(M.GET_UOM(K)))
-        Assert.True(M.DELETE_UOM(K))
-        Assert.Equal(0, N(M.GET_UOM(K)))
-
-        Dim kv() As Object = {"Product", K, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
-                              "ItemID", "", "StsActive", 1}
-        Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
-        Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", K, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
-                                             "Amount", 20000, "ItemID", "", "StsActive", 1)))
-        kv(7) = "Ten thousand"
-        Assert.True(M.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
-        Assert.Equal("Ten thousand", Trim(M.GET_ISMARTITEM(K, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
-        Assert.True(M.DELETE_ISMARTITEM(K, "V10", 10000))
-        Assert.Equal(1, N(M.GET_ISMARTITEM(K)))   ' only the V10 row is gone
-        Assert.True(M.DELETE_ISMARTITEM(K, "V20", 20000))
+        Try
+            Assert.True(M.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", K)))
+            Assert.Equal(1, N(M.GET_UOM(K)))
+            Assert.True(M.DELETE_UOM(K))
+            Assert.Equal(0, N(M.GET_UOM(K)))
+            Dim kv() As Object = {"Product", K, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
+                                  "ItemID", "", "StsActive", 1}
+            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
+            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", K, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
+                                                 "Amount", 20000, "ItemID", "", "StsActive", 1)))
+            kv(7) = "Ten thousand"
+            Assert.True(M.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
+            Assert.Equal("Ten thousand", Trim(M.GET_ISMARTITEM(K, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
+            Assert.True(M.DELETE_ISMARTITEM(K, "V10", 10000))
+            Assert.Equal(1, N(M.GET_ISMARTITEM(K)))   ' only the V10 row is gone
+            Assert.True(M.DELETE_ISMARTITEM(K, "V20", 20000))
+        Finally
+            Purge("M_IsmartItem.Product", "I_UnitOfMeasure.UOM")
+        End Try
     End Sub
 
     <Fact>
@@ -419,8 +427,9 @@ Public Class MasterTests
             Assert.True(M.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
             Assert.Equal(1, N(M.GET_CUSTOMER(cust)))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
-            Assert.True(M.UPDATE_CUSTOMER(CustRow, Add(Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID), "CustomerId", cust, "BranchId", K & "B")))
-            Assert.Equal(2, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+            Assert.True(M.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", K & "B")))
+            Assert.Equal(K & "B", Trim(Scalar("SELECT MAX(BranchId) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)) & ""))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
             Assert.True(M.DELETE_CUSTOMER(cust))
             Assert.Equal(0, N(M.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
         Finally
@@ -571,34 +580,27 @@ Public Class MasterTests
         dt.Rows.Add(r)
     End Sub
 
+    ''' <summary>The DataSet frmMas_Promo.SaveData hands to SAVE_PROMO: header plus one table a tab, here one line each.</summary>
     Private Function PromoDataSet(ByVal strNo As String, ByVal name As String) As DataSet
-        Dim ds As New DataSet
-        Dim h As New DataTable("T_Promo")
-        For Each c As String In {"PromoNo", "PromoName", "PromoStructName", "Remark", "ZoneID", "GroupMemberID", "EntryUser", "UpdateUser"}
-            h.Columns.Add(c, GetType(String))
+        Dim ds As New DataSet, h As DataTable = ds.Tables.Add("T_Promo")
+        For Each c As String In {"PromoNo", "PromoName", "PromoStructName", "Remark", "ZoneID", "GroupMemberID", "EntryUser", "UpdateUser",
+                                 "EffectiveDateFrom", "EffectiveDateTo", "EffectiveTimeFrom", "EffectiveTimeTo", "EntryDate", "UpdateDate",
+                                 "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday", "MaksimalKelipatan"}
+            h.Columns.Add(c, If(h.Columns.Count < 8, GetType(String), If(h.Columns.Count < 14, GetType(Date), If(h.Columns.Count < 21, GetType(Integer), GetType(Double)))))
         Next
-        For Each c As String In {"EffectiveDateFrom", "EffectiveDateTo", "EffectiveTimeFrom", "EffectiveTimeTo", "EntryDate", "UpdateDate"}
-            h.Columns.Add(c, GetType(Date))
-        Next
-        For Each c As String In {"Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday"}
-            h.Columns.Add(c, GetType(Integer))
-        Next
-        h.Columns.Add("MaksimalKelipatan", GetType(Double))
         h.Rows.Add(strNo, name, name, "", "", "", UserID, UserID, Today, Today.AddDays(7), Today.AddHours(1), Today.AddHours(23), Now, Now,
                    1, 1, 1, 1, 1, 1, 1, 0)
-        ds.Tables.Add(h)
-        ds.Tables.Add(PromoTable("T_PromoBranch", 1, "BranchID"))
-        ds.Tables.Add(PromoTable("T_PromoLimit", 0, "PromoLimit", "PromoCount"))
-        ds.Tables.Add(PromoTable("T_PromoDiscount", 2, "ItemID", "ItemName", "UOM", "Qty", "DiscountRate"))
-        ds.Tables.Add(PromoTable("T_PromoDiscountAmount", 2, "ItemID", "ItemName", "UOM", "Qty", "DiscountAmount"))
-        ds.Tables.Add(PromoTable("T_PromoItemBuy", 2, "ItemID", "ItemName", "UOM", "Qty"))
-        ds.Tables.Add(PromoTable("T_PromoItemGet", 2, "ItemID", "ItemName", "UOM", "Qty"))
-        PromoLine(ds, "T_PromoBranch", BranchID)
-        PromoLine(ds, "T_PromoLimit", 10, 0)
-        PromoLine(ds, "T_PromoDiscount", K & "I1", "Item 1", "PCS", 1, 10)
-        PromoLine(ds, "T_PromoDiscountAmount", K & "I2", "Item 2", "PCS", 1, 500)
-        PromoLine(ds, "T_PromoItemBuy", K & "I1", "Item 1", "PCS", 2)
-        PromoLine(ds, "T_PromoItemGet", K & "I2", "Item 2", "PCS", 1)
+        Dim Tab = Sub(table As String, fixedCols As Integer, cols() As String, vals() As Object)
+                      ds.Tables.Add(PromoTable(table, fixedCols, cols))
+                      PromoLine(ds, table, vals)
+                  End Sub
+        Dim itemCols() As String = {"ItemID", "ItemName", "UOM", "Qty"}
+        Tab("T_PromoBranch", 1, {"BranchID"}, {BranchID})
+        Tab("T_PromoLimit", 0, {"PromoLimit", "PromoCount"}, {10, 0})
+        Tab("T_PromoDiscount", 2, itemCols.Concat({"DiscountRate"}).ToArray(), {K & "I1", "Item 1", "PCS", 1, 10})
+        Tab("T_PromoDiscountAmount", 2, itemCols.Concat({"DiscountAmount"}).ToArray(), {K & "I2", "Item 2", "PCS", 1, 500})
+        Tab("T_PromoItemBuy", 2, itemCols, {K & "I1", "Item 1", "PCS", 2})
+        Tab("T_PromoItemGet", 2, itemCols, {K & "I2", "Item 2", "PCS", 1})
         Return ds
     End Function
 
@@ -676,6 +678,8 @@ Public Class MasterTests
             Next
             Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z"), Row("M_Branch", "BranchId", tb, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", i1, "ZoneID", zone, "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone & "2", "ZoneName", "Z2"), Row("M_Branch", "BranchId", rb, "ZoneID", zone & "2"),
+                                      Row("I_ItemZone", "ItemId", i2, "ZoneID", zone & "2", "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
                   "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
             Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
@@ -683,7 +687,7 @@ Public Class MasterTests
             Assert.Equal(i1, Trim(dsLock.Tables(0).Rows(0)("ItemId") & ""))
             Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
         Finally
-            M.DELETE_ZONE(zone)
+            M.DELETE_ZONE(zone) : M.DELETE_ZONE(zone & "2")
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId")
         End Try
     End Sub
