@@ -37,7 +37,9 @@ Public Class clsSqlBatch
         Try
             cn.Open()
             sqlTran = cn.BeginTransaction
-            For Each strQuery As String In m_lstStatements
+            ' A statement added as a batch joined by SQL_DELI goes one statement a request too.
+            For Each strQuery As String In String.Join(SQL_DELI, m_lstStatements).Split({SQL_DELI}, StringSplitOptions.RemoveEmptyEntries)
+                If Trim(strQuery) = "" Then Continue For
                 Dim cmd As SqlCommand = NewCommand(strQuery, cn)
                 cmd.Transaction = sqlTran
                 cmd.CommandTimeout = 300
