@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Text.RegularExpressions
 ''' <summary>
 ''' A batch of statements whose values travel to the server as parameters (@p0, @p1, ...) rather
 ''' than inside the text. Exec runs the statements one by one in one committed transaction, as
@@ -21,9 +19,9 @@ Public Class clsSqlBatch
     End Sub
 
     ''' <summary>A command for the text, with the parameters that the text names.</summary>
-    Private Function NewCommand(ByVal pi_strQuery As String, ByVal pi_cn As SqlConnection) As SqlCommand
-        Dim cmd As New SqlCommand(pi_strQuery, pi_cn)
-        For Each m As Match In Regex.Matches(pi_strQuery, "@p(\d+)\b")
+    Private Function NewCommand(ByVal pi_strQuery As String, ByVal pi_cn As SqlClient.SqlConnection) As SqlClient.SqlCommand
+        Dim cmd As New SqlClient.SqlCommand(pi_strQuery, pi_cn)
+        For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(pi_strQuery, "@p(\d+)\b")
             If Not cmd.Parameters.Contains(m.Value) Then cmd.Parameters.AddWithValue(m.Value, m_lstValues(CInt(m.Groups(1).Value)))
         Next
         Return cmd
@@ -32,15 +30,15 @@ Public Class clsSqlBatch
     ''' <summary>An empty batch returns True without opening a connection.</summary>
     Public Function Exec() As Boolean
         If m_lstStatements.Count = 0 Then Return True
-        Dim cn As New SqlConnection(G_strConn)
-        Dim sqlTran As SqlTransaction = Nothing
+        Dim cn As New SqlClient.SqlConnection(G_strConn)
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
         Try
             cn.Open()
             sqlTran = cn.BeginTransaction
             ' A statement added as a batch joined by SQL_DELI goes one statement a request too.
             For Each strQuery As String In String.Join(SQL_DELI, m_lstStatements).Split({SQL_DELI}, StringSplitOptions.RemoveEmptyEntries)
                 If Trim(strQuery) = "" Then Continue For
-                Dim cmd As SqlCommand = NewCommand(strQuery, cn)
+                Dim cmd As SqlClient.SqlCommand = NewCommand(strQuery, cn)
                 cmd.Transaction = sqlTran
                 cmd.CommandTimeout = 300
                 cmd.ExecuteNonQuery()
@@ -60,8 +58,8 @@ Public Class clsSqlBatch
     ''' <summary>Reads the statements as one query; returns Nothing after an error.</summary>
     Public Function GetDS() As DataSet
         Dim dts As New DataSet
-        Dim cn As New SqlConnection(G_strConn)
-        Dim dta As New SqlDataAdapter(NewCommand(String.Join(SQL_DELI, m_lstStatements), cn))
+        Dim cn As New SqlClient.SqlConnection(G_strConn)
+        Dim dta As New SqlClient.SqlDataAdapter(NewCommand(String.Join(SQL_DELI, m_lstStatements), cn))
         Try
             dta.FillSchema(dts, SchemaType.Source)
             dta.SelectCommand.CommandTimeout = 3600

@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Backup Database: the database server writes a backup of the database into the folder given
 ''' (My.Settings.PathDBBackup), one file per run named after the database and the time.
@@ -16,7 +15,7 @@ Public Class frmBackupDatabase
             MsgBox("Fill the backup folder", MsgBoxStyle.Exclamation, "QuadeTo")
             Exit Sub
         End If
-        strFile = Path.Combine(Trim(txtPath.Text), G_strDatabaseNm & "_" & Format(pc_GetServerDateTime(), "yyyyMMdd_HHmmss") & ".bak")
+        strFile = IO.Path.Combine(Trim(txtPath.Text), G_strDatabaseNm & "_" & Format(pc_GetServerDateTime(), "yyyyMMdd_HHmmss") & ".bak")
         Me.Cursor = Cursors.WaitCursor
         If New clsMaster().BACKUP_DB(strFile) Then
             My.Settings.PathDBBackup = Trim(txtPath.Text)

@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Option Setting: the connection to the database (Connection.dat) and the till's registration
 ''' (Register.dat, through My.Settings and da_CheckRegisterFile). Closes with OK after a save.
@@ -8,7 +7,7 @@ Public Class frmSetting
     Private Sub frmSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim strServer As String = "", strUser As String = "", strPassword As String = "", strDatabase As String = ""
         Dim intWA As Integer = 0
-        If G_strMyPath = "" Then G_strMyPath = Application.StartupPath & Path.DirectorySeparatorChar
+        If G_strMyPath = "" Then G_strMyPath = Application.StartupPath & IO.Path.DirectorySeparatorChar
         da_CheckConnFile(strServer, strUser, strPassword, strDatabase, intWA)
         txtServer.Text = strServer
         txtUserName.Text = strUser
@@ -37,7 +36,7 @@ Public Class frmSetting
                 MsgBox("Branch ID and Cashier ID must be filled", MsgBoxStyle.Exclamation, "QuadeTo")
                 Exit Sub
             End If
-            Dim sw As New StreamWriter(G_strMyPath & "Connection.dat", False)
+            Dim sw As New IO.StreamWriter(G_strMyPath & "Connection.dat", False)
             sw.WriteLine(pc_Encryption(Trim(txtServer.Text)))
             sw.WriteLine(pc_Encryption(Trim(txtUserName.Text)))
             sw.WriteLine(pc_Encryption(Trim(txtPassword.Text)))

@@ -1,5 +1,3 @@
-Imports System.Data.Sql
-Imports System.Data.SqlClient
 Public Class frmTrn_SalesReturn
     Private Sub frmTrn_SalesReturn_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub

@@ -1,4 +1,3 @@
-Imports System.IO
 ''' <summary>
 ''' Shown first by MainForm: finds Connection.dat and Register.dat, builds G_strConn and tests it.
 ''' Without a working connection or till registration it opens frmSetting, and ends the program
@@ -10,7 +9,7 @@ Public Class frm_Splash
         Dim strServer As String = "", strUser As String = "", strPassword As String = "", strDatabase As String = ""
         Dim intWA As Integer = 0
 
-        G_strMyPath = Application.StartupPath & Path.DirectorySeparatorChar
+        G_strMyPath = Application.StartupPath & IO.Path.DirectorySeparatorChar
         G_appVersion = Application.ProductVersion
         lblVersion.Text = "Version " & G_appVersion
         Application.DoEvents()
