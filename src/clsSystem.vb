@@ -63,7 +63,7 @@ Public Class clsSystem
                     If .Rows.Count > 0 Then
                         For i As Integer = 0 To .Rows.Count - 1
                             pi_strSql &= IIf(pi_strSql = "", "", SQL_DELI) & " UPDATE " & O_Option.TableName & " SET " _
-                                & O_Option.IsmartTerminalID & " = " & pc_StrToSQL(.Rows(i)("ActionType")) _
+                                & O_Option.IsmartTerminalID & " = " & pc_StrToSQL(.Rows(i)(O_Option.IsmartTerminalID)) _
                                 & ", " & O_Option.IsmartActivationCode & " = " & pc_StrToSQL(.Rows(i)(O_Option.IsmartActivationCode)) _
                                 & ", " & O_Option.IsmartPIN & " = " & pc_StrToSQL(.Rows(i)(O_Option.IsmartPIN)) _
                                 & ", " & O_Option.WindowsUserID & " = " & pc_StrToSQL(.Rows(i)(O_Option.WindowsUserID)) _

@@ -3503,6 +3503,21 @@ GO
 /* One user in that group and branch. The password is stored as pc_Encryption leaves it; the
    encoding of the empty password is the empty string, so this user logs in with an empty password. */
 INSERT INTO M_User (UserId, Username, Password, JoinDate, Active, EntryUser, EntryDate) VALUES ('ADMIN', 'ADMINISTRATOR', '', GETDATE(), 1, 'ADMIN', GETDATE());
+-- The till's shifts (times on 1900-01-01; the night shift ends the next day), the card terminals
+-- that the EDC modules name, and the promo types in the order the payment screen applies them.
+INSERT INTO M_Shift (ShiftID, TimeFrom, TimeTo) VALUES ('01', '1900-01-01 07:00:00', '1900-01-01 14:59:59');
+INSERT INTO M_Shift (ShiftID, TimeFrom, TimeTo) VALUES ('02', '1900-01-01 15:00:00', '1900-01-01 22:59:59');
+INSERT INTO M_Shift (ShiftID, TimeFrom, TimeTo) VALUES ('03', '1900-01-01 23:00:00', '1900-01-02 06:59:59');
+INSERT INTO M_EDC (EDCId, EDCName, Active, EntryUser, EntryDate) VALUES ('EDC_BCA', 'BCA', 1, 'ADMIN', GETDATE());
+INSERT INTO M_EDC (EDCId, EDCName, Active, EntryUser, EntryDate) VALUES ('EDC_MANDIRI', 'MANDIRI', 1, 'ADMIN', GETDATE());
+INSERT INTO M_EDC (EDCId, EDCName, Active, EntryUser, EntryDate) VALUES ('EDC_PTM', 'PTM', 1, 'ADMIN', GETDATE());
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Discount', 1);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Discount Amount', 2);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Multi Level Price', 3);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Buy Get', 4);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Buy Get Group', 5);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Bundling', 6);
+INSERT INTO I_PromoType (PromoType, Priority) VALUES ('Purchase', 7);
 -- Item categories are of a type; no form keeps the types, so the script gives the one that a store needs.
 INSERT INTO I_ItemCategoryType (CategoryType, CategoryTypeName, EntryUser, EntryDate) VALUES ('GENERAL', 'GENERAL', 'ADMIN', GETDATE());
 INSERT INTO M_UserBranch (UserId, BranchID, UpdateUser, UpdateDate) VALUES ('ADMIN', 'B001', 'ADMIN', GETDATE());
