@@ -2232,7 +2232,7 @@ CREATE TABLE T_BPPPayment (
     POSNo varchar(50) NULL,
     POSDate datetime NULL,
     CustID varchar(50) NULL,
-    Passenger int NULL,
+    Passenger varchar(50) NULL,
     PRIMARY KEY (ID)
 );
 GO

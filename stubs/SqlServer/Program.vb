@@ -175,6 +175,28 @@ DO $$BEGIN
     CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = double precision, FUNCTION = tsql_ts_sub);
   END IF;
 END$$;
+-- SQL Server adds two datetimes by adding their offsets from 1900-01-01 (so '2026-12-15' + TimeFrom, with TimeFrom
+-- on 1900-01-01, is that date at that time of day); datetime - datetime is a datetime too, which PostgreSQL gives
+-- as an interval: an interval compared with or stored into a datetime counts from 1900-01-01.
+CREATE OR REPLACE FUNCTION tsql_ts_add_ts(timestamp, timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT $1 + ($2 - timestamp '1900-01-01')$$;
+CREATE OR REPLACE FUNCTION tsql_iv_ts(interval) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT timestamp '1900-01-01' + $1$$;
+DO $$DECLARE op text; fn text; BEGIN
+  IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'timestamp'::regtype AND oprright = 'timestamp'::regtype) THEN
+    CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = timestamp, FUNCTION = tsql_ts_add_ts, COMMUTATOR = +);
+  END IF;
+  IF NOT EXISTS (SELECT 1 FROM pg_cast WHERE castsource = 'interval'::regtype AND casttarget = 'timestamp'::regtype) THEN
+    CREATE CAST (interval AS timestamp) WITH FUNCTION tsql_iv_ts(interval) AS ASSIGNMENT;
+  END IF;
+  FOREACH op IN ARRAY ARRAY['=', '<>', '<', '>', '<=', '>='] LOOP
+    fn := 'tsql_ts_' || CASE op WHEN '=' THEN 'eq' WHEN '<>' THEN 'ne' WHEN '<' THEN 'lt' WHEN '>' THEN 'gt' WHEN '<=' THEN 'le' ELSE 'ge' END;
+    EXECUTE format('CREATE OR REPLACE FUNCTION %s(timestamp, interval) RETURNS boolean LANGUAGE sql IMMUTABLE AS $f$SELECT $1 %s timestamp ''1900-01-01'' + $2$f$', fn, op);
+    EXECUTE format('CREATE OR REPLACE FUNCTION %s(interval, timestamp) RETURNS boolean LANGUAGE sql IMMUTABLE AS $f$SELECT timestamp ''1900-01-01'' + $1 %s $2$f$', fn, op);
+    IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = op AND oprleft = 'timestamp'::regtype AND oprright = 'interval'::regtype) THEN
+      EXECUTE format('CREATE OPERATOR %s (LEFTARG = timestamp, RIGHTARG = interval, FUNCTION = %s)', op, fn);
+      EXECUTE format('CREATE OPERATOR %s (LEFTARG = interval, RIGHTARG = timestamp, FUNCTION = %s)', op, fn);
+    END IF;
+  END LOOP;
+END$$;
 -- SQL Server compares a string with a number as numbers: varchar = 5
 DO $$DECLARE op text; fn text; t text; BEGIN
   FOREACH t IN ARRAY ARRAY['integer', 'bigint', 'numeric'] LOOP

@@ -1222,7 +1222,7 @@ Public Class Session
                         c.Precision = 38 : c.Scale = If(schemaOnly, 4, 0) : unknownScale.Add(i)
                     End If
                 Case "double precision", "real" : c.Kind = "float"
-                Case "date" : c.Kind = "datetime"
+                Case "date", "interval" : c.Kind = "datetime"
                 Case "bytea" : c.Kind = "varbinary"
                 Case Else
                     If baseT.StartsWith("timestamp") Then

@@ -224,7 +224,13 @@ Public Class TdsChannel
             Case "datetime"
                 If isNull Then U8(0) : Return
                 Dim dt As DateTime
-                If TypeOf v Is DateTimeOffset Then dt = CType(v, DateTimeOffset).DateTime Else dt = Convert.ToDateTime(v)
+                If TypeOf v Is DateTimeOffset Then
+                    dt = CType(v, DateTimeOffset).DateTime
+                ElseIf TypeOf v Is TimeSpan Then
+                    dt = New DateTime(1900, 1, 1) + CType(v, TimeSpan) ' datetime - datetime: an offset from 1900-01-01
+                Else
+                    dt = Convert.ToDateTime(v)
+                End If
                 If dt < New DateTime(1753, 1, 1) Then dt = New DateTime(1753, 1, 1)
                 Dim days = CInt((dt.Date - New DateTime(1900, 1, 1)).TotalDays)
                 Dim ticks = CLng(Math.Round(dt.TimeOfDay.Ticks / 10000000.0 * 300))

@@ -515,22 +515,30 @@ Public Module Translate
         Return String.Join(", ", parts)
     End Function
 
-    ''' <summary>Finds which table in FROM [a,b) the name x refers to (by alias or name). Returns the table tokens range.</summary>
-    Private Function FindSource(t As List(Of Tok), a As Integer, b As Integer, x As String, ByRef tbl As String) As Boolean
-        For i = a To b - 1
-            If Not t(i).IsName Then Continue For
-            If i > a AndAlso (t(i - 1).IsS(".") OrElse Not (t(i - 1).IsS(",") OrElse t(i - 1).IsW("from", "join"))) Then Continue For
-            ' table name possibly qualified with dbo.
-            Dim j = i
-            While j + 2 < b AndAlso t(j + 1).IsS(".") : j += 2 : End While
-            Dim name = t(j).Text
-            Dim al As String = Nothing
-            Dim k = j + 1
-            If k < b AndAlso t(k).IsW("as") Then k += 1
-            If k < b AndAlso t(k).IsName AndAlso Not t(k).IsW("inner", "left", "right", "full", "join", "on", "where", "cross", "outer", "with", "group", "order") Then al = t(k).Text
-            If String.Equals(If(al, name), x, StringComparison.OrdinalIgnoreCase) OrElse (al Is Nothing AndAlso String.Equals(name, x, StringComparison.OrdinalIgnoreCase)) Then
-                tbl = name : Return True
-            End If
+    ''' <summary>
+    ''' Finds which table of FROM [a,b) (top level only) the UPDATE/DELETE target x refers to: the item whose
+    ''' alias, or unaliased name, is x; failing that, as SQL Server does, the one item that is table x under
+    ''' an alias. tbl gets the table name, ref the name to qualify its columns with (alias or name).
+    ''' </summary>
+    Private Function FindSource(t As List(Of Tok), a As Integer, b As Integer, x As String, ByRef tbl As String, ByRef ref As String) As Boolean
+        For pass = 1 To 2
+            Dim i = a
+            While i < b
+                If t(i).IsS("(") Then i = Match(t, i, b) + 1 : Continue While
+                If Not t(i).IsName OrElse (i > a AndAlso (t(i - 1).IsS(".") OrElse Not (t(i - 1).IsS(",") OrElse t(i - 1).IsW("from", "join")))) Then i += 1 : Continue While
+                ' table name possibly qualified with dbo.
+                Dim j = i
+                While j + 2 < b AndAlso t(j + 1).IsS(".") : j += 2 : End While
+                Dim name = t(j).Text
+                Dim al As String = Nothing
+                Dim k = j + 1
+                If k < b AndAlso t(k).IsW("as") Then k += 1
+                If k < b AndAlso t(k).IsName AndAlso Not t(k).IsW("inner", "left", "right", "full", "join", "on", "where", "cross", "outer", "with", "group", "order") Then al = t(k).Text
+                If String.Equals(If(al, name), x, StringComparison.OrdinalIgnoreCase) OrElse (pass = 2 AndAlso String.Equals(name, x, StringComparison.OrdinalIgnoreCase)) Then
+                    tbl = name : ref = If(al, name) : Return True
+                End If
+                i = j + 1
+            End While
         Next
         Return False
     End Function
@@ -553,12 +561,12 @@ Public Module Translate
             Return "UPDATE " & Ident(target) & " SET " & SetList(t, te + 1, e) & If(whereAt < 0, "", " WHERE " & Tr(t, whereAt + 1, n))
         End If
         Dim fe = If(whereAt < 0, n, whereAt)
-        Dim tbl As String = Nothing
+        Dim tbl As String = Nothing, ref As String = Nothing
         Dim sets = SetList(t, te + 1, fromAt)
         Dim fromSql = Tr(t, fromAt + 1, fe)
         Dim whereSql = If(whereAt < 0, "", Tr(t, whereAt + 1, n))
-        If FindSource(t, fromAt + 1, fe, target, tbl) Then
-            Return "UPDATE " & Ident(tbl) & " AS __u SET " & sets & " FROM " & fromSql & " WHERE __u.ctid = " & Ident(target) & ".ctid" & If(whereSql = "", "", " AND (" & whereSql & ")")
+        If FindSource(t, fromAt + 1, fe, target, tbl, ref) Then
+            Return "UPDATE " & Ident(tbl) & " AS __u SET " & sets & " FROM " & fromSql & " WHERE __u.ctid = " & Ident(ref) & ".ctid" & If(whereSql = "", "", " AND (" & whereSql & ")")
         End If
         Return "UPDATE " & Ident(target) & " SET " & sets & " FROM " & fromSql & If(whereSql = "", "", " WHERE " & whereSql)
     End Function
@@ -578,10 +586,10 @@ Public Module Translate
             Return "DELETE FROM " & Tr(t, i, n)
         End If
         Dim fe = If(whereAt < 0, n, whereAt)
-        Dim tbl As String = Nothing
+        Dim tbl As String = Nothing, ref As String = Nothing
         Dim whereSql = If(whereAt < 0, "", Tr(t, whereAt + 1, n))
-        If Not FindSource(t, fromAt + 1, fe, target, tbl) Then tbl = target
-        Return "DELETE FROM " & Ident(tbl) & " AS __d USING " & Tr(t, fromAt + 1, fe) & " WHERE __d.ctid = " & Ident(target) & ".ctid" & If(whereSql = "", "", " AND (" & whereSql & ")")
+        If Not FindSource(t, fromAt + 1, fe, target, tbl, ref) Then tbl = target : ref = target
+        Return "DELETE FROM " & Ident(tbl) & " AS __d USING " & Tr(t, fromAt + 1, fe) & " WHERE __d.ctid = " & Ident(ref) & ".ctid" & If(whereSql = "", "", " AND (" & whereSql & ")")
     End Function
 
     Private Function TrMerge(t As List(Of Tok)) As String
