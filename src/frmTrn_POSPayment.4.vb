@@ -295,6 +295,8 @@ CheckPromo:
             ' time of day is compared.
             dtTime = G_strTimeZero & " " & Format(pc_GetServerDateTime(), "HH:mm")
             intDay = pc_GetServerDateTime.DayOfWeek '0 Minggu, 1 Senin....
+            ' The promo queries number Sunday 7, and 0 means no weekday condition.
+            If intDay = 0 Then intDay = 7
 
             '-----------------------------
             '-- get promo priority data --

@@ -309,6 +309,7 @@ Partial Public Class frmTrn_POSPayment
             dtDate = Format(pc_GetServerDateTime(), "dd-MMM-yyyy")
             dtTime = G_strTimeZero & " " & Format(pc_GetServerDateTime(), "HH:mm")
             intDay = pc_GetServerDateTime.DayOfWeek
+            If intDay = 0 Then intDay = 7
 
             For Each drItem As DataRow In pi_dsData.Tables(0).Rows
                 If drItem.Item("Qty") <= 0 Then Continue For
