@@ -3,7 +3,7 @@
 ' It listens on http://127.0.0.1:18082/ServiceBPP.asmx (or --port N) and keeps its bills in a
 ' state file (default /tmp/quadeto-bpp.txt, one bill a line: ID;RefNo;CustID;Name;Amount;ProductID;
 ' Status;POSNo). Inquiry finds a bill by ID or by RefNo (with CustID when given) and answers it
-' UNPAID or already paid; Payment pays it once, for its exact amount; Commit confirms a paid bill.
+' UNPAID or already paid (Status 0 or 1, the numeric code the program stores); Payment pays it once, for its exact amount; Commit confirms a paid bill.
 ' Usage: dotnet ServiceBPP.dll [--port N] [--state FILE]
 '        dotnet ServiceBPP.dll --add RefNo CustID Name Amount [ProductID] [--state FILE]   (adds a bill)
 Imports System.IO
@@ -94,7 +94,7 @@ Module Program
         If b IsNot Nothing Then
             d("ProductID") = b.ProductID : d("ProductID2") = "" : d("ID") = b.ID : d("Amount") = b.Amount
             d("Receipt") = "BILL " & b.RefNo & "|" & b.CustID & " " & b.Name & "|AMOUNT " & b.Amount & "|STATUS " & b.Status
-            d("Status") = b.Status : d("CustID") = b.CustID : d("Qty") = "1" : d("Qty2") = "0"
+            d("Status") = If(b.Status = "UNPAID", "0", "1") : d("CustID") = b.CustID : d("Qty") = "1" : d("Qty2") = "0"
         End If
         Return d
     End Function
