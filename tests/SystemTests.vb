@@ -79,4 +79,46 @@ Public Class SystemTests
     Public Sub ServerDateTimeComesFromTheDatabase()
         Assert.InRange(pc_GetServerDateTime(), Now.AddMinutes(-5), Now.AddMinutes(5))
     End Sub
+    <Fact>
+    Public Sub OptionSettingConnectionFileReadsBackAndIsRestoredFromItsBackup()
+        Dim strOldPath As String = G_strMyPath
+        G_strMyPath = Path.Combine(Path.GetTempPath(), "quadeto_conn_" & Format(Now, "HHmmssfff")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(G_strMyPath)
+        Try
+            ' Written line by line as Option Setting writes it.
+            File.WriteAllLines(G_strMyPath & "Connection.dat", {pc_Encryption("127.0.0.1,14330"), pc_Encryption("sa"), pc_Encryption("pw"), pc_Encryption("QuadeTo"), pc_Encryption("0")})
+            Dim strServer As String = "", strUser As String = "", strPassword As String = "", strDatabase As String = ""
+            Dim intWA As Integer = -1
+            Assert.True(da_CheckConnFile(strServer, strUser, strPassword, strDatabase, intWA))
+            Assert.Equal({"127.0.0.1,14330", "sa", "pw", "QuadeTo"}, {strServer, strUser, strPassword, strDatabase})
+            Assert.Equal(0, intWA)
+            Assert.True(da_TestConnection(da_GetConnString(strServer, strUser, strPassword, strDatabase, intWA), False))
+
+            File.Delete(G_strMyPath & "Connection.dat")
+            Assert.True(da_CheckConnFile(strServer, strUser, strPassword, strDatabase, intWA))
+            Assert.Equal("QuadeTo", strDatabase)
+            File.Delete(G_strMyPath & "Connection.dat")
+            File.Delete(G_strMyPath & "Connection.dat.bak")
+            Assert.False(da_CheckConnFile(strServer, strUser, strPassword, strDatabase, intWA))
+            Assert.Equal("", strServer)
+        Finally
+            Directory.Delete(G_strMyPath, True)
+            G_strMyPath = strOldPath
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionStringUsesTheLoginOrWindowsAuthentication()
+        Assert.Equal("Persist Security Info=True;Data Source=srv;Initial Catalog=db;User ID=u;Password=p", da_GetConnString("srv", "u", "p", "db", 0))
+        Assert.Equal("Integrated Security=SSPI;Persist Security Info=False;Data Source=srv;Initial Catalog=db", da_GetConnString("srv", "u", "p", "db", 1))
+    End Sub
+
+    <Fact>
+    Public Sub ValuesWrittenIntoSqlAreQuotedAsTheDatabaseReadsThem()
+        Assert.Equal("'O''Neil''s'", pc_StrToSQL("O'Neil's"))
+        Assert.Equal("'2026-12-14'", pc_StrToSQL(New DateTime(2026, 12, 14)))
+        Assert.Equal("'2026-12-14 08:05:09'", pc_StrToSQL(New DateTime(2026, 12, 14, 8, 5, 9)))
+        Assert.Equal("NULL", pc_StrToSQL(DBNull.Value))
+        Assert.Equal("O'Neil's", Scalar("SELECT " & pc_StrToSQL("O'Neil's") & " AS V"))
+    End Sub
 End Class
