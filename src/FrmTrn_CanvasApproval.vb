@@ -152,7 +152,7 @@ Public Class FrmTrn_CanvasApproval
             If e.RowIndex >= 0 Then
                 ' The No column is filled at paint time, so numbering always runs 1, 2, 3 in
                 ' display order and is never read from the data.
-                Me.dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+                If Convert.ToString(Me.dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString((e.RowIndex + 1)) Then Me.dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR")
@@ -162,7 +162,7 @@ Public Class FrmTrn_CanvasApproval
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                Me.dg2.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+                If Convert.ToString(Me.dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString((e.RowIndex + 1)) Then Me.dg2.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR")

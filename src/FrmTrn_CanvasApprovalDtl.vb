@@ -407,6 +407,7 @@ Public Class FrmTrn_CanvasApprovalDtl
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' The form closes only after a successful save. On failure it stays open with
                     ' its data intact.
+                    Me.Close()
                     Me.Dispose()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
@@ -418,6 +419,7 @@ Public Class FrmTrn_CanvasApprovalDtl
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub dg1_CurrentCellChanged(sender As Object, e As System.EventArgs) Handles dg1.CurrentCellChanged
@@ -431,7 +433,7 @@ Public Class FrmTrn_CanvasApprovalDtl
 
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
-            If e.RowIndex >= 0 Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

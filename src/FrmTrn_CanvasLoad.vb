@@ -261,7 +261,7 @@ Public Class FrmTrn_CanvasLoad
             If e.RowIndex < 0 Then Exit Sub
             ' The row number is rewritten on every paint, so it follows the displayed order after
             ' sorting.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message(), MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -270,7 +270,7 @@ Public Class FrmTrn_CanvasLoad
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex < 0 Then Exit Sub
-            dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message(), MsgBoxStyle.Critical, "ERROR")
         End Try

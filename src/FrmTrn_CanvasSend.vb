@@ -273,7 +273,7 @@ Public Class FrmTrn_CanvasSend
             If e.RowIndex < 0 Then Exit Sub
             ' The No column is refilled at paint time, so it always shows the 1-based position,
             ' even after clearing and reloading.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try
@@ -283,7 +283,7 @@ Public Class FrmTrn_CanvasSend
         Try
             If e.RowIndex < 0 Then Exit Sub
             ' Same 1-based numbering as dg1, applied to the item lines.
-            dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

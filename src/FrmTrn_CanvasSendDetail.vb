@@ -394,7 +394,7 @@ Public Class FrmTrn_CanvasSendDetail
     End Sub
 
     Private Sub dg1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
-        If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
     Private Sub txtCanvasLoadNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCanvasLoadNo.KeyPress

@@ -709,7 +709,7 @@ Public Class frmMas_AccessGroup
             If e.RowIndex >= 0 Then
                 ' Numbering happens at paint time, so the No column follows the displayed row
                 ' order after a sort or a reload.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

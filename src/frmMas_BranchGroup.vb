@@ -569,7 +569,7 @@ Public Class frmMas_BranchGroup
             If e.RowIndex >= 0 Then
                 ' The row number is written at paint time from the row index, so row index 0 shows
                 ' 1, and the numbers follow the rows' current order.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -599,7 +599,7 @@ Public Class frmMas_BranchST
         Try
             ' Row numbers are rewritten on every paint, so they stay 1 to n after the grid is
             ' sorted.
-            If ln_index >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If ln_index >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -662,7 +662,7 @@ Public Class frmMas_BranchST
         Dim ln_index As Integer = e.RowIndex
 
         Try
-            If ln_index >= 0 Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If ln_index >= 0 AndAlso Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -696,7 +696,7 @@ Public Class frmMas_BranchST
         Dim ln_index As Integer = e.RowIndex
 
         Try
-            If ln_index >= 0 Then dgZone.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If ln_index >= 0 AndAlso Convert.ToString(dgZone.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dgZone.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -635,7 +635,7 @@ Public Class frmMas_BranchWH
             If e.RowIndex < 0 Then Exit Sub
             ' Renumbered on every paint, so the No column follows the displayed order after
             ' sorting. Row index 0 shows 1.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

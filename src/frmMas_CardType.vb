@@ -407,7 +407,7 @@ Public Class frmMas_CardType
             If e.RowIndex < 0 Then Exit Sub
             ' The row number is derived at paint time from the 1-based row index, so row index 0
             ' shows 1. It stays correct after every refill.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

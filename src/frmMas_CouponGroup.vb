@@ -393,7 +393,7 @@ Public Class frmMas_CouponGroup
             If e.RowIndex >= 0 Then
                 ' The No column is filled at paint time, 1-based by display position: row index 0
                 ' shows 1 and row index 4 shows 5. InsertGrid leaves column 0 empty.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -466,7 +466,7 @@ Public Class frmMas_EDC
             If e.RowIndex >= 0 Then
                 ' The number is written at paint time, so it follows the displayed order after
                 ' sorting by a column.
-                dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

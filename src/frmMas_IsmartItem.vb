@@ -516,7 +516,7 @@ Public Class frmMas_IsmartItem
         Try
             ' Row numbers are written at paint time, so InsertGrid leaves column 0 empty. The
             ' numbers follow the row's position on screen.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

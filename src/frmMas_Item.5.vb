@@ -181,7 +181,7 @@ Partial Public Class frmMas_Item
             ' Row numbers are written into column 0 on every paint, so they follow display
             ' position and stay 1-based after sorting or reloading: row index 0 shows 1, index 9
             ' shows 10. The check skips negative row indexes.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -189,7 +189,7 @@ Partial Public Class frmMas_Item
 
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
-            If e.RowIndex >= 0 Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -197,14 +197,14 @@ Partial Public Class frmMas_Item
 
     Private Sub dg3_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg3.RowPrePaint
         Try
-            If e.RowIndex >= 0 Then dg3.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg3.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg3.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
     Private Sub dg4_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg4.RowPrePaint
         Try
-            If e.RowIndex >= 0 Then dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg4.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

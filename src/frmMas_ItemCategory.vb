@@ -434,7 +434,7 @@ Public Class frmMas_ItemCategory
         Try
             ' Numbers are written at paint time, so the first visible data row shows 1 whatever
             ' the data order.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString((e.RowIndex + 1)) Then dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -216,6 +216,7 @@ Public Class frmMas_ItemDetailUnit
             Else
                 ' Disposing closes the dialog. Nothing is returned to the caller through
                 ' DialogResult.
+                Me.Close()
                 Me.Dispose()
             End If
         Catch ex As Exception
@@ -224,6 +225,7 @@ Public Class frmMas_ItemDetailUnit
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 #End Region

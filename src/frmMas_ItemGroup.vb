@@ -503,7 +503,7 @@ Public Class frmMas_ItemGroup
             If e.RowIndex < 0 Then Exit Sub
             ' The No column is written at paint time from the display index, so it follows the
             ' visible order after sorting or reloading. Row index 0 shows 1.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -418,6 +418,7 @@ Public Class frmMas_Member
     End Sub
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' btnExit is also the CancelButton while browsing, so Esc ends up here too.
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -468,7 +469,7 @@ Public Class frmMas_Member
             If Not e.RowIndex < 0 Then
                 ' Numbers are set at paint time, so they stay 1-based and in order after a sort,
                 ' e.g. row index 0 shows 1.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -543,7 +543,7 @@ Public Class frmMas_MemberGroup
             ' Header painting reports a negative row index.
             If Not e.RowIndex < 0 Then
                 ' Numbering follows the display position, e.g. the third visible row shows 3.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -143,7 +143,7 @@ Partial Public Class frmMas_Promo
                     ' Column 0 is rewritten with the 1-based row number on every repaint, so
                     ' numbering follows deletions. After removing row 2 of 3, the old third row
                     ' shows 2.
-                    .dg8.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                    If Convert.ToString(.dg8.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then .dg8.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
                 End If
             End With
         Catch ex As Exception

@@ -286,7 +286,7 @@ Partial Public Class frmMas_Promo
         Try
             ' Column 0 shows a 1-based row number that is recomputed on every paint, so it stays
             ' correct after rows are removed. For example, row index 0 shows 1.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Exit Sub

@@ -11,7 +11,7 @@ Partial Public Class frmMas_Promo
                 ' Column 0 holds the line number and is rewritten on every paint. Numbers stay
                 ' consecutive after rows are added or removed, so nothing may be stored in that
                 ' column.
-                row.Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(row.Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then row.Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -404,7 +404,7 @@ Dapat:
         Try
             If e.RowIndex >= 0 Then
                 Dim row As DataGridViewRow = dgDA.Rows(e.RowIndex)
-                row.Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(row.Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then row.Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

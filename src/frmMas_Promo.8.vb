@@ -354,7 +354,7 @@ Partial Public Class frmMas_Promo
         Try
             ' Column 0 is renumbered on every paint, so numbering stays 1-based and gap-free after
             ' deletes. Row index 0 shows 1.
-            If e.RowIndex >= 0 Then dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg4.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub

@@ -204,7 +204,7 @@ Partial Public Class frmMas_Promo
     Private Sub dg6_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg6.RowPrePaint
         Try
             If e.RowIndex < 0 Then Exit Sub
-            dg6.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg6.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg6.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -214,7 +214,7 @@ Partial Public Class frmMas_Promo
     Private Sub dg7_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg7.RowPrePaint
         Try
             If e.RowIndex < 0 Then Exit Sub
-            dg7.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg7.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg7.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -413,7 +413,7 @@ Partial Public Class frmMas_Promo
     Private Sub dgBGB_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dgBGB.RowPrePaint
         Try
             If e.RowIndex < 0 Then Exit Sub
-            dgBGB.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dgBGB.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dgBGB.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -423,7 +423,7 @@ Partial Public Class frmMas_Promo
     Private Sub dgBGG_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dgBGG.RowPrePaint
         Try
             If e.RowIndex < 0 Then Exit Sub
-            dgBGG.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dgBGG.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dgBGG.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -592,7 +592,7 @@ Public Class frmMas_PromoDetBuyGetGroup
                 ' Numbers every row from its current position on each paint, so the rows close up
                 ' after a removal; deleting row 2 of 3 makes the old row 3 show 2. Column 0 is
                 ' written only here, which is why data starts at column 1.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -603,7 +603,7 @@ Public Class frmMas_PromoDetBuyGetGroup
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -633,6 +633,7 @@ Public Class frmMas_PromoDetBuyGetGroup
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         Try
+            Me.Close()
             Me.Dispose()
 
         Catch ex As Exception

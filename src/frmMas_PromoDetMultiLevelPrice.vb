@@ -152,13 +152,14 @@ Public Class frmMas_PromoDetMultiLevelPrice
             Else
                 blnOK = frmMas_Promo.GridMultiLevel_Add(dsItem, dsTier)
             End If
-            If blnOK Then Dispose()
+            If blnOK Then Close() : Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        Close()
         Dispose()
     End Sub
 
@@ -186,7 +187,7 @@ Public Class frmMas_PromoDetMultiLevelPrice
     End Sub
 
     Private Sub dg1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
-        If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
 End Class

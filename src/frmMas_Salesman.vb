@@ -413,7 +413,7 @@ Public Class frmMas_Salesman
             If e.RowIndex >= 0 Then
                 ' The No column is filled at paint time, so it follows row position: row index 0
                 ' shows 1.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

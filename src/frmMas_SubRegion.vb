@@ -456,7 +456,7 @@ Public Class frmMas_SubRegion
             If e.RowIndex < 0 Then Exit Sub
 
             ' Fill row header section with row index
-            dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString((e.RowIndex + 1)) Then dg1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

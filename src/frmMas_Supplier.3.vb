@@ -114,7 +114,7 @@ Partial Public Class frmMas_Supplier
         Try
             ' Column 0 is repainted with a 1-based row number, e.g. the third visible row shows 3,
             ' so numbering follows the display order.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

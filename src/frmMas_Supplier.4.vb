@@ -189,7 +189,7 @@ Partial Public Class frmMas_Supplier
             If Not e.RowIndex < 0 Then
                 ' Column 0 is rewritten on every paint, so numbering stays 1-based and gap-free
                 ' after deletes. For example, the third visible row always shows 3.
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

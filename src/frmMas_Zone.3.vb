@@ -461,7 +461,7 @@ Partial Public Class frmMas_Zone
             If e.RowIndex >= 0 Then
                 ' Row numbers are 1-based and rewritten on every paint, so they stay sequential
                 ' after sorting. Row index 0 shows 1.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

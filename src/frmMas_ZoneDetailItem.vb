@@ -131,6 +131,7 @@ Public Class frmMas_ZoneDetailItem
                 If SaveData() Then
                     ' The dialog closes only after validation and saving both succeed; otherwise
                     ' it stays open.
+                    Close()
                     Dispose()
                 Else
                     Exit Sub
@@ -143,6 +144,7 @@ Public Class frmMas_ZoneDetailItem
         End Try
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Close()
         Dispose()
         Exit Sub
     End Sub

@@ -181,7 +181,7 @@ Public Class frmRpt_StockCard
             If e.RowIndex >= 0 Then
                 ' Numbers rows by display position on every repaint, since InsertGrid never fills
                 ' column 0; after sorting, the numbers still run 1, 2, 3 from the top.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

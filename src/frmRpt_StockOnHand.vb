@@ -191,7 +191,7 @@ Public Class frmRpt_StockOnHand
             If Not e.RowIndex < 0 Then
                 ' Row numbers are set as each row paints, so they follow the displayed position
                 ' even after the user sorts a column.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -109,7 +109,7 @@ Public Class frmSearch_Branch
     Private Sub dg1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles dg1.RowPrePaint
         Try
             If Not e.RowIndex < 0 Then
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
@@ -118,6 +118,7 @@ Public Class frmSearch_Branch
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         ' Disposing closes the dialog; the caller reads p_strID from the instance it holds.
+        Me.Close()
         Me.Dispose()
     End Sub
 

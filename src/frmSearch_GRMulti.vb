@@ -290,7 +290,7 @@ Public Class frmSearch_GRMulti
         Try
             If e.RowIndex >= 0 Then
                 ' Numbers are assigned at paint time, so they follow the displayed order.
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
@@ -299,6 +299,7 @@ Public Class frmSearch_GRMulti
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' With the flag cleared, CellValueChanged writes nothing more to dsGR.
         m_blnEditCheck = False
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub txtSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearch.KeyDown

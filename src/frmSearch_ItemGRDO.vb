@@ -170,7 +170,7 @@ Public Class frmSearch_ItemGRDO
             If Not e.RowIndex < 0 Then
                 ' Numbering at paint time keeps the No column 1-based and matched to the row
                 ' position after every reload.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
@@ -179,6 +179,7 @@ Public Class frmSearch_ItemGRDO
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         ' Disposing closes the dialog; Select relies on this after storing p_strID.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -54,12 +54,14 @@ Public Class frmSearch_ItemPOS
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         p_strItemID = ""
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If dg1.CurrentRow Is Nothing Then Exit Sub
         p_strItemID = Trim(dg1.Item(0, dg1.CurrentRow.Index).Value)
+        Me.Close()
         Me.Dispose()
     End Sub
 

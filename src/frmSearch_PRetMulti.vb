@@ -289,7 +289,7 @@ Public Class frmSearch_PRetMulti
         Try
             If e.RowIndex >= 0 Then
                 ' Numbers are assigned at paint time, so they follow the displayed order.
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
@@ -298,6 +298,7 @@ Public Class frmSearch_PRetMulti
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' With the flag cleared, CellValueChanged writes nothing more to dsPRet.
         m_blnEditCheck = False
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub txtSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSearch.KeyDown

@@ -107,7 +107,7 @@ Public Class frmSearch_PurchInvoice
                 With dg1.Rows(e.RowIndex)
                     ' The No column is filled at paint time from the row index, so it always
                     ' counts 1, 2, 3 down the grid.
-                    .Cells(0).Value = e.RowIndex + 1
+                    If Convert.ToString(.Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then .Cells(0).Value = e.RowIndex + 1
                 End With
             End If
         Catch ex As Exception
@@ -117,6 +117,7 @@ Public Class frmSearch_PurchInvoice
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Both Select and Cancel close the dialog here.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -183,6 +183,7 @@ Public Class frmTrn_BPPSwitch
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         p_strSelectedBPP = ""
+        Close()
         Dispose()
     End Sub
 
@@ -202,16 +203,20 @@ Public Class frmTrn_BPPSwitch
             p_dblAmount = 0
             If cboPayment.Text = "ISMART TOPUP" Then
                 p_strSelectedBPP = "ISMART TOPUP"
+                Close()
                 Dispose()
             ElseIf cboPayment.Text = "POS PAY (PAKET POS)" Then
                 Call SetPOSPay()
+                Close()
                 Dispose()
             ElseIf cboPayment.Text = "VOUCHER WATERBOM" Then
                 Call setWaterBom()
+                Close()
                 Dispose()
             ElseIf cboPayment.Text = "SUPERQURBAN KAMBING" Or cboPayment.Text = "SUPERQURBAN SAPI 1/7" Or _
                     cboPayment.Text = "SUPERQURBAN SAPI 1 EKOR" Then
                 Call setRZSuperQurban()
+                Close()
                 Dispose()
             ElseIf cboPayment.Text = "OTOMONTIR" Then
                 ' setCoupon must run before setOM. The coupon number comes from p_strBarcode,
@@ -219,9 +224,11 @@ Public Class frmTrn_BPPSwitch
                 ' first.
                 Call setCoupon()
                 Call setOM()
+                Close()
                 Dispose()
             ElseIf cboPayment.Text = "E-VOUCHER BBM" Then
                 Call CheckItem()
+                Close()
                 Dispose()
             Else
                 ' An empty or non-numeric amount becomes 0. Nothing below runs then, and the
@@ -235,6 +242,7 @@ Public Class frmTrn_BPPSwitch
                     ' An item from the inquiry goes to the sales screen instead of the payment
                     ' window.
                     If p_strBPPItemID <> "" Then
+                        Close()
                         Dispose()
                         Exit Sub
                     End If
@@ -291,6 +299,7 @@ Public Class frmTrn_BPPSwitch
                     End If
                     p_strReqID = ""
                     p_dblAmount = 0
+                    Close()
                     Dispose()
                 End If
             End If
@@ -349,6 +358,7 @@ Public Class frmTrn_BPPSwitch
                 p_strBPPItemID = m_strBPPItemID2
             End If
             p_dblAmount = 0
+            Close()
             Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

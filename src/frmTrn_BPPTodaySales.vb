@@ -247,7 +247,7 @@ Public Class frmTrn_BPPTodaySales
             If e.RowIndex >= 0 Then
                 ' The No column is filled when each row is painted, so its value always follows
                 ' the row's display position and is never loaded from data.
-                dg1.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -257,7 +257,7 @@ Public Class frmTrn_BPPTodaySales
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg2.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -267,7 +267,7 @@ Public Class frmTrn_BPPTodaySales
     Private Sub dg3_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg3.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg3.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg3.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg3.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

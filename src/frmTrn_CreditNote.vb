@@ -149,7 +149,7 @@ Public Class frmTrn_CreditNote
         Try
             ' The No column is filled at paint time, so it always follows the displayed row order,
             ' e.g. the third visible row shows 3.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

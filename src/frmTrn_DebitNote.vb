@@ -152,7 +152,7 @@ Public Class frmTrn_DebitNote
         Try
             If e.RowIndex < 0 Then Exit Sub
             ' Row numbers are written at paint time, so they follow display order.
-            dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(dg1_No.Index).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

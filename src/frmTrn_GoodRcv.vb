@@ -246,6 +246,7 @@ Public Class frmTrn_GoodRcv
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Exit disposes the form rather than hiding it.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -295,7 +296,7 @@ Public Class frmTrn_GoodRcv
             If e.RowIndex >= 0 Then
                 ' The number is written at paint time, so it follows the displayed order after the
                 ' user sorts a column.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -310,7 +311,7 @@ Public Class frmTrn_GoodRcv
             If e.RowIndex >= 0 Then
                 ' Numbering is assigned at paint time here as well; InsertGridDetail does not fill
                 ' this column.
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -257,7 +257,7 @@ Partial Public Class frmTrn_GoodRcvDetail
             If e.RowIndex >= 0 Then
                 ' Column 0 is renumbered on every paint, so row numbers stay in sequence after a
                 ' delete.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -119,7 +119,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         Try
             ' Column 0 is renumbered each time a row is painted, so the numbers stay in order
             ' after rows are added or removed.
-            If e.RowIndex >= 0 Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

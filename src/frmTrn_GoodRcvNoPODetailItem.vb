@@ -423,6 +423,7 @@ Public Class frmTrn_GoodRcvNoPODetailItem
                         Call InsertBlank()
                         txtItemID.Focus()
                     Else
+                        Me.Close()
                         Me.Dispose()
                     End If
                 Else
@@ -435,6 +436,7 @@ Public Class frmTrn_GoodRcvNoPODetailItem
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Call Me.Dispose()
     End Sub
 End Class

@@ -243,14 +243,14 @@ Public Class frmTrn_PB
         Try
             ' Numbers come from the row position at paint time, so they stay 1-based and
             ' sequential.
-            If e.RowIndex >= 0 Then Me.dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(Me.dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then Me.dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
-            If e.RowIndex >= 0 Then Me.dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(Me.dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then Me.dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

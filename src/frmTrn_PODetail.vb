@@ -1234,7 +1234,7 @@ Public Class frmTrn_PODetail
             ' Column 0 is rewritten on every paint with the 1-based row position. btnAdd_Click
             ' builds NoSeq as RowCount + 1, and Grid_Edit finds its row by this number, so rows
             ' renumber after a delete.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

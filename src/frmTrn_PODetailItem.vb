@@ -403,6 +403,7 @@ Public Class frmTrn_PODetailItem
                     InsertBlank()
                     txtItemID.Focus()
                 Else
+                    Me.Close()
                     Me.Dispose()
                 End If
             Else
@@ -413,6 +414,7 @@ Public Class frmTrn_PODetailItem
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
         Exit Sub
     End Sub

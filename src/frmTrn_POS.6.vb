@@ -552,6 +552,7 @@ Partial Public Class frmTrn_POS
 
             If MsgBox("Are You Sure To Exit? ", vbQuestion + vbYesNo, "Exit POS") = vbYes Then
                 ' Dispose closes the form; the following lines still run afterwards.
+                Close()
                 Dispose()
             End If
 

@@ -245,7 +245,7 @@ Partial Public Class frmTrn_POS
                 ' Row numbers are rewritten on every paint rather than stored, so they stay 1..n
                 ' after rows are deleted or restored. The first row shows 1. Negative indexes are
                 ' skipped.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
             End If
         Catch ex As Exception

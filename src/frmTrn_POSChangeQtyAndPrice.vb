@@ -44,6 +44,7 @@ Public Class frmTrn_POSChangeQtyAndPrice
     End Function
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -17,6 +17,7 @@ Public Class frmTrn_POSCoupon
     End Function
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -27,6 +28,7 @@ Public Class frmTrn_POSCoupon
             If Trim(txtCouponNo.Text) = "" Then
                 G_CouponNo = ""
                 G_CouponID = ""
+                Me.Close()
                 Me.Dispose()
                 Exit Sub
             End If
@@ -53,6 +55,7 @@ Public Class frmTrn_POSCoupon
                 G_CouponNo = Trim(.Item("CouponNo"))
                 G_CouponID = Trim(.Item("CouponGroupID"))
             End With
+            Me.Close()
             Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

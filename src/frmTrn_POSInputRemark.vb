@@ -19,12 +19,14 @@ Public Class frmTrn_POSInputRemark
     End Function
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         p_strRemark = Trim(txtRemark.Text)
         p_blnOk = True
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -22,6 +22,7 @@ Public Class frmTrn_POSMember
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         p_strMemberID = m_strMemberID
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -31,6 +32,7 @@ Public Class frmTrn_POSMember
         Try
             If Trim(txtMemberID.Text) = "" Then
                 p_strMemberID = ""
+                Me.Close()
                 Me.Dispose()
                 Exit Sub
             End If
@@ -43,6 +45,7 @@ Public Class frmTrn_POSMember
                 Exit Sub
             End If
             p_strMemberID = Trim(ds.Tables(0).Rows(0).Item("MemberID"))
+            Me.Close()
             Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

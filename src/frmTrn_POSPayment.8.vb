@@ -453,6 +453,7 @@ Partial Public Class frmTrn_POSPayment
 
             ' The sale is closed, so the register starts a new one.
             If m_strSelectedBPP = "" Then frmTrn_POS.InsertBlank()
+            Me.Close()
             Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

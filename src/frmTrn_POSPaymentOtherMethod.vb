@@ -56,9 +56,9 @@ Public Class frmTrn_POSPaymentOtherMethod
 
         Try
             Ds = objMaster.GET_EDC("", "", "", "", True)
-            CboEDC.DataSource = Ds.Tables(0)
             CboEDC.DisplayMember = "EDCName"
             CboEDC.ValueMember = "EDCId"
+            CboEDC.DataSource = Ds.Tables(0)
 
             objMaster = Nothing
             Ds = Nothing
@@ -357,6 +357,7 @@ Public Class frmTrn_POSPaymentOtherMethod
         If m_edcActive Then
             edc_Disconnect(CboEDC.SelectedValue.ToString)
         End If
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -85,6 +85,7 @@ Public Class frmTrn_POSQueue
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Cancel, Add and Restore all close the dialog through here.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -118,6 +118,7 @@ Partial Public Class frmTrn_POSTodaySales
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Closing the form disposes it, so it cannot be shown again.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -140,7 +141,7 @@ Partial Public Class frmTrn_POSTodaySales
             If e.RowIndex >= 0 Then
                 ' The number is rewritten on every paint, so it always follows the displayed
                 ' order, 1-based. For example, the third visible row shows 3.
-                dg1.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -150,7 +151,7 @@ Partial Public Class frmTrn_POSTodaySales
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg2.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -160,7 +161,7 @@ Partial Public Class frmTrn_POSTodaySales
     Private Sub dg3_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg3.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg3.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg3.Rows.Item(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg3.Rows.Item(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -31,6 +31,7 @@ Public Class frmTrn_POS_Closing
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Also runs on Esc, since this button is the form's CancelButton and the form has no
         ' control box.
+        Me.Close()
         Me.Dispose()
     End Sub
 

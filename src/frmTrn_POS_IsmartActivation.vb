@@ -19,6 +19,7 @@ Public Class frmTrn_POS_IsmartActivation
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -42,6 +43,7 @@ Public Class frmTrn_POS_IsmartActivation
             End With
             If objSystem.INSERT_OPTION(ds) = True Then
                 MsgBox("Activation saved", MsgBoxStyle.Information, "Ismart Activation")
+                Me.Close()
                 Me.Dispose()
             End If
         Catch ex As Exception

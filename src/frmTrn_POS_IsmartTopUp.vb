@@ -47,6 +47,7 @@ Public Class frmTrn_POS_IsmartTopUp
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         p_strItemID = ""
         p_strTopUpNo = ""
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -87,6 +88,7 @@ Public Class frmTrn_POS_IsmartTopUp
 
             p_strItemID = Trim(dsItem.Tables(0).Rows(0).Item("ItemID"))
             p_strTopUpNo = strTopUpNo
+            Me.Close()
             Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -210,7 +210,7 @@ Partial Public Class frmTrn_PurchInvDetail
             If e.RowIndex >= 0 Then
                 ' The number is rewritten on every repaint, so the first column always shows the
                 ' 1-based display position, even after rows are removed.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
 
         Catch ex As Exception
@@ -222,7 +222,7 @@ Partial Public Class frmTrn_PurchInvDetail
         Try
 
             If e.RowIndex >= 0 Then
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
 
         Catch ex As Exception
@@ -234,7 +234,7 @@ Partial Public Class frmTrn_PurchInvDetail
         Try
 
             If e.RowIndex >= 0 Then
-                dg3.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg3.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg3.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
 
         Catch ex As Exception
@@ -246,7 +246,7 @@ Partial Public Class frmTrn_PurchInvDetail
         Try
 
             If e.RowIndex >= 0 Then
-                dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg4.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg4.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
 
         Catch ex As Exception

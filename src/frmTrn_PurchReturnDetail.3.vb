@@ -174,7 +174,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         Try
             If e.RowIndex >= 0 Then
                 ' Row numbers are rewritten at paint time, so deleting a row needs no renumbering.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

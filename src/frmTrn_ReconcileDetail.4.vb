@@ -210,7 +210,7 @@ InsertTotal:
             If e.RowIndex >= 0 Then
                 ' The row number is rewritten on every paint, 1-based, so it stays sequential
                 ' after sorting or searching.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -234,6 +234,7 @@ InsertTotal:
                 MsgBox("Save Success", MsgBoxStyle.Information)
                 ' The list form is refreshed after this form is disposed. The rest of the handler
                 ' still runs after Dispose.
+                Me.Close()
                 Me.Dispose()
                 frmTrn_Reconcile.InsertGrid()
             Else
@@ -249,9 +250,11 @@ InsertTotal:
         Try
             ' View mode has nothing unsaved, so it closes without asking.
             If m_FormMode = FormModeEnum.Enum_View Then
+                Me.Close()
                 Me.Dispose()
             Else
                 If MsgBox("Are you sure to exit without save? ", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Exit Transaction") = vbYes Then
+                    Me.Close()
                     Me.Dispose()
                 End If
             End If

@@ -207,7 +207,7 @@ Public Class frmTrn_SO
         Try
             If e.RowIndex >= 0 Then
                 ' The row number is set at paint time, so it always follows the displayed order.
-                dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -216,7 +216,7 @@ Public Class frmTrn_SO
     Private Sub dg2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles dg2.RowPrePaint
         Try
             If e.RowIndex >= 0 Then
-                dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+                If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

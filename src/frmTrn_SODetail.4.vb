@@ -179,7 +179,7 @@ Partial Public Class frmTrn_SODetail
             ' Column 0 is rewritten on every paint with the 1-based row position, so numbering
             ' stays continuous after rows are added or deleted. For example, row index 0 shows 1
             ' and row index 4 shows 5.
-            If e.RowIndex >= 0 Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
         End Try

@@ -229,6 +229,7 @@ Public Class frmTrn_SODetailItem
                         Call InsertBlank()
                         txtItemID.Focus()
                     Else
+                        Me.Close()
                         Me.Dispose()
                     End If
                 Else
@@ -241,6 +242,7 @@ Public Class frmTrn_SODetailItem
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

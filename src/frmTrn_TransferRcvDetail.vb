@@ -247,6 +247,7 @@ Public Class frmTrn_TransferRcvDetail
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' The form closes only on success. After a failure it stays open so the user
                     ' can retry.
+                    Me.Close()
                     Me.Dispose()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
@@ -258,6 +259,7 @@ Public Class frmTrn_TransferRcvDetail
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -275,7 +277,7 @@ Public Class frmTrn_TransferRcvDetail
         Try
             ' Numbers are written at paint time from the display index, so after a sort the first
             ' visible row still shows 1.
-            If e.RowIndex >= 0 Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If e.RowIndex >= 0 AndAlso Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

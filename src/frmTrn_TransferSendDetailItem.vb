@@ -504,6 +504,7 @@ Public Class frmTrn_TransferSendDetailItem
                         InsertBlank()
                         txtItemID.Focus()
                     Else
+                        Me.Close()
                         Me.Dispose()
                     End If
                 End If
@@ -515,6 +516,7 @@ Public Class frmTrn_TransferSendDetailItem
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Esc also lands here, because the designer sets this button as the form's CancelButton.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -269,7 +269,7 @@ Public Class frmTrn_Waste
 
             ' Row numbers are set at paint time, so they always follow the current row order.
             ' Header rows have index -1 and are skipped.
-            dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg1.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -284,7 +284,7 @@ Public Class frmTrn_Waste
             End If
 
             ' Same numbering as dg1, with header rows skipped.
-            dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Convert.ToString(dg2.Rows(e.RowIndex).Cells(0).Value) <> Convert.ToString(e.RowIndex + 1) Then dg2.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

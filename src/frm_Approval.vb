@@ -23,6 +23,7 @@ Public Class frm_Approval
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         p_blnUserMasuk = False
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -38,6 +39,7 @@ Public Class frm_Approval
             End If
             P_strUserId = Trim(dsUser.Tables(0).Rows(0)("UserId"))
             p_blnUserMasuk = True
+            Me.Close()
             Me.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
