@@ -184,6 +184,18 @@ Public Class ReportTests
         AssertRow(dt.Rows(1), "Stock", 7)
         Assert.Equal("CONSOLIDATION", CStr(dt.Rows(0)("BranchID")))
     End Sub
+    <Fact>
+    Public Sub StockCoverDayGivesTheSeededBranchInItsSubRegion()
+        Dim strA As String = NewItem("A")
+        Move("B001", strA, D, "GR", 60, 60)
+        Sale("B001", D.AddDays(-1), strA, 6, 1500)
+
+        ' Print5B_SCD per item: the two dates, the branches, the mode, category types, categories, items.
+        Dim dt As DataTable = rpt.GET_RPT_SCD1(D.AddDays(-2), D, Branches("B001"), 1, "", "", InList(strA)).Tables(0)
+        Assert.Equal({"B001" & strA}, Col(dt, "BranchID", "ItemID"))
+        Assert.NotEqual("", Trim(dt.Rows(0)("SubRegionName") & ""))
+        AssertRow(dt.Rows(0), "QtyAvailable", 60, "QtySales", 6, "DaySales", 2)
+    End Sub
 #End Region
 
 #Region "Sales"
@@ -364,6 +376,55 @@ Public Class ReportTests
         Assert.Equal(1, ds.Tables(0).Rows.Count)
         AssertRow(ds.Tables(0).Rows(0), "QtyOrder", 100, "QtyGR", 50, "SLQtyPersen", 50)
         Assert.Equal(1, Document(New rptSLSupplier, ds).Rows.Count)
+    End Sub
+    <Fact>
+    Public Sub ReportListEntriesGiveTheirRowsThroughTheirGroupsFilters()
+        Dim strS As String = m_strTag & "SUP", strA As String = NewItem("A"), dtGR As Date = D.AddDays(1).AddHours(15.5)
+        Insert("M_Supplier", "SupplierId, SupplierName, Active", strS, "SUPPLIER " & strS, 1)
+        Order(strS, "P1", D.AddHours(15.5), {strA}, {10}, {8})                ' received on D + 1 at 15:30
+        Insert("T_PInv", "PInvNo, PInvDate, SupplierID, SupplierName, StsPosted", m_strTag & "PI", dtGR, strS, "SUPPLIER", 1)
+        Insert("T_PInvGR", "PInvNo, GRNo, GRDate, BranchID", m_strTag & "PI", m_strTag & "P1GR", dtGR, "B001")
+        Insert("T_PurchaseReturn", "PRetNo, PRetDate, GRNo, SupplierID, SupplierName, BranchID, StsPosted", m_strTag & "PR", dtGR, m_strTag & "P1GR", strS, "SUPPLIER", "B001", 1)
+        Insert("T_PurchaseReturnDetail", "PRetNo, ItemID, ItemName, UOM, Qty, Price", m_strTag & "PR", strA, "ITEM", "PCS", 1, 1000)
+        For Each strM As String In {"M1", "M2"}
+            Insert("S_POS", "POSNo, Sts, BranchId, POSDate, POSDateTime, MemberID, MemberName, GroupMemberID, TotalStruct", m_strTag & strM, "1", "B001", D, D.AddHours(10), m_strTag & strM, "MEMBER " & m_strTag & strM, "G", 1000)
+        Next
+
+        ' The form's selections: suppliers (SupplierId, SupplierName), members (MemberName, MemberID), no member groups.
+        Dim dsSupplier As New DataSet, dsMember As New DataSet, dsGroup As New DataSet
+        dsSupplier.Tables.Add("Selected").Columns.Add("SupplierId") : dsSupplier.Tables(0).Columns.Add("SupplierName")
+        dsSupplier.Tables(0).Rows.Add(strS, "SUPPLIER")
+        dsMember.Tables.Add("Selected").Columns.Add("MemberName") : dsMember.Tables(0).Columns.Add("MemberID")
+        dsMember.Tables(0).Rows.Add("MEMBER " & m_strTag & "M1", m_strTag & "M1")
+        dsGroup.Tables.Add("Selected").Columns.Add("GroupMemberName") : dsGroup.Tables(0).Columns.Add("GroupMemberID")
+
+        ' MainForm adds an entry per R_Report row; Print12_ExcelReport1 queries its view by the group's filters.
+        Dim dtRpt As DataTable = rpt.GET_REPORT("").Tables(0)
+        Assert.NotEmpty(dtRpt.Rows)
+        For Each dr As DataRow In dtRpt.Rows
+            Dim strID As String = dr("ReportId"), strView As String = Trim(dr("ReportView") & "")
+            Select Case CInt(dr("ReportGrp"))
+                Case 1
+                    Dim dt As DataTable = rpt.GET_RPT_DATA1(strID, dsSupplier, D.AddDays(1), D.AddDays(1), strView).Tables(0)
+                    Assert.True(dt.Rows.Count = 1 AndAlso dt.Rows(0)("SupplierID") = strS, strID)
+                Case 6
+                    Dim dt As DataTable = da_GetDS(rpt.GET_RPT_DATA6_STR(strID, dsMember, dsGroup, Branches("B001"), D, D, , , , strView)).Tables(0)
+                    Assert.Equal({m_strTag & "M1"}, Col(dt, "MemberID"))
+                Case Else
+                    Assert.True(False, strID & ": group " & dr("ReportGrp") & " has no filter form here")
+            End Select
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SalesOrdersExportHoldsTheOrdersOfItsLastDay()
+        Dim strA As String = NewItem("A")
+        Insert("T_SO", "SONo, SODate, BranchID, BranchName, CustomerID, StsPosted", m_strTag & "SO", D.AddHours(15.5), "B001", "BRANCH", "C", 1)
+        Insert("T_SODetail", "SONo, ItemID, ItemName, UOM, Qty, Price, SubTotal", m_strTag & "SO", strA, "ITEM", "PCS", 2, 1000, 2000)
+
+        ' Sales Orders exports vRptSalesOrders by branch and the day range (group 4).
+        Dim dt As DataTable = rpt.GET_RPT_DATA4("SalesOrders", Branches("B001"), D.AddDays(-1), D).Tables(0)
+        Assert.Contains(m_strTag & "SO", Col(dt, "SONo"))
     End Sub
 #End Region
 

@@ -2848,7 +2848,8 @@ WHERE i.StatusItem = 'STOCK' AND m.QtyAvailable <= 0
                            WHERE x.BranchID = m.BranchID AND x.ItemID = m.ItemID AND x.Posted = 1)
 GO
 
-/* Purchasing reports: ordered by SupplierID, GRDate and filtered on them. */
+/* Purchasing reports: ordered by SupplierID, GRDate and filtered on them; FilterDate (the document's
+   day) and SupplierID are what report group 1 filters on. */
 CREATE VIEW vRptSLSupplier AS
 SELECT p.SupplierID, p.SupplierName, p.PONo, p.PODate, d.ItemID, d.ItemName,
        d.Qty AS QtyOrder,
@@ -2873,27 +2874,27 @@ LEFT JOIN (SELECT h.PONo, gd.ItemID, SUM(gd.Qty) AS QtyGR, MAX(h.GRDate) AS Last
 GO
 
 CREATE VIEW vRptGRsum AS
-SELECT g.GRNo, g.GRDate, g.SupplierID, g.SupplierName, g.BranchID, g.BranchName, g.PONo, g.PODate, g.RefNo,
+SELECT CAST(CONVERT(date, g.GRDate) AS datetime) AS FilterDate, g.GRNo, g.GRDate, g.SupplierID, g.SupplierName, g.BranchID, g.BranchName, g.PONo, g.PODate, g.RefNo,
        g.TotalTransaction, g.DiscAmount, g.TaxAmount, g.FinalTotal, g.StsPosted
 FROM T_GR g
 GO
 
 CREATE VIEW vRptPurchInvoice AS
-SELECT i.PInvNo, i.PInvDate, i.NoInvSupplier1, i.NoInvTax, g.GRNo, g.GRDate, i.SupplierID, i.SupplierName,
+SELECT CAST(CONVERT(date, i.PInvDate) AS datetime) AS FilterDate, i.PInvNo, i.PInvDate, i.NoInvSupplier1, i.NoInvTax, g.GRNo, g.GRDate, i.SupplierID, i.SupplierName,
        g.BranchID, g.BranchName, g.FinalTotal, i.FinalAmount, i.StsPosted
 FROM T_PInvGR g
 JOIN T_PInv i ON g.PInvNo = i.PInvNo
 GO
 
 CREATE VIEW vRptPurchaseReturn AS
-SELECT r.PRetNo, r.PRetDate, r.GRNo, r.GRDate, r.SupplierID, r.SupplierName, r.BranchID, r.BranchName,
+SELECT CAST(CONVERT(date, r.PRetDate) AS datetime) AS FilterDate, r.PRetNo, r.PRetDate, r.GRNo, r.GRDate, r.SupplierID, r.SupplierName, r.BranchID, r.BranchName,
        d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price, r.FinalAmount, r.StsPosted
 FROM T_PurchaseReturn r
 JOIN T_PurchaseReturnDetail d ON r.PRetNo = d.PRetNo
 GO
 
 CREATE VIEW vRptPOvsGR AS
-SELECT g.GRNo, g.GRDate, g.PONo, g.PODate, g.SupplierID, g.SupplierName, g.BranchID, g.BranchName,
+SELECT CAST(CONVERT(date, g.GRDate) AS datetime) AS FilterDate, g.GRNo, g.GRDate, g.PONo, g.PODate, g.SupplierID, g.SupplierName, g.BranchID, g.BranchName,
        d.ItemID, d.ItemName, d.UOM,
        COALESCE((SELECT SUM(pd.Qty) FROM T_PODetail pd WHERE pd.PONo = g.PONo AND pd.ItemID = d.ItemID), 0) AS QtyPO,
        d.Qty AS QtyGR
@@ -2902,7 +2903,7 @@ JOIN T_GRDetail d ON g.GRNo = d.GRNo
 GO
 
 CREATE VIEW vRptMasterSupplier AS
-SELECT s.SupplierId AS SupplierID, s.SupplierName, s.Address, s.Phone1, s.PICName, s.TermOfPayment,
+SELECT CAST(CONVERT(date, g.GRDate) AS datetime) AS FilterDate, s.SupplierId AS SupplierID, s.SupplierName, s.Address, s.Phone1, s.PICName, s.TermOfPayment,
        g.GRNo, g.GRDate, g.BranchID, g.BranchName, g.FinalTotal
 FROM M_Supplier s
 JOIN T_GR g ON s.SupplierId = g.SupplierID
@@ -2957,20 +2958,32 @@ JOIN T_OwnUseDetail d ON o.OwnUseNo = d.OwnUseNo
 GO
 
 CREATE VIEW vRptSalesOrders AS
-SELECT s.SODate AS FilterDate, s.BranchID AS BranchId, s.BranchName, s.SONo, s.SODate, s.DeliveryDate,
+SELECT CAST(CONVERT(date, s.SODate) AS datetime) AS FilterDate, s.BranchID AS BranchId, s.BranchName, s.SONo, s.SODate, s.DeliveryDate,
        s.CustomerID, s.CustomerName, s.SalesmanID, s.SalesmanName,
        d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price, d.DiscAmount, d.SubTotal, s.StsPosted
 FROM T_SO s
 JOIN T_SODetail d ON s.SONo = d.SONo
 GO
 
-/* Purchase order lines with their supplier. */
+/* POS sales per day and item category (Report > Sales > Sales POS by Item Category). */
 CREATE VIEW vRptPoSales AS
-SELECT p.PODate AS FilterDate, p.BranchID AS BranchId, p.BranchName, p.PONo, p.PODate, p.DeliveryDate,
-       p.SupplierID, p.SupplierName,
-       d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price, d.DiscAmount, d.SubTotal, p.StsPosted
-FROM T_PO p
-JOIN T_PODetail d ON p.PONo = d.PONo
+SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.POSDate, c.CategoryType, c.CategoryID, c.CategoryName,
+       SUM(d.Qty) AS Qty, SUM(d.Discount) AS Discount, SUM(d.Subtotal) AS Subtotal
+FROM S_POSDetail d
+JOIN S_POS p ON d.POSNo = p.POSNo
+LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
+LEFT JOIN I_Item i ON d.ItemID = i.ItemId
+LEFT JOIN I_ItemCategory c ON i.CategoryId = c.CategoryID
+GROUP BY p.POSDate, p.BranchId, b.BranchName, c.CategoryType, c.CategoryID, c.CategoryName
+GO
+
+/* Member receipts (report group 6 filters them by member name, member group, branch and FilterDate). */
+CREATE VIEW vRptSalesMember AS
+SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.GroupMemberID, p.GroupMemberName, p.MemberID, p.MemberName,
+       p.POSNo, p.POSDate, p.TotalStruct
+FROM S_POS p
+LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
+WHERE p.MemberID <> ''
 GO
 
 /* ---------------------------------------------------------------------------------------------
@@ -3318,8 +3331,22 @@ GO
 INSERT INTO Config (Item, Value) VALUES ('AUTO_PR_SSD', '3');
 GO
 
-/* One branch (its ID goes into the setting form as Branch ID). */
-INSERT INTO M_Branch (BranchId, BranchName, BranchType, Active, EntryUser, EntryDate) VALUES ('B001', 'MAIN STORE', 'STORE', 1, 'ADMIN', GETDATE());
+/* One branch (its ID goes into the setting form as Branch ID), in a sub-region of a region as the
+   Store form gives a store (the Stock Cover Day reports join the branch's sub-region). */
+INSERT INTO M_Region (RegionID, RegionName, EntryUser, EntryDate) VALUES ('R01', 'REGION 1', 'ADMIN', GETDATE());
+INSERT INTO M_SubRegion (SubRegionID, SubRegionName, RegionID, EntryUser, EntryDate) VALUES ('SR01', 'SUB-REGION 1', 'R01', 'ADMIN', GETDATE());
+INSERT INTO M_Branch (BranchId, BranchName, BranchType, SubRegionID, Active, EntryUser, EntryDate) VALUES ('B001', 'MAIN STORE', 'STORE', 'SR01', 1, 'ADMIN', GETDATE());
+GO
+
+/* The database reports of the Report menu: ReportOrder picks the menu (2000s Purchasing, 4000s Other),
+   ReportGrp the filter form (1: supplier and date, 6: member, member group, branch and date); each
+   reads vRpt + ReportId. */
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('GRsum', 'Goods Receive Summary', 1, 2010);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('POvsGR', 'PO vs Goods Receive', 1, 2020);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('PurchInvoice', 'Purchase Invoice', 1, 2030);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('PurchaseReturn', 'Purchase Return', 1, 2040);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('MasterSupplier', 'Supplier Goods Receive', 1, 2050);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('SalesMember', 'Member Sales', 6, 4010);
 GO
 
 /* Every form and report key the code checks rights on (pc_IsUserValid with Me.Name or a literal). */
@@ -3492,6 +3519,7 @@ INSERT INTO MenuForm (FormName, MenuName, Module, Active) VALUES ('frm_Attendanc
 INSERT INTO MenuForm (FormName, MenuName, Module, Active) VALUES ('frm_ChangePassword', 'ChangePassword', 'System', 1);
 INSERT INTO MenuForm (FormName, MenuName, Module, Active) VALUES ('frm_Login', 'Login', 'System', 1);
 INSERT INTO MenuForm (FormName, MenuName, Module, Active) VALUES ('frm_Splash', 'Splash', 'System', 1);
+INSERT INTO MenuForm (FormName, MenuName, Module, Active) SELECT ReportId, ReportId, 'Report', 1 FROM R_Report;
 GO
 
 /* One access group with every right on every form above. */
