@@ -451,8 +451,9 @@ Public Class FrmTrn_CanvasApprovalDtl
         End Try
     End Sub
 
-    Private Sub btnSearchItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearchItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         InsertGrid()
+        InsertGridLoad()
     End Sub
 
     Private Sub dg3_CurrentCellChanged(sender As Object, e As System.EventArgs) Handles dg3.CurrentCellChanged

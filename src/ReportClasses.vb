@@ -144,6 +144,34 @@ Public Class rpt_GR
     End Property
 End Class
 
+Public Class rpt_PO
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_PO.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "QuadeTo.rpt_PO.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
 Public Class rpt_DO
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
 

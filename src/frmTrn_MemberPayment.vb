@@ -80,10 +80,12 @@ Public Class frmTrn_MemberPayment
 
         m_dblAmount = CDbl(txtMemberAmount.Text)
         ' The public fields stay readable by the caller after Dispose.
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

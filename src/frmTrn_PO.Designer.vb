@@ -104,7 +104,6 @@ Partial Class frmTrn_PO
         Me.btnPrint.Text = "&Print"
         Me.btnPrint.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Me.btnPrint.UseVisualStyleBackColor = True
-        Me.btnPrint.Visible = False
         '
         'txtSearch
         '

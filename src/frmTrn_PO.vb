@@ -171,6 +171,44 @@ Public Class frmTrn_PO
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
+    ''' <summary>
+    ''' Shows the selected order in the report viewer, as Goods Receive prints its receipt.
+    ''' </summary>
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        Dim ds As DataSet
+        Dim clsRpt As New clsReport
+        Dim paramField As CrystalDecisions.Shared.ParameterField
+        Dim paramValue As CrystalDecisions.Shared.ParameterDiscreteValue
+        Dim paramFields As New CrystalDecisions.Shared.ParameterFields
+        Try
+            If Trim(txtID.Text) = "" Then Exit Sub
+            ds = clsRpt.GET_REP_PO(Trim(txtID.Text))
+            If ds.Tables(0).Rows.Count > 0 Then
+                frmRpt_View.Show()
+                paramField = New CrystalDecisions.Shared.ParameterField
+                paramField.ParameterFieldName = "CompanyName"
+                paramValue = New CrystalDecisions.Shared.ParameterDiscreteValue
+                paramValue.Value = G_strCompanyName
+                paramField.CurrentValues.Add(paramValue)
+                paramFields.Add(paramField)
+                paramField = New CrystalDecisions.Shared.ParameterField
+                paramField.ParameterFieldName = "UserPrint"
+                paramValue = New CrystalDecisions.Shared.ParameterDiscreteValue
+                paramValue.Value = G_strUserID
+                paramField.CurrentValues.Add(paramValue)
+                paramFields.Add(paramField)
+                Dim rptPO As New rpt_PO
+                rptPO.SetDataSource(ds.Tables(0))
+                frmRpt_View.crvReport.ParameterFieldInfo = paramFields
+                frmRpt_View.crvReport.ReportSource = rptPO
+                frmRpt_View.crvReport.Refresh()
+            Else
+                MsgBox("Data Not Found", MsgBoxStyle.Information)
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        End Try
+    End Sub
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Disposing also closes the form.
         Me.Dispose()

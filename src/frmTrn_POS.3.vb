@@ -55,6 +55,8 @@ Partial Public Class frmTrn_POS
                     End If
 
                     price = dt.Rows(0).Item("SellingPrice")
+                    ' A bill's line is charged the bill's amount, which the bill service is paid.
+                    If pi_strBPPReqId <> "" Then price = pi_dblBPPAmount
 
                     If price <= 0 Then
                         MsgBox("Sales price not found", MsgBoxStyle.Information, "QuadeTo")

@@ -25,6 +25,7 @@ Partial Class frmTrn_POSMember
         Me.lblMemberName = New System.Windows.Forms.Label()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnPayment = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblMemberID
@@ -65,6 +66,14 @@ Partial Class frmTrn_POSMember
         Me.btnCancel.Text = "&Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
         '
+        'btnPayment
+        '
+        Me.btnPayment.Location = New System.Drawing.Point(105, 70)
+        Me.btnPayment.Name = "btnPayment"
+        Me.btnPayment.Size = New System.Drawing.Size(80, 30)
+        Me.btnPayment.Text = "&Payment"
+        Me.btnPayment.UseVisualStyleBackColor = True
+        '
         'frmTrn_POSMember
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -73,6 +82,7 @@ Partial Class frmTrn_POSMember
         Me.ClientSize = New System.Drawing.Size(380, 110)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.btnPayment)
         Me.Controls.Add(Me.lblMemberName)
         Me.Controls.Add(Me.txtMemberID)
         Me.Controls.Add(Me.lblMemberID)
@@ -93,4 +103,5 @@ Partial Class frmTrn_POSMember
     Friend WithEvents lblMemberName As System.Windows.Forms.Label
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnPayment As System.Windows.Forms.Button
 End Class

@@ -52,4 +52,15 @@ Public Class frmTrn_POSMember
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The member entered pays off credit or tops up a deposit: frmTrn_MemberPayment takes the
+    ''' amount, the POS saves it and prints the receipt; the sale keeps the member it had.
+    ''' </summary>
+    Private Sub btnPayment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPayment.Click
+        With frmTrn_MemberPayment
+            If Trim(txtMemberID.Text) <> "" AndAlso .SetFormMemberPayment(Trim(txtMemberID.Text)) Then .ShowDialog()
+            If .m_dblAmount > 0 Then frmTrn_POS.SetMemberPayment(.m_strMemberID, .m_dblAmount) : btnCancel_Click(btnCancel, e)
+        End With
+    End Sub
+
 End Class

@@ -36,6 +36,8 @@ Partial Public Class frmTrn_POSPayment
         Dim dblItemQty As Double
 
         Try
+            ' A bill from the Payment Point comes with bill lines (S_BPPDetail), not sale lines.
+            If m_strSelectedBPP <> "" Then Return Savedata_BPP()
             Me.Cursor = Cursors.WaitCursor
 
             dsPOS = pc_GetDSTemplate("S_POS")
@@ -410,6 +412,52 @@ Partial Public Class frmTrn_POSPayment
             Savedata = False
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Records a bill paid from the Payment Point: the S_BPP header, its bill lines as handed in and
+    ''' the payments of dg1 (with the change), under a new BPP number that the receipt prints.
+    ''' </summary>
+    Private Function Savedata_BPP() As Boolean
+        Dim tClsTrn As New clsTransaction
+        Dim dsBPP As DataSet = pc_GetDSTemplate("S_BPP")
+        Dim dsBPPPay As DataSet = pc_GetDSTemplate("S_BPPPaymentMethod")
+        Dim strPrefix As String = G_strBranchID & "-BP-" & Format(pc_GetServerDateTime(), "yyMM")
+        Dim strBPPNo As String = strPrefix & pc_GetTableAutoNo("S_BPP", "BPPNo", 5, strPrefix)
+        Dim dblChange As Double = CDbl(lblTotalPaymentAmt.Text) - CDbl(lblTotalAmt.Text)
+        Dim dr As DataRow
+        Try
+            dr = dsBPP.Tables(0).Rows.Add()
+            dr("BPPNo") = strBPPNo : dr("Sts") = "C" : dr("BranchId") = Trim(G_strBranchID)
+            dr("BPPDate") = m_dtPOSDate : dr("BPPDateTime") = pc_GetServerDateTime()
+            dr("CashierID") = Trim(G_strCashierNo) : dr("ShiftID") = m_strShiftID : dr("UserID") = Trim(G_strUserID)
+            dr("Remark") = Trim(txtRemark.Text) : dr("TotalDiscountAmount") = m_dblTotDiscAmt : dr("TotalTaxAmount") = m_dblTotTaxAmt
+            dr("TotalTransaction") = CDbl(lblSubTotalAmt.Text) + m_dblTotDiscAmt : dr("TotalStruct") = CDbl(lblTotalAmt.Text) - CDbl(lblExtraChargeAmt.Text)
+            dr("ExtraCharge") = CDbl(lblExtraChargeAmt.Text) : dr("Payment") = CDbl(lblTotalPaymentAmt.Text) : dr("Change") = dblChange
+            dr("TransactionCount") = 1
+            For Each drLine As DataRow In m_dsDataOriginal.Tables(0).Rows
+                drLine("BPPNo") = strBPPNo : drLine("BPPDate") = m_dtPOSDate
+            Next
+            For intR As Integer = 0 To dg1.RowCount - 1
+                dr = dsBPPPay.Tables(0).Rows.Add()
+                dr("BPPNo") = strBPPNo : dr("BPPDate") = m_dtPOSDate : dr("PaymentMethod") = Trim(dg1.Item(1, intR).Value)
+                dr("RefNo") = Trim(dg1.Item(3, intR).Value) : dr("EDCId") = Trim(dg1.Item(4, intR).Value)
+                dr("CardNo") = Trim(dg1.Item(6, intR).Value) : dr("CardType") = Trim(dg1.Item(7, intR).Value) : dr("VerifyNo") = Trim(dg1.Item(8, intR).Value)
+                dr("Amount") = dg1.Item(9, intR).Value : dr("ExtraChargeRate") = dg1.Item(10, intR).Value
+                dr("ExtraChargeAmount") = dg1.Item(11, intR).Value : dr("TotalAmount") = dg1.Item(2, intR).Value
+            Next
+            If dblChange > 0 Then
+                dr = dsBPPPay.Tables(0).Rows.Add()
+                dr("BPPNo") = strBPPNo : dr("BPPDate") = m_dtPOSDate : dr("PaymentMethod") = "CHANGE"
+                dr("Amount") = dblChange * -1 : dr("ExtraChargeRate") = 0 : dr("ExtraChargeAmount") = 0 : dr("TotalAmount") = dblChange * -1
+            End If
+            If tClsTrn.INSERT_BPP1(dsBPP, m_dsDataOriginal, dsBPPPay, Nothing) = False Then Return False
+            m_strPOSNo = strBPPNo
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return False
+        End Try
     End Function
 
 #End Region

@@ -462,7 +462,9 @@ Partial Public Class frmTrn_POSPayment
 
     Private Sub pdReceipt_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdReceipt.PrintPage
         Try
-            If Trim(m_strPOSNo) <> "" Then
+            If Trim(m_strPOSNo) <> "" And m_strSelectedBPP <> "" Then
+                PS_PrintReceiptBPP(Trim(m_strPOSNo), False, e, m_strReceiptExtraData)
+            ElseIf Trim(m_strPOSNo) <> "" Then
                 PS_PrintReceipt(Trim(m_strPOSNo), False, e, m_strReceiptExtraData)
             Else
                 MsgBox("Receipt can not be printed" & vbCr & "Transaction Number Not Found", MsgBoxStyle.Exclamation, "QuadeTo")

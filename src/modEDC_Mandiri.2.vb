@@ -185,6 +185,7 @@ Module modEDC_Mandiri
                         res_Mandiri.OtherAmount = 0
                     End If
                     res_Mandiri.PAN = strList(3)
+                    res_Mandiri.RespCode = strList(6)
                     res_Mandiri.ApprovalCode = strList(11)
                     res_Mandiri.TransDate = strList(8)
                     res_Mandiri.TransTime = strList(9)

@@ -38,7 +38,7 @@ Partial Module modPrintStruk
 
         Try
 
-            lr1_dstHeader = lr1_clsTransaction.GET_CANVAS1(pi_strNo, "", "", "", "", "", "", "", "", "", False, False, "", False, "")
+            lr1_dstHeader = lr1_clsTransaction.GET_CANVAS1("", "", "", "", pi_strNo, "", "", "", "", "", False, False, "", False, "")
             lr1_dstDetail = lr1_clsTransaction.GET_CANVAS2(pi_strNo, "")
 
             ' With no header row nothing but the trailing feed below is drawn.

@@ -3318,8 +3318,16 @@ GO
 INSERT INTO Config (Item, Value) VALUES ('AUTO_PR_SSD', '3');
 GO
 
+/* Reconcile shows counted and expected quantities (1 = blind count). */
+INSERT INTO Config (Item, Value) VALUES ('BLIND_SYSTEM', '0');
+GO
+
 /* One branch (its ID goes into the setting form as Branch ID). */
 INSERT INTO M_Branch (BranchId, BranchName, BranchType, Active, EntryUser, EntryDate) VALUES ('B001', 'MAIN STORE', 'STORE', 1, 'ADMIN', GETDATE());
+GO
+
+/* One storage location for the branch (Delivery Order asks for one). */
+INSERT INTO M_Sloc (SlocID, SlocName) VALUES ('SL01', 'MAIN STORAGE');
 GO
 
 /* Every form and report key the code checks rights on (pc_IsUserValid with Me.Name or a literal). */
