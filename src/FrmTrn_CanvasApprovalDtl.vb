@@ -451,7 +451,7 @@ Public Class FrmTrn_CanvasApprovalDtl
         End Try
     End Sub
 
-    Private Sub btnSearchItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub btnSearchItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanvasLoadNo.TextChanged
         InsertGrid()
         InsertGridLoad()
     End Sub

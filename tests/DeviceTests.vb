@@ -9,6 +9,7 @@ Imports System.IO
 Public Class DeviceTests
     Private Const VoucherState As String = "/tmp/quadeto-vms.txt"
     Private Const BillState As String = "/tmp/quadeto-bpp.txt"
+    Private Shared s_intBill As Integer
 
     Public Sub New()
         Database.Connect()
@@ -62,7 +63,8 @@ Public Class DeviceTests
         Assert.Equal(6, Trim(res(1)).Length)
         res = PayByCard("EDC_MANDIRI", 5000001)
         Assert.Equal("", Trim(res(1)))
-        Assert.NotEqual("", res(2))
+        ' The terminal's response code for the decline.
+        Assert.StartsWith("[51]", res(2))
     End Sub
 
     <Fact>
@@ -164,4 +166,80 @@ Public Class DeviceTests
         Assert.Equal("0", rs.Result)
         Assert.Contains("already paid", rs.Message)
     End Sub
+
+    <Fact>
+    Public Sub BillWithoutAnItemIsPaidForItsAmountAndRecordedAsAPaymentPointSale()
+        Dim strRef As String = AddBill(80000, "")
+        Dim rsp As ServiceBPP.TBPPResponse = Inquire(strRef)
+        Assert.Equal({"1", ""}, {rsp.Result, rsp.ProductID})
+        Dim trn As New clsTransaction
+        Assert.True(trn.INSERTUPDATE_BPPPAYMENT(rsp.ID, "PLN", strRef, "", rsp.Amount, rsp.Status, G_strBranchID, UserID, "", "", ""))
+
+        ' frmTrn_BPPSwitch hands its bill line to frmTrn_POSPayment; Savedata_BPP records it with the cash and change.
+        Dim strPrefix As String = G_strBranchID & "-BP-" & Format(pc_GetServerDateTime(), "yyMM")
+        Dim strNo As String = strPrefix & pc_GetTableAutoNo("S_BPP", "BPPNo", 5, strPrefix)
+        Dim dtDay As Date = pc_GetServerDateTime().Date
+        Assert.True(trn.INSERT_BPP1(Fill("S_BPP", "BPPNo,Sts,BranchId,BPPDate,BPPDateTime,CashierID,ShiftID,UserID,TotalTransaction,TotalStruct,ExtraCharge,Payment,Change,TransactionCount",
+                                         {strNo, "C", G_strBranchID, dtDay, Now, "01", "1", UserID, 80000, 80000, 0, 100000, 20000, 1}),
+                                    Fill("S_BPPDetail", "BPPNo,BPPDate,BPPProduct,BPPDescription,Qty,Price,TaxRate,TaxAmount,Subtotal,Discount", {strNo, dtDay, "PLN", strRef, 1, CDbl(rsp.Amount), 0, 0, CDbl(rsp.Amount), 0}),
+                                    Fill("S_BPPPaymentMethod", "BPPNo,BPPDate,PaymentMethod,Amount,TotalAmount", {strNo, dtDay, "CASH", 100000, 100000}, {strNo, dtDay, "CHANGE", -20000, -20000}), Nothing))
+        ' Then frmTrn_BPPSwitch commits the bill for its amount and records the answer.
+        Dim rs As ServiceBPP.TBPPResponse = New ServiceBPP.ServiceBPPSoapClient().Commit(New ServiceBPP.TBPPRequest With {.BranchID = G_strBranchID, .UserID = UserID, .RefType = "PLN", .RefNo = strRef, .ID = rsp.ID, .Amount = CDbl(rsp.Amount)})
+        Assert.Equal("1", rs.Result)
+        Assert.True(trn.INSERTUPDATE_BPPPAYMENT(rsp.ID, "PLN", strRef, "", CDbl(rsp.Amount), rs.Status, G_strBranchID, UserID, "", "", ""))
+
+        ' The receipt reads the line and payments back; the bill is paid at the service.
+        Assert.Equal(80000.0, CDbl(trn.GET_BPP2(strNo, "").Tables(0).Rows(0)("Subtotal")))
+        Assert.Equal(80000.0, CDbl(trn.GET_BPP_PAYMENT(strNo).Tables(0).Compute("SUM(TotalAmount)", "")))
+        Assert.Equal("1", Trim(Scalar("SELECT Status FROM T_BPPPayment WHERE GUID=" & pc_StrToSQL(rsp.ID))))
+        Assert.Contains("already paid", Inquire(strRef).Message)
+    End Sub
+
+    <Fact>
+    Public Sub BillWithAnItemIsSoldAtTheBillsAmountNotTheItemsPrice()
+        Dim strItem As String = "BI" & Format(Now, "MMddHHmmssfff")
+        Assert.True(da_ExecSQL("INSERT INTO I_Item (ItemId, ItemName, BaseUOM, StatusItem, BOM, Active) VALUES (" & pc_StrToSQL(strItem) & ", 'BILL ITEM', 'PCS', 'NON STOCK', 0, 1)" & SQL_DELI &
+                               "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & pc_StrToSQL(strItem) & ", " & pc_StrToSQL(G_strBranchID) & ", 0, 2500)"))
+        Dim strRef As String = AddBill(80000, strItem)
+        ' frmTrn_BPPSwitch finds the bill's item for the sale; frmTrn_POS.GetItemData prices its line at the bill's amount.
+        Dim rsp As ServiceBPP.TBPPResponse = Inquire(strRef)
+        Dim drItem As DataRow = New clsMaster().GET_ITEM_SALES(rsp.ProductID, "", "", "", "").Tables(0).Rows(0)
+        Assert.Equal(2500.0, CDbl(drItem("SellingPrice")))
+        Dim rq As New ServiceBPP.TBPPRequest With {.BranchID = G_strBranchID, .UserID = UserID, .RefNo = "", .RefType = "", .ID = rsp.ID}
+        Dim svc As New ServiceBPP.ServiceBPPSoapClient
+        ' frmTrn_POSPayment.Savedata pays the line's price: the item's own price is refused, the bill's amount pays it.
+        rq.Amount = CDbl(drItem("SellingPrice"))
+        Assert.Contains("Invalid amount", svc.Payment(rq).Message)
+        rq.Amount = CDbl(rsp.Amount)
+        Dim rs As ServiceBPP.TBPPResponse = svc.Payment(rq)
+        Assert.Equal({"1", "1"}, {rs.Result, rs.Status})
+        Dim trn As New clsTransaction
+        Assert.True(trn.INSERTUPDATE_BPPPAYMENT(rq.ID, "", "", "", rq.Amount, rs.Status, G_strBranchID, UserID, strRef & "-S", pc_GetServerDateTime().Date, ""))
+        Assert.Equal(80000.0, CDbl(trn.GET_BPPPAYMENT_BYPOSNO(strRef & "-S").Tables(0).Rows(0)("Amount")))
+    End Sub
+
+    ''' <summary>A bill on the stand-in (its state file: ID;RefNo;CustID;Name;Amount;ProductID;Status;POSNo); returns its RefNo.</summary>
+    Private Function AddBill(ByVal pi_dblAmount As Double, ByVal pi_strProductID As String) As String
+        Dim strStamp As String = Format(Now, "MMddHHmmssfff") & Threading.Interlocked.Increment(s_intBill)
+        File.AppendAllText(BillState, "8" & strStamp & ";BL" & strStamp & ";CUST" & strStamp & ";Test Customer;" & pi_dblAmount & ";" & pi_strProductID & ";UNPAID;" & vbLf)
+        Return "BL" & strStamp
+    End Function
+
+    ''' <summary>frmTrn_BPPSwitch.btnSearch_Click: the inquiry by the bill's barcode.</summary>
+    Private Function Inquire(ByVal pi_strRefNo As String) As ServiceBPP.TBPPResponse
+        Return New ServiceBPP.ServiceBPPSoapClient().Inquiry(New ServiceBPP.TBPPRequest With {.BranchID = G_strBranchID, .UserID = UserID, .RefType = "PLN", .RefNo = pi_strRefNo, .CustID = "", .ProductID = ""})
+    End Function
+
+    ''' <summary>The table's template (pc_GetDSTemplate, as the forms take it) with one row per value list.</summary>
+    Private Function Fill(ByVal pi_strTable As String, ByVal pi_strCols As String, ParamArray pi_objRows()() As Object) As DataSet
+        Dim ds As DataSet = pc_GetDSTemplate(pi_strTable)
+        For Each objRow() As Object In pi_objRows
+            Dim dr As DataRow = ds.Tables(0).Rows.Add()
+            Dim strCols() As String = pi_strCols.Split(","c)
+            For i As Integer = 0 To strCols.Length - 1
+                dr(strCols(i)) = objRow(i)
+            Next
+        Next
+        Return ds
+    End Function
 End Class

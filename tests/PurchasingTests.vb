@@ -55,6 +55,20 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub PurchaseOrderPrintsItsHeaderSupplierAndEachLine()
+        Dim strA As String = NewItem("A"), strB As String = NewItem("B")
+        Dim dsPO() As DataSet = NewPO({strA, strB}, 5, True)
+        Dim strPONo As String = dsPO(0).Tables(0).Rows(0)("PONo")
+        Assert.True(trn.INSERT_PO(dsPO(0), dsPO(1)))
+        ' frmTrn_PO.btnPrint_Click hands these rows to rpt_PO: one per line, each with the order and its supplier.
+        Dim ds As DataSet = New clsReport().GET_REP_PO(strPONo)
+        Assert.Equal({strA, strB}, Column(ds, "ItemID").OrderBy(Function(s) s).ToArray)
+        Dim drA As DataRow = ds.Tables(0).Select("ItemID='" & strA & "'")(0)
+        Assert.Equal({strPONo, "JL. A", strA & "BC"}, {Trim(drA("PONo")), Trim(drA("Address")), Trim(drA("Barcode1"))})
+        Assert.Equal({60000.0, 132000.0}, {CDbl(drA("SubTotal")), CDbl(drA("FinalTotal"))})
+    End Sub
+
+    <Fact>
     Public Sub GoodsReceivePostedAgainstThePORaisesStockAndCost()
         Dim strItem As String = NewItem("A")
         Dim strPONo As String = SavePO(strItem, 10)
