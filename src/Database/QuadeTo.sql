@@ -3331,6 +3331,10 @@ GO
 INSERT INTO Config (Item, Value) VALUES ('AUTO_PR_SSD', '3');
 GO
 
+/* Reconcile shows counted and expected quantities (1 = blind count). */
+INSERT INTO Config (Item, Value) VALUES ('BLIND_SYSTEM', '0');
+GO
+
 /* One branch (its ID goes into the setting form as Branch ID), in a sub-region of a region as the
    Store form gives a store (the Stock Cover Day reports join the branch's sub-region). */
 INSERT INTO M_Region (RegionID, RegionName, EntryUser, EntryDate) VALUES ('R01', 'REGION 1', 'ADMIN', GETDATE());
@@ -3347,6 +3351,10 @@ INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('Pur
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('PurchaseReturn', 'Purchase Return', 1, 2040);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('MasterSupplier', 'Supplier Goods Receive', 1, 2050);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('SalesMember', 'Member Sales', 6, 4010);
+GO
+
+/* One storage location for the branch (Delivery Order asks for one). */
+INSERT INTO M_Sloc (SlocID, SlocName) VALUES ('SL01', 'MAIN STORAGE');
 GO
 
 /* Every form and report key the code checks rights on (pc_IsUserValid with Me.Name or a literal). */
