@@ -337,7 +337,7 @@ Public Class frmMas_AccessGroup
             End If
 
             If m_FormMode = FormModeEnum.Enum_Add Then
-                ds = clsMaster.GET_ITEM(Trim(txtID.Text), "", "", "", "", "", "", "", "", "", "", "")
+                ds = clsMaster.GET_ACCESSGRP(Trim(txtID.Text))
 
                 If ds.Tables(0).Rows.Count > 0 Then
                     MsgBox(lblID.Text & " Duplicate Input", MsgBoxStyle.Information, strCaption)
@@ -438,8 +438,6 @@ Public Class frmMas_AccessGroup
             ds = Nothing
 
             Me.Cursor = Cursors.Default
-
-            SaveData = True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -119,7 +119,7 @@ Public Class frmMas_IsmartItem
             Me.Cursor = Cursors.WaitCursor
             pl_Search = Trim(txtSearch.Text)
 
-            ds = o_clsMst.GET_ISMARTITEM("", "", "", 0, pl_Search, "", -1)
+            ds = o_clsMst.GET_ISMARTITEM("", "", "", 0, "", pl_Search, -1)
             dg1.Rows.Clear()
             dt = ds.Tables(0)
 

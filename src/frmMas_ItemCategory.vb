@@ -140,7 +140,7 @@ Public Class frmMas_ItemCategory
                     txtName.Text = Trim(.Rows(0)("CategoryName") & "")
                     ' Selection matches on the ValueMember column CategoryType, not on the
                     ' displayed name.
-                    cboCatType.SelectedValue = Trim(.Rows(0)("CategoryType"))
+                    cboCatType.SelectedValue = Trim(.Rows(0)("CategoryType") & "")
                     txtCommRate.Text = Format(pc_FixNull(.Rows(0)("KomisiSalesmanRate"), 0), "0.##")
                     txtCommAmt.Text = Format(pc_FixNull(.Rows(0)("KomisiSalesmanAmount"), 0), "#,##0")
                     ' Stamps are shown only when a user is recorded. The date uses the dd-MMM-yyyy

@@ -149,6 +149,28 @@ Partial Public Class frmMas_PriceList
 
     End Sub
 
+    ' In browse mode an activation lists the suppliers again, so one added meanwhile shows.
+    Private Sub frmMas_PriceList_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        ' A message box of this form closing activates it too: the supplier shown before stays the
+        ' current one, and a box shown by this refresh does not start another one.
+        Static blnBusy As Boolean
+        If blnBusy Then Exit Sub
+        Try
+            blnBusy = True
+            If m_FormMode = FormModeEnum.Enum_None Then
+                Dim strID As String = Trim(txtID.Text)
+                InsertGrid()
+                For i As Integer = 0 To dg1.RowCount - 1
+                    If Trim(dg1.Item(2, i).Value) = strID Then dg1.CurrentCell = dg1.Item(2, i) : Exit For
+                Next
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        Finally
+            blnBusy = False
+        End Try
+    End Sub
+
     'tidak dipakai
     Private Sub btnItem_Click(sender As System.Object, e As System.EventArgs)
 

@@ -124,8 +124,8 @@ Partial Public Class frmMas_Supplier
                     txtName.Text = Trim(dtMas.Rows(intRow).Item("SupplierName") & "")
                     chkStsActive.Checked = IIf(dtMas.Rows(intRow).Item("Active") = 1, True, False)
 
-                    dtpRegisterDate.Value = dtMas.Rows(0).Item("RegisterDate")
-                    dtpContractDate.Value = dtMas.Rows(0).Item("ContractDate")
+                    dtpRegisterDate.Value = pc_FixNull(dtMas.Rows(0).Item("RegisterDate"), dtpRegisterDate.Value)
+                    dtpContractDate.Value = pc_FixNull(dtMas.Rows(0).Item("ContractDate"), dtpContractDate.Value)
 
                     txtPICName.Text = Trim(dtMas.Rows(intRow).Item("PICName") & "")
                     txtAddress.Text = Trim(dtMas.Rows(intRow).Item("Address") & "")
@@ -134,7 +134,7 @@ Partial Public Class frmMas_Supplier
                     ' the last item stays selected, not an empty selection.
                     For intSubRgn = 0 To cboSubRegion.Items.Count - 1
                         cboSubRegion.SelectedIndex = intSubRgn
-                        If cboSubRegion.SelectedValue = dtMas.Rows(0).Item("SubRegionID") Then
+                        If cboSubRegion.SelectedValue = dtMas.Rows(0).Item("SubRegionID") & "" Then
                             Exit For
                         End If
                     Next

@@ -142,12 +142,12 @@ Partial Public Class frmMas_Zone
     End Sub
 
     ''' <summary>
-    ''' Committing at once makes a checkbox click raise CellValueChanged straight away, instead of
-    ''' waiting for the cell to lose focus.
+    ''' Committing at once makes a checkbox click in the item grid (dg2) or the branch grid (dg3)
+    ''' raise CellValueChanged straight away, instead of waiting for the cell to lose focus.
     ''' </summary>
-    Private Sub EndEditMode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dg2.CurrentCellDirtyStateChanged
-        If dg2.IsCurrentCellDirty Then
-            dg2.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    Private Sub EndEditMode(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dg2.CurrentCellDirtyStateChanged, dg3.CurrentCellDirtyStateChanged
+        If CType(sender, DataGridView).IsCurrentCellDirty Then
+            CType(sender, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub
 
