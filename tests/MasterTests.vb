@@ -653,6 +653,85 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub PromoBranchMemberAndCouponListsFollowTheFilterTextAndTickThePromosOwnRows()
+        ' frmMas_Promo's & buttons refill the Branch, Member and Coupon grids through these calls with
+        ' the filter text; a row the promo holds comes with STS 1 and is the one Save keeps ticked.
+        Dim T As New clsTransaction, strNo As String = K & "P"
+        Dim STS = Function(d As DataSet, col As String, id As String) CInt(d.Tables(0).Select(col & "=" & Q(id))(0)("STS"))
+        Try
+            For Each b As String In {"1", "2"}
+                Assert.True(M.INSERT_BRANCH1(BranchRow(K & "B" & b, If(b = "1", "North ", "South ") & K, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+                Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", K & "G" & b, "GroupMemberName", If(b = "1", "Gold ", "Silver ") & K,
+                                                     "StsDefault", 0), pc_GetDSTemplate("M_AksesGroupMember")))
+                Assert.True(M.INSERT_COUPONGROUP(Row("M_CouponGroup", "CouponGroupID", K & "C" & b, "CouponGroupName", If(b = "1", "Year end ", "Birthday ") & K, "Multiple", 0)))
+            Next
+            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & K)
+            ds.Tables("T_PromoBranch").Rows(0)("BranchID") = K & "B1"
+            ds.Tables.Add(PromoTable("T_PromoGroupMemberLimit", 0, "GroupMemberID", "PromoGroupMemberLimit", "PromoGroupMemberCount"))
+            PromoLine(ds, "T_PromoGroupMemberLimit", K & "G1", 50, 0)
+            ds.Tables.Add(PromoTable("T_PromoCouponGroup", 0, "CouponGroupID"))
+            PromoLine(ds, "T_PromoCouponGroup", K & "C1")
+            Assert.True(T.SAVE_PROMO(True, ds))
+
+            Dim dsB As DataSet = T.GET_PROMOBRANCHANDNEW(strNo, "", K)
+            Assert.Equal(2, N(dsB))
+            Assert.Equal(1, STS(dsB, "BranchId", K & "B1"))
+            Assert.Equal(0, STS(dsB, "BranchId", K & "B2"))
+            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", "South " & K)))     ' by name
+            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", K & "B2")))          ' by code
+            Dim dsG As DataSet = T.GET_PROMOGRPMBRANDNEW(strNo, K)
+            Assert.Equal(2, N(dsG))
+            Assert.Equal(1, STS(dsG, "GroupMemberID", K & "G1"))
+            Assert.Equal(50, CInt(dsG.Tables(0).Select("GroupMemberID=" & Q(K & "G1"))(0)("PromoGroupMemberLimit")))
+            Assert.Equal(1, N(T.GET_PROMOGRPMBRANDNEW(strNo, "Silver " & K)))
+            Dim dsC As DataSet = T.GET_PROMOCOUPONGRPANDNEW(strNo, K)
+            Assert.Equal(2, N(dsC))
+            Assert.Equal(1, STS(dsC, "CouponGroupID", K & "C1"))
+            Assert.Equal(0, STS(dsC, "CouponGroupID", K & "C2"))
+            Assert.Equal(1, N(T.GET_PROMOCOUPONGRPANDNEW(strNo, "Birthday " & K)))
+        Finally
+            T.DELETE_PROMO(strNo)
+            Purge("M_Branch.BranchId", "M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "M_CouponGroup.CouponGroupID")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PromoExcelImportTakesOnlyActiveItemsByTheirCodeWithNameAndBaseUnit()
+        ' frmMas_Promo's Import Excel looks each sheet row up the way btnOKImp_Click does: the code in
+        ' column A, active items only; a row not found is refused, a found one takes name and unit.
+        Dim Look = Function(id As String) M.GET_ITEM_SEARCH(id, 1, "", "", "", "", "", "", "", "", "", "", "", False, "", "", False, "")
+        Try
+            Assert.True(NewItem(K & "I1", "Soap " & K))
+            Dim dsOff As DataSet = ItemRow(K & "I2", "Brush " & K, K & "C", "BOX")
+            dsOff.Tables(0).Rows(0)("Active") = 0
+            Assert.True(M.INSERT_ITEM(dsOff, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
+
+            Dim ds As DataSet = Look(K & "I1")
+            Assert.Equal(1, N(ds))
+            Assert.Equal("Soap " & K, Trim(ds.Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal("PCS", Trim(ds.Tables(0).Rows(0)("BaseUOM") & ""))
+            Assert.Equal(0, N(Look(K & "I2")))       ' inactive
+            Assert.Equal(0, N(Look(K & "I")))        ' the code is matched whole
+        Finally
+            Purge("I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccessGroupAddIsRefusedWhenTheGroupIdExists()
+        ' frmMas_AccessGroup's IsValid refuses a new group whose ID GET_ACCESSGRP finds; the item master
+        ' it looked in before never holds access group IDs, so the insert ran into the key error.
+        Dim ag As String = K & "A"
+        Try
+            Assert.True(M.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & K), pc_GetDSTemplate("M_AksesGroupDetail")))
+            Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
+            Assert.Equal(0, N(M.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
+        Finally
+            Purge("M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ItemSearchFiltersByTextBarcodeStatusAndTheTargetBranchesItems()
         ' frmSearch_Item's query (GET_ITEM_SEARCH) as frmMas_Promo, frmMas_BOM and the transfer screens set it.
         Dim i1 As String = K & "I1", i2 As String = K & "I2", i3 As String = K & "I3", zone As String = K & "Z", rb As String = K & "R", tb As String = K & "T"
