@@ -55,6 +55,10 @@ Partial Public Class frmMas_Zone
 
         Try
             Me.Cursor = Cursors.WaitCursor
+            ' A tick still in edit in the item or branch grid (Mono raises no dirty-state change for a
+            ' check box click, and Alt+S leaves the grid focused) is committed, so CellValueChanged
+            ' copies it into dsItemGrid / dsBranchGrid before they are read.
+            dg2.EndEdit() : dg3.EndEdit()
 
             dsUser = pc_GetDSTemplate("M_Zone")
             dsBranch = pc_GetDSTemplate("M_Branch")
