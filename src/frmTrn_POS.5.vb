@@ -81,6 +81,7 @@ Partial Public Class frmTrn_POS
                     .ShowDialog()
                 End If
             End With
+            txtIDItem.Focus()
         Catch ex As Exception
             MsgBox(ex.InnerException.Message, MsgBoxStyle.Critical, "ERROR")
         End Try

@@ -38,6 +38,7 @@ Partial Class frmTrn_POSCoupon
         '
         Me.txtCouponNo.Location = New System.Drawing.Point(105, 12)
         Me.txtCouponNo.Name = "txtCouponNo"
+        Me.txtCouponNo.TabIndex = 0
         Me.txtCouponNo.Size = New System.Drawing.Size(260, 20)
         Me.txtCouponNo.Text = ""
         Me.txtCouponNo.MaxLength = 50
@@ -53,6 +54,7 @@ Partial Class frmTrn_POSCoupon
         '
         Me.btnOK.Location = New System.Drawing.Point(195, 70)
         Me.btnOK.Name = "btnOK"
+        Me.btnOK.TabIndex = 1
         Me.btnOK.Size = New System.Drawing.Size(80, 30)
         Me.btnOK.Text = "OK"
         Me.btnOK.UseVisualStyleBackColor = True
@@ -61,6 +63,7 @@ Partial Class frmTrn_POSCoupon
         '
         Me.btnCancel.Location = New System.Drawing.Point(285, 70)
         Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 2
         Me.btnCancel.Size = New System.Drawing.Size(80, 30)
         Me.btnCancel.Text = "&Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True

@@ -38,6 +38,7 @@ Partial Class frmTrn_POSMember
         '
         Me.txtMemberID.Location = New System.Drawing.Point(110, 12)
         Me.txtMemberID.Name = "txtMemberID"
+        Me.txtMemberID.TabIndex = 0
         Me.txtMemberID.Size = New System.Drawing.Size(255, 20)
         Me.txtMemberID.Text = ""
         Me.txtMemberID.MaxLength = 50
@@ -53,6 +54,7 @@ Partial Class frmTrn_POSMember
         '
         Me.btnOK.Location = New System.Drawing.Point(195, 70)
         Me.btnOK.Name = "btnOK"
+        Me.btnOK.TabIndex = 1
         Me.btnOK.Size = New System.Drawing.Size(80, 30)
         Me.btnOK.Text = "OK"
         Me.btnOK.UseVisualStyleBackColor = True
@@ -61,6 +63,7 @@ Partial Class frmTrn_POSMember
         '
         Me.btnCancel.Location = New System.Drawing.Point(285, 70)
         Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 2
         Me.btnCancel.Size = New System.Drawing.Size(80, 30)
         Me.btnCancel.Text = "&Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
