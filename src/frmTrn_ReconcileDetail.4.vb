@@ -234,6 +234,7 @@ InsertTotal:
                 MsgBox("Save Success", MsgBoxStyle.Information)
                 ' The list form is refreshed after this form is disposed. The rest of the handler
                 ' still runs after Dispose.
+                Me.Hide()
                 Me.Close()
                 Me.Dispose()
                 frmTrn_Reconcile.InsertGrid()
@@ -250,10 +251,12 @@ InsertTotal:
         Try
             ' View mode has nothing unsaved, so it closes without asking.
             If m_FormMode = FormModeEnum.Enum_View Then
+                Me.Hide()
                 Me.Close()
                 Me.Dispose()
             Else
                 If MsgBox("Are you sure to exit without save? ", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Exit Transaction") = vbYes Then
+                    Me.Hide()
                     Me.Close()
                     Me.Dispose()
                 End If

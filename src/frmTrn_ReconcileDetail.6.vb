@@ -125,8 +125,8 @@ Partial Public Class frmTrn_ReconcileDetail
     End Sub
 
     Private Sub frmTrn_ReconcileDetail_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' The close box does nothing; Save and Cancel close the form through Dispose.
-        e.Cancel = True
+        ' The close box does nothing while the form shows; Save and Cancel hide it first, then close it.
+        e.Cancel = Me.Visible
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click

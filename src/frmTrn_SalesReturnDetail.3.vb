@@ -26,6 +26,7 @@ Partial Public Class frmTrn_SalesReturnDetail
             If Trim(txtID.Text) = "" Then Exit Sub
             SetEditMode(True)
             pnlEdit.Visible = True
+            pnlEdit.BringToFront()
             ' Esc triggers btnCancelEdit while the edit panel is open.
             Me.CancelButton = btnCancelEdit
 
@@ -385,6 +386,7 @@ Partial Public Class frmTrn_SalesReturnDetail
             If Trim(txtDODate.Text) = "" Then Exit Sub
             SetEditMode(True)
             pnlAdd.Visible = True
+            pnlAdd.BringToFront()
             Me.CancelButton = btnCancelAdd
 
             txtItemIDAdd.Text = ""
