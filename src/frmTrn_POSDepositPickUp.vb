@@ -35,6 +35,7 @@ Public Class frmTrn_POSDepositPickUp
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
