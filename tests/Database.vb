@@ -1,13 +1,13 @@
 ''' <summary>
 ''' Points the program's globals at the test database that .ci/run loads into the SQL Server
-''' stand-in (src/Database/QuadeTo.sql on 127.0.0.1,14330), logged in as the seeded user.
+''' stand-in (src/Database/QuadeTo.sql on 127.0.0.1,14330, or QT_SERVER), logged in as the seeded user.
 ''' </summary>
 Public Module Database
     Public Const BranchID As String = "B001"
     Public Const UserID As String = "ADMIN"
 
     Public Sub Connect()
-        G_strConn = da_GetConnString("127.0.0.1,14330", "sa", "sa", "QuadeTo")
+        G_strConn = da_GetConnString(If(Environment.GetEnvironmentVariable("QT_SERVER"), "127.0.0.1,14330"), "sa", "sa", "QuadeTo")
         G_strDatabaseNm = "QuadeTo"
         G_strBranchID = BranchID
         G_strUserID = UserID

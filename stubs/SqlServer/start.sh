@@ -1,6 +1,6 @@
 #!/bin/bash
 # Starts the SQL Server stand-in: a PostgreSQL cluster of its own plus the TDS front end (SqlServer.vbproj).
-# Usage: bash stubs/SqlServer/start.sh [--load FILE.sql] [--port N]
+# Usage: bash stubs/SqlServer/start.sh [--load FILE.sql] [--port N]  (a second copy: QT_PGDIR, QT_PGPORT, QT_OUT)
 # Idempotent: a running cluster / stand-in is reused; --load recreates the database and loads the script.
 set -e
 HERE="$(cd "$(dirname "$0")" && pwd)"
@@ -32,7 +32,7 @@ if ! $RUNAS "$PGBIN/pg_ctl" -D "$PGDIR" status >/dev/null 2>&1; then
 fi
 PSQL="$PGBIN/psql -h 127.0.0.1 -p $PGPORT -U postgres -q"
 # 2. the stand-in
-OUT=/tmp/quadeto-sqlserver
+OUT=${QT_OUT:-/tmp/quadeto-sqlserver}
 dotnet build "$HERE/SqlServer.vbproj" -c Release -nologo -v q -p:BaseIntermediateOutputPath=$OUT/obj/ -p:OutputPath=$OUT/bin/ >$OUT.build.log 2>&1 \
   || { grep -E "error" $OUT.build.log | sort -u; exit 1; }
 export QT_PG="Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=quadeto;Pooling=false;Include Error Detail=true"
