@@ -13,7 +13,7 @@ Public Class FrmTrn_ClosingPeriodNew
         ds = objMas.CHECKMAXCLOSING()
         dt = ds.Tables(0)
         ' With no closing row, the title and the Process button keep their designer values.
-        If dt.Rows.Count > 0 Then
+        If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0).Item("ClosingPeriod")) Then
             dtpMax = CDate(dt.Rows(0).Item("ClosingPeriod"))
 
             ' Only the month number is compared. If the last closing falls in the server's current

@@ -124,7 +124,7 @@ Public Class frmTrn_ProductionDetail
                     If dsTemp.Tables(0).Rows.Count > 0 Then strUOM = Trim(pc_FixNull(dsTemp.Tables(0).Rows(0).Item("BaseUOM"), ""))
                     dsTemp = objSystem.GET_LASTSTOCKMOVEMENT(G_strBranchID, Trim(.Rows(i).Item("ItemIDSrc")))
                     If dsTemp.Tables(0).Rows.Count > 0 Then dblCOGS = pc_FixNull(dsTemp.Tables(0).Rows(0).Item("COGSAfter"), 0)
-                    Dim dblBase As Double = pc_FixNull(.Rows(i).Item("Qty"), 0)
+                    Dim dblBase As Double = pc_FixNull(.Rows(i).Item("QtySrc"), 0)
                     dg1.Rows.Add()
                     dg1.Item(1, i).Value = Trim(.Rows(i).Item("ItemIDSrc"))
                     dg1.Item(2, i).Value = Trim(pc_FixNull(.Rows(i).Item("ItemName"), ""))

@@ -289,7 +289,7 @@ Partial Public Class frmTrn_SalesInvDetail
 
             For i As Integer = 0 To dg3.RowCount - 1
                 TaxAmountSRet = TaxAmountSRet + CDbl(dg3.Item(11, i).Value)
-                DiscAmountSRet = DiscAmountSRet + CDbl(dg3.Item(6, i).Value)
+                DiscAmountSRet = DiscAmountSRet + CDbl(dg3.Item(6, i).Value) - CDbl(dg3.Item(8, i).Value) - CDbl(dg3.Item(9, i).Value)
             Next
 
             DeliveryFee = CDbl(txtDeliveryFee.Text)

@@ -111,23 +111,24 @@ Public Class InventoryTests
     Public Sub ProductionPostedTakesTheBomComponentsOutAndPutsTheProductIn()
         Dim strComp As String = NewItem("C", 50, 200)
         Dim strProd As String = NewItem("P", 0, 0)
-        Assert.True(da_ExecSQL("INSERT INTO I_BOM (ItemID, ItemIDSrc, Qty) VALUES (" & pc_StrToSQL(strProd) & ", " & pc_StrToSQL(strComp) & ", 3)"))
+        ' frmMas_BOM.SaveData: Qty is always 1 (one unit of the product), QtySrc the component's quantity for it.
+        Assert.True(New clsMaster().UPDATE_BOM(Fill("I_BOM", "ItemID,ItemIDSrc,Qty,UOM,QtySrc,UOMSrc,UpdateUser,UpdateDate", {strProd, strComp, 1, "PCS", 3, "PCS", UserID, Now})))
         Dim strNo As String = DocNo("T_Production", "ProdNo", "-PD-")
 
-        ' The lines come from the product's BOM, times the quantity produced (InsertGridBOM).
+        ' The lines come from the product's BOM, QtySrc times the quantity produced (InsertGridBOM).
         Dim drBOM As DataRow = New clsMaster().GET_BOM(strProd, "", "", "").Tables(0).Rows(0)
-        Dim dblBase As Double = CDbl(drBOM("Qty"))
+        Dim dblBase As Double = CDbl(drBOM("QtySrc"))
         Dim dsHead As DataSet = Fill("T_Production", "ProdNo,ProdDate,BranchID,BranchName,ItemId,ItemName,Qty,UOM,COGS,Remark,StsPosted,EntryUser,EntryDate,UpdateUser,UpdateDate",
-                                     {strNo, m_dtToday, G_strBranchID, G_strBranchNm, strProd, "PRODUCT", 2, "PCS", dblBase * 200, "", 0, UserID, Now, UserID, Now})
-        Dim dsLine As DataSet = Fill("T_ProductionDetail", "ProdNo,ItemIDSource,ItemNameSource,BaseQty,Qty,UOM,COGS", {strNo, Trim(drBOM("ItemIDSrc")), "COMPONENT", dblBase, dblBase * 2, "PCS", 200})
+                                     {strNo, m_dtToday, G_strBranchID, G_strBranchNm, strProd, "PRODUCT", 5, "PCS", dblBase * 200, "", 0, UserID, Now, UserID, Now})
+        Dim dsLine As DataSet = Fill("T_ProductionDetail", "ProdNo,ItemIDSource,ItemNameSource,BaseQty,Qty,UOM,COGS", {strNo, Trim(drBOM("ItemIDSrc")), "COMPONENT", dblBase, dblBase * 5, "PCS", 200})
         Assert.True(trn.INSERT_PROD(dsHead, dsLine))
 
         MarkPosted(dsHead)
-        Dim dsPost() As DataSet = StockPost(strNo, "PRODUCTION", Lines({strComp, "COMPONENT", dblBase * 2, "PCS", 200}), -1)
-        StockPost(strNo, "PRODUCTION", Lines({strProd, "PRODUCT", 2, "PCS", dblBase * 200}), 1, False, dsPost)
+        Dim dsPost() As DataSet = StockPost(strNo, "PRODUCTION", Lines({strComp, "COMPONENT", dblBase * 5, "PCS", 200}), -1)
+        StockPost(strNo, "PRODUCTION", Lines({strProd, "PRODUCT", 5, "PCS", dblBase * 200}), 1, False, dsPost)
         Assert.True(trn.UPDATE_PROD(dsHead, dsLine, dsPost(0), dsPost(1)))
-        AssertStock(G_strBranchID, strComp, 44, 0, 44)
-        AssertStock(G_strBranchID, strProd, 2, 0, 2)
+        AssertStock(G_strBranchID, strComp, 35, 0, 35)
+        AssertStock(G_strBranchID, strProd, 5, 0, 5)
         Assert.Equal(600.0, CDbl(Stock(G_strBranchID, strProd)("COGSAfter")))
         Assert.Equal(1, trn.GET_PROD2(strNo, "").Tables(0).Rows.Count)
     End Sub
