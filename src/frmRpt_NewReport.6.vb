@@ -213,7 +213,7 @@ Partial Public Class frmRpt_NewReport
                     ' put the name first and the ID second, so code that splits items on " | "
                     ' must know which list it reads. Adding "" turns DBNull into an empty string
                     ' before Trim.
-                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("BranchId") & ""), 10, False) & " | "
+                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("BranchId") & ""), 20, False) & " | "
                     pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("BranchName") & ""), 50, False)
 
                     clstBranch.Items.Add(pstrTxt)
@@ -339,7 +339,7 @@ Partial Public Class frmRpt_NewReport
                 For intRow = 0 To pdt_Data.Tables(0).Rows.Count - 1
                     p_strTxt = ""
                     p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryTypeName") & ""), 50, False) & " | "
-                    p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryType") & ""), 10, False)
+                    p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryType") & ""), 50, False)
 
                     clstItemCat1.Items.Add(p_strTxt)
                     clstItemCat1.SetItemCheckState(clstItemCat1.Items.Count - 1, CheckState.Checked)
@@ -354,7 +354,7 @@ Partial Public Class frmRpt_NewReport
                 For intRow = 0 To pdt_Data.Tables(0).Rows.Count - 1
                     p_strTxt = ""
                     p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryName") & ""), 50, False) & " | "
-                    p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryID") & ""), 10, False)
+                    p_strTxt = p_strTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("CategoryID") & ""), 20, False)
 
                     clstItemCat2.Items.Add(p_strTxt)
                     clstItemCat2.SetItemCheckState(clstItemCat2.Items.Count - 1, CheckState.Checked)
@@ -391,7 +391,7 @@ Partial Public Class frmRpt_NewReport
                 For intRow = 0 To pdt_Data.Tables(0).Rows.Count - 1
                     pstrTxt = ""
                     pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("MemberName") & ""), 50, False) & " | "
-                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("MemberID") & ""), 10, False)
+                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("MemberID") & ""), 20, False)
 
                     clstMember.Items.Add(pstrTxt)
                     clstMember.SetItemCheckState(clstMember.Items.Count - 1, CheckState.Checked)
@@ -404,7 +404,7 @@ Partial Public Class frmRpt_NewReport
                 For intRow = 0 To pdt_Data.Tables(0).Rows.Count - 1
                     pstrTxt = ""
                     pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("GroupMemberName") & ""), 50, False) & " | "
-                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("GroupMemberID") & ""), 10, False)
+                    pstrTxt = pstrTxt & pc_SetTEXT(Trim(pdt_Data.Tables(0).Rows(intRow)("GroupMemberID") & ""), 20, False)
 
                     clstMemberGroup.Items.Add(pstrTxt)
                     clstMemberGroup.SetItemCheckState(clstMemberGroup.Items.Count - 1, CheckState.Checked)

@@ -184,7 +184,7 @@ Partial Public Class frmRpt_NewReport
                 lstBranch.Items.Clear()
                 ds = clsM.GET_BRANCH1(G_strBranchID, "", "", "", "", "", "", "", False)
                 If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
-                    lstBranch.Items.Add(pc_SetTEXT(Trim(ds.Tables(0).Rows(0)("BranchId") & ""), 10, False) & " | " & _
+                    lstBranch.Items.Add(pc_SetTEXT(Trim(ds.Tables(0).Rows(0)("BranchId") & ""), 20, False) & " | " & _
                                         pc_SetTEXT(Trim(ds.Tables(0).Rows(0)("BranchName") & ""), 50, False))
                 Else
                     lstBranch.Items.Add(G_strBranchID & " | ")
@@ -294,7 +294,7 @@ Partial Public Class frmRpt_NewReport
             clstSupplier.Items.Clear()
             If ds IsNot Nothing Then
                 For Each dr As DataRow In ds.Tables(0).Rows
-                    clstSupplier.Items.Add(pc_SetTEXT(Trim(dr("SupplierId") & ""), 10, False) & " | " & pc_SetTEXT(Trim(dr("SupplierName") & ""), 50, False))
+                    clstSupplier.Items.Add(pc_SetTEXT(Trim(dr("SupplierId") & ""), 20, False) & " | " & pc_SetTEXT(Trim(dr("SupplierName") & ""), 50, False))
                 Next
             End If
             chkSelectAllSupplier.Checked = False
@@ -328,7 +328,7 @@ Partial Public Class frmRpt_NewReport
             clstMember.Items.Clear()
             If ds IsNot Nothing Then
                 For Each dr As DataRow In ds.Tables(0).Rows
-                    clstMember.Items.Add(pc_SetTEXT(Trim(dr("MemberName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("MemberID") & ""), 10, False))
+                    clstMember.Items.Add(pc_SetTEXT(Trim(dr("MemberName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("MemberID") & ""), 20, False))
                     clstMember.SetItemChecked(clstMember.Items.Count - 1, chkSelectAllMember.Checked)
                 Next
             End If
@@ -345,7 +345,7 @@ Partial Public Class frmRpt_NewReport
             clstMemberGroup.Items.Clear()
             If ds IsNot Nothing Then
                 For Each dr As DataRow In ds.Tables(0).Rows
-                    clstMemberGroup.Items.Add(pc_SetTEXT(Trim(dr("GroupMemberName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("GroupMemberID") & ""), 10, False))
+                    clstMemberGroup.Items.Add(pc_SetTEXT(Trim(dr("GroupMemberName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("GroupMemberID") & ""), 20, False))
                     clstMemberGroup.SetItemChecked(clstMemberGroup.Items.Count - 1, chkSelectAllMemberGroup.Checked)
                 Next
             End If
@@ -364,7 +364,7 @@ Partial Public Class frmRpt_NewReport
                 ds = clsM.GET_ITEMCATEGORY("", "", "", "", ListPart(objType, 1))
                 If ds IsNot Nothing Then
                     For Each dr As DataRow In ds.Tables(0).Rows
-                        clstItemCat2.Items.Add(pc_SetTEXT(Trim(dr("CategoryName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("CategoryID") & ""), 10, False))
+                        clstItemCat2.Items.Add(pc_SetTEXT(Trim(dr("CategoryName") & ""), 50, False) & " | " & pc_SetTEXT(Trim(dr("CategoryID") & ""), 20, False))
                         clstItemCat2.SetItemChecked(clstItemCat2.Items.Count - 1, True)
                     Next
                 End If

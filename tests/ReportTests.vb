@@ -377,6 +377,32 @@ Public Class ReportTests
         AssertRow(ds.Tables(0).Rows(0), "QtyOrder", 100, "QtyGR", 50, "SLQtyPersen", 50)
         Assert.Equal(1, Document(New rptSLSupplier, ds).Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub SupplierServiceLevelFindsThePOOfTheDayWithFromEqualToTo()
+        Dim strS As String = m_strTag & "SUP", strA As String = NewItem("A")
+        Insert("M_Supplier", "SupplierId, SupplierName, Active", strS, "SUPPLIER " & strS, 1)
+        Order(strS, "P1", D.AddHours(15.5), {strA}, {10}, {8})              ' ordered on D at 15:30
+        Dim dsSupplier As New DataSet
+        dsSupplier.Tables.Add("Selected").Columns.Add("SupplierId") : dsSupplier.Tables(0).Columns.Add("SupplierName")
+        dsSupplier.Tables(0).Rows.Add(strS, "SUPPLIER")
+
+        ' PrintSLSupplier (Summary) and the Detail export (group 1, vRptSLSupplierDetail), From = To = D.
+        AssertRow(rpt.GET_RPT_SLSupplier(dsSupplier, D, D).Tables(0).Rows(0), "QtyOrder", 10, "QtyGR", 8)
+        Assert.Equal({m_strTag & "P1"}, Col(rpt.GET_RPT_DATA1("SLSupplierDetail", dsSupplier, D, D).Tables(0), "PONo"))
+    End Sub
+
+    <Fact>
+    Public Sub AReturnIsTakenOffCOGSDiscVATSalesMarginAndSummaryTwo()
+        Dim strB As String = NewBranch("S"), strA As String = NewItem("A")
+        Sale(strB, D, strA, 2, 16500, 1000, 10) : Sale(strB, D, strA, 1, 16500, 1000, 10) : SaleReturn(strB, D, strA, 1, 16500, 1000, 10)
+
+        ' COGS, Discount, VAT exports vRptCOGSDiscVAT by branch and dates (group 4).
+        AssertRow(rpt.GET_RPT_DATA4("COGSDiscVAT", Branches(strB), D, D).Tables(0).Rows(0), "Qty", 2, "GrossSales", 33000, "NetSales", 33000, "TaxAmount", 3300, "COGS", 2000)
+        ' Print10_SalesMargin per item and Print2_SalesPOSDailySummary2: the taxed return is in BKP, taken off.
+        AssertRow(rpt.GET_RPT_SALESMARGIN(Branches(strB), D, D, 0, 1, "", "").Tables(0).Rows(0), "Qty", 2, "Price", 33000, "COGS", 2000)
+        AssertRow(rpt.GET_RPT_SLSPOSDAILYSUM2(Branches(strB), D, D, 0, "", "").Tables(0).Rows(0), "BKP", 33000, "BTKP", 0, "TotalStruct", 36300)
+    End Sub
     <Fact>
     Public Sub ReportListEntriesGiveTheirRowsThroughTheirGroupsFilters()
         Dim strS As String = m_strTag & "SUP", strA As String = NewItem("A"), dtGR As Date = D.AddDays(1).AddHours(15.5)
@@ -457,6 +483,15 @@ Public Class ReportTests
                strNo, "1", pi_strBranch, pi_dtDate, pi_dtDate.AddHours(10), "01", "1", pi_strUser, pi_dblDisc, dblTax, dblSub, dblSub - pi_dblDisc + dblTax, 0, 0, 0, 1)
         Insert("S_POSDetail", "POSNo, POSDate, ItemID, ItemName, UOM, Qty, COGS, Price, TaxRate, TaxAmount, Discount, Subtotal",
                strNo, pi_dtDate, pi_strItem, "ITEM", "PCS", pi_dblQty, pi_dblCOGS, pi_dblPrice, pi_dblTaxRate, dblTax, pi_dblDisc, dblSub)
+    End Sub
+
+    ''' <summary>The return of a one-line receipt as today's sales writes it: Qty, COGS, Price, TaxRate and the amounts negated.</summary>
+    Private Sub SaleReturn(ByVal pi_strBranch As String, ByVal pi_dtDate As Date, ByVal pi_strItem As String, ByVal pi_dblQty As Double, ByVal pi_dblPrice As Double,
+                           ByVal pi_dblCOGS As Double, ByVal pi_dblTaxRate As Double)
+        Sale(pi_strBranch, pi_dtDate, pi_strItem, pi_dblQty, pi_dblPrice, pi_dblCOGS, pi_dblTaxRate)
+        Dim strWhere As String = " WHERE POSNo = " & pc_StrToSQL(m_strTag & "-P" & m_intDoc)
+        Assert.True(da_ExecSQL("UPDATE S_POS SET Sts = 'R', TotalTaxAmount = -TotalTaxAmount, TotalTransaction = -TotalTransaction, TotalStruct = -TotalStruct" & strWhere))
+        Assert.True(da_ExecSQL("UPDATE S_POSDetail SET Qty = -Qty, COGS = -COGS, Price = -Price, TaxRate = -TaxRate, TaxAmount = -TaxAmount, Subtotal = -Subtotal" & strWhere))
     End Sub
 
     ''' <summary>A stock movement at 10:00 (plus the given time) leaving pi_dblAvail available.</summary>

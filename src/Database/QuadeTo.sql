@@ -2763,9 +2763,9 @@ GO
 /* BKP: lines with tax, BTKP: lines without tax. */
 CREATE VIEW vPOSSummary2 AS
 SELECT p.POSNo, p.BranchId, b.BranchName, p.POSDate,
-       (SELECT COALESCE(SUM(d.Subtotal), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND d.TaxRate > 0) AS BKP,
+       (SELECT COALESCE(SUM(d.Subtotal), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND d.TaxRate <> 0) AS BKP,
        (SELECT COALESCE(SUM(d.Subtotal), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND COALESCE(d.TaxRate, 0) = 0) AS BTKP,
-       (SELECT COALESCE(SUM(d.Discount), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND d.TaxRate > 0) AS DiscBKP,
+       (SELECT COALESCE(SUM(d.Discount), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND d.TaxRate <> 0) AS DiscBKP,
        (SELECT COALESCE(SUM(d.Discount), 0) FROM S_POSDetail d WHERE d.POSNo = p.POSNo AND COALESCE(d.TaxRate, 0) = 0) AS DiscBTKP,
        p.TotalTaxAmount AS TaxAmount, p.ExtraCharge, p.TotalStruct,
        (SELECT MAX(s.ClosingPeriod) FROM T_Shift s WHERE s.BranchID = p.BranchId AND s.ShiftDate = p.POSDate AND s.ShiftID = p.ShiftID) AS ClosingPeriod
@@ -2775,7 +2775,7 @@ GO
 
 CREATE VIEW vItemPerCategory AS
 SELECT p.BranchId, b.BranchName, p.POSDate, c.CategoryID AS CategoryId, c.CategoryName, c.CategoryType, t.CategoryTypeName,
-       d.ItemID, d.ItemName, d.Qty, d.Qty * d.COGS AS COGS, d.Subtotal
+       d.ItemID, d.ItemName, d.Qty, ABS(d.Qty) * d.COGS AS COGS, d.Subtotal
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
 LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
@@ -2799,7 +2799,7 @@ GO
 /* Price is the line's sales value and COGS its cost value, so the report's Price - COGS is the margin. */
 CREATE VIEW vRptSalesMargin AS
 SELECT p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName, c.CategoryID AS CategoryId, c.CategoryName, c.CategoryType,
-       d.Qty, d.Subtotal AS Price, d.Qty * d.COGS AS COGS,
+       d.Qty, d.Subtotal AS Price, ABS(d.Qty) * d.COGS AS COGS,
        (SELECT MAX(s.ClosingPeriod) FROM T_Shift s WHERE s.BranchID = p.BranchId AND s.ShiftDate = p.POSDate AND s.ShiftID = p.ShiftID) AS ClosingPeriod
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
@@ -2851,7 +2851,7 @@ GO
 /* Purchasing reports: ordered by SupplierID, GRDate and filtered on them; FilterDate (the document's
    day) and SupplierID are what report group 1 filters on. */
 CREATE VIEW vRptSLSupplier AS
-SELECT p.SupplierID, p.SupplierName, p.PONo, p.PODate, d.ItemID, d.ItemName,
+SELECT p.SupplierID, p.SupplierName, p.PONo, CAST(CONVERT(date, p.PODate) AS datetime) AS PODate, d.ItemID, d.ItemName,
        d.Qty AS QtyOrder,
        COALESCE((SELECT SUM(gd.Qty) FROM T_GRDetail gd JOIN T_GR g ON gd.GRNo = g.GRNo
                  WHERE g.PONo = p.PONo AND gd.ItemID = d.ItemID), 0) AS QtyGR
@@ -2861,7 +2861,7 @@ GO
 
 /* Service level per PO line: ordered against received (the lines behind vRptSLSupplier); FilterDate is the PO date. */
 CREATE VIEW vRptSLSupplierDetail AS
-SELECT p.PODate AS FilterDate, p.SupplierID AS SupplierId, p.SupplierName, p.BranchID AS BranchId, p.BranchName,
+SELECT CAST(CONVERT(date, p.PODate) AS datetime) AS FilterDate, p.SupplierID AS SupplierId, p.SupplierName, p.BranchID AS BranchId, p.BranchName,
        p.PONo, p.PODate, d.ItemID, d.ItemName, d.UOM,
        d.Qty AS QtyOrder, COALESCE(g.QtyGR, 0) AS QtyGR,
        (CASE WHEN d.Qty > 0 THEN COALESCE(g.QtyGR, 0) / d.Qty * 100 ELSE 0 END) AS SLQtyPersen,
@@ -2919,8 +2919,8 @@ GO
 /* Branch exports (report group 4): each row carries FilterDate (the document date) and BranchId. */
 CREATE VIEW vRptCOGSDiscVAT AS
 SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName,
-       SUM(d.Qty) AS Qty, SUM(d.Qty * d.Price) AS GrossSales, SUM(d.Discount) AS Discount,
-       SUM(d.Subtotal) AS NetSales, SUM(d.TaxAmount) AS TaxAmount, SUM(d.Qty * d.COGS) AS COGS
+       SUM(d.Qty) AS Qty, SUM(ABS(d.Qty) * d.Price) AS GrossSales, SUM(d.Discount) AS Discount,
+       SUM(d.Subtotal) AS NetSales, SUM(d.TaxAmount) AS TaxAmount, SUM(ABS(d.Qty) * d.COGS) AS COGS
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
 LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
