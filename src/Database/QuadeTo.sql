@@ -3019,8 +3019,8 @@ BEGIN
 
     DELETE FROM T_ShiftDetail WHERE BranchID = @BranchId AND ShiftDate = @ShiftDate AND ShiftID = @ShiftID;
     INSERT INTO T_ShiftDetail (BranchID, ShiftDate, ShiftID, ItemID, QtySales, TotalCOGS, TotalSales, TotalTaxAmount, TotalDiscount, TotalDetail, DetailTransactionCount)
-    SELECT @BranchId, @ShiftDate, @ShiftID, d.ItemID, SUM(d.Qty), SUM(d.Qty * COALESCE(d.COGS, 0)), SUM(d.Subtotal),
-           SUM(COALESCE(d.TaxAmount, 0)), SUM(COALESCE(d.Discount, 0)), SUM(d.Qty * d.Price), COUNT(*)
+    SELECT @BranchId, @ShiftDate, @ShiftID, d.ItemID, SUM(d.Qty), SUM(ABS(d.Qty) * COALESCE(d.COGS, 0)), SUM(d.Subtotal),
+           SUM(COALESCE(d.TaxAmount, 0)), SUM(COALESCE(d.Discount, 0)), SUM(ABS(d.Qty) * d.Price), COUNT(*)
     FROM S_POSDetail d
     JOIN S_POS p ON d.POSNo = p.POSNo
     WHERE p.BranchId = @BranchId AND p.POSDate = @ShiftDate AND p.ShiftID = @ShiftID
