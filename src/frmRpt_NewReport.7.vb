@@ -7,10 +7,6 @@
 Partial Public Class frmRpt_NewReport
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Where the chosen report's filter box and the category box sit.</summary>
-    Private ReadOnly m_ptRptBox As New System.Drawing.Point(8, 459)
-    Private ReadOnly m_ptCatBox As New System.Drawing.Point(438, 462)
-
     ''' <summary>
     ''' Sets up the form for one report: pi_strRptName is the report key (also its permission key),
     ''' pi_strCaption the caption (empty for the fixed reports) and pi_intGroup the export group of
@@ -103,15 +99,15 @@ Partial Public Class frmRpt_NewReport
             For Each grp As GroupBox In New GroupBox() {grp0_Rpt, grp1_Rpt, grp5_Rpt, grp7_Rpt, grp9_Rpt, grp10_Rpt, grp11_Rpt, grp12_Rpt}
                 grp.Visible = False
             Next
-            Dim intBottom As Integer = m_ptRptBox.Y
+            ' The chosen report's filter box takes the place of grp12_Rpt, beside the category box (both
+            ' where the designer put them, as the form's font scaled them).
+            Dim intBottom As Integer = grp12_Rpt.Top
             If grpRpt IsNot Nothing Then
-                grpRpt.Location = m_ptRptBox
                 grpRpt.Visible = True
-                intBottom = grpRpt.Bottom
+                intBottom = grp12_Rpt.Top + grpRpt.Height
             End If
             grp_ItemCat.Visible = blnCat
             If blnCat Then
-                grp_ItemCat.Location = m_ptCatBox
                 intBottom = Math.Max(intBottom, grp_ItemCat.Bottom)
             End If
 
@@ -124,7 +120,11 @@ Partial Public Class frmRpt_NewReport
             pnlMember.Enabled = blnMember
             TabControl1.SelectedTab = tabBranch
 
+            ' The branch box and the category box are anchored to the bottom: they keep their places.
+            Dim intBranch As Integer = grp_Branch.Height, ptCat As System.Drawing.Point = grp_ItemCat.Location
             Me.ClientSize = New System.Drawing.Size(Me.ClientSize.Width, intBottom + 8 + btnPrint.Height + 10)
+            grp_Branch.Height = intBranch : grp_ItemCat.Location = ptCat
+            If grpRpt IsNot Nothing Then grpRpt.Location = grp12_Rpt.Location
             PlaceButtons()
             Return True
         Catch ex As Exception

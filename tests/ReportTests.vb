@@ -410,10 +410,65 @@ Public Class ReportTests
                 Case 6
                     Dim dt As DataTable = da_GetDS(rpt.GET_RPT_DATA6_STR(strID, dsMember, dsGroup, Branches("B001"), D, D, , , , strView)).Tables(0)
                     Assert.Equal({m_strTag & "M1"}, Col(dt, "MemberID"))
+                Case 2, 3, 7, 8
+                    ' Each has its own test below.
                 Case Else
                     Assert.True(False, strID & ": group " & dr("ReportGrp") & " has no filter form here")
             End Select
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ReportListGroupTwoGivesThePriceListsOfTheChosenSupplierAndCategory()
+        Dim strS1 As String = NewSupplier("S1"), strS2 As String = NewSupplier("S2"), strA As String = NewItem("A"), strX As String = NewItem("X", "2")
+        For Each strLine As String() In {({strS1, strA}), ({strS1, strX}), ({strS2, strA})}
+            Insert("M_PriceList", "SupplierID, ItemId, UOMOrder, Price", strLine(0), strLine(1), "PCS", 1000)
+        Next
+
+        ' Print12_ExcelReport1, group 2: suppliers, no dates, category types, categories, items.
+        Dim dr As DataRow = Entry(2)
+        Dim strSQL As String = rpt.GET_RPT_DATA2_STR(dr("ReportId"), Suppliers(strS1), "", "", "", InList(m_strTag & "C1"), "", Trim(dr("ReportView") & ""))
+        Assert.Equal({strS1 & strA}, Col(da_GetDS(strSQL).Tables(0), "SupplierId", "ItemId"))
+    End Sub
+
+    <Fact>
+    Public Sub ReportListGroupThreeGivesTheGoodsReceivedOfTheChosenSupplierInTheDays()
+        Dim strS1 As String = NewSupplier("S1"), strS2 As String = NewSupplier("S2"), strA As String = NewItem("A")
+        Order(strS1, "P1", D, {strA}, {10}, {8})                             ' received on D + 1
+        Order(strS1, "P2", D.AddDays(5), {strA}, {10}, {4})                  ' received after the range
+        Order(strS2, "P3", D, {strA}, {10}, {6})
+
+        ' Print12_ExcelReport1, group 3: the suppliers go into @SupplierFilterTable for pRpt + ReportId.
+        Dim dr As DataRow = Entry(3)
+        Dim dt As DataTable = rpt.GET_RPT_DATA3(dr("ReportId"), Suppliers(strS1), D, D.AddDays(1), Trim(dr("ReportView") & "")).Tables(0)
+        Assert.Equal({strS1 & strA}, Col(dt, "SupplierID", "ItemID"))
+        AssertRow(dt.Rows(0), "Qty", 8)
+    End Sub
+
+    <Fact>
+    Public Sub ReportListGroupSevenGivesTheSalesOfTheChosenBranchDayAndCategory()
+        Dim strB1 As String = NewBranch("S1"), strB2 As String = NewBranch("S2"), strA As String = NewItem("A"), strX As String = NewItem("X", "2")
+        Sale(strB1, D, strA, 2, 1500) : Sale(strB1, D, strX, 1, 500) : Sale(strB1, D.AddDays(1), strA, 1, 1500) : Sale(strB2, D, strA, 3, 1500)
+
+        ' Print12_ExcelReport1, group 7: branches, dates, category types, categories.
+        Dim dr As DataRow = Entry(7)
+        Dim dt As DataTable = rpt.GET_RPT_DATA7(dr("ReportId"), Branches(strB1), D, D, "", InList(m_strTag & "C1"), "", Trim(dr("ReportView") & "")).Tables(0)
+        Assert.Equal({strB1 & strA}, Col(dt, "BranchId", "ItemID"))
+        AssertRow(dt.Rows(0), "Qty", 2)
+    End Sub
+
+    <Fact>
+    Public Sub ReportListGroupEightGivesTheStockInAndOutOfTheProgramsBranchThatDay()
+        Dim strB As String = NewBranch("S"), strA As String = NewItem("A"), strI As String = NewItem("B")
+        Move(BranchID, strA, D, "GR", 10, 10) : Move(BranchID, strA, D, "POS", -3, 7) : Move(BranchID, strI, D.AddDays(1), "GR", 5, 5)
+        Move(strB, strI, D, "GR", 4, 4)
+
+        ' Print12_ExcelReport1, group 8: the first date; the branch is the program's (G_strBranchID).
+        Dim dr As DataRow = Entry(8)
+        Dim dt As DataTable = da_GetDS(rpt.GET_RPT_DATA8_STR(dr("ReportId"), D, Trim(dr("ReportView") & ""))).Tables(0)
+        Dim rows As DataRow() = dt.Select("ItemID LIKE '" & m_strTag & "%'")
+        Assert.Equal({strA}, rows.Select(Function(r) r("ItemID").ToString()).ToArray())
+        AssertRow(rows(0), "QtyIn", 10, "QtyOut", 3)
     End Sub
 
     <Fact>
@@ -491,14 +546,36 @@ Public Class ReportTests
         Next
     End Sub
 
+    Private Function NewSupplier(ByVal pi_strSuffix As String) As String
+        Insert("M_Supplier", "SupplierId, SupplierName, Active", m_strTag & pi_strSuffix, "SUPPLIER " & pi_strSuffix, 1)
+        Return m_strTag & pi_strSuffix
+    End Function
+
+    ''' <summary>The seeded R_Report row of a group, as MainForm adds it to the Report menu.</summary>
+    Private Function Entry(ByVal pi_intGroup As Integer) As DataRow
+        Dim drs As DataRow() = rpt.GET_REPORT("").Tables(0).Select("ReportGrp = " & pi_intGroup)
+        Assert.NotEmpty(drs)
+        Return drs(0)
+    End Function
+
+    ''' <summary>The selected suppliers as the report form hands them on (SupplierId, SupplierName).</summary>
+    Private Function Suppliers(ParamArray pi_strIDs() As String) As DataSet
+        Return Selection("SupplierId", "SupplierName", pi_strIDs)
+    End Function
+
     ''' <summary>The selected branches as the report form hands them on (BranchID, BranchName).</summary>
     Private Function Branches(ParamArray pi_strIDs() As String) As DataSet
+        Return Selection("BranchID", "BranchName", pi_strIDs)
+    End Function
+
+    ''' <summary>A one-table selection: the ids and, as their names, the second column's name and the id.</summary>
+    Private Shared Function Selection(ByVal pi_strIdCol As String, ByVal pi_strNameCol As String, ByVal pi_strIDs() As String) As DataSet
         Dim ds As New DataSet
         Dim dt As DataTable = ds.Tables.Add("Selected")
-        dt.Columns.Add("BranchID", GetType(String))
-        dt.Columns.Add("BranchName", GetType(String))
+        dt.Columns.Add(pi_strIdCol, GetType(String))
+        dt.Columns.Add(pi_strNameCol, GetType(String))
         For Each strID As String In pi_strIDs
-            dt.Rows.Add(strID, "BRANCH " & strID)
+            dt.Rows.Add(strID, pi_strNameCol & " " & strID)
         Next
         Return ds
     End Function

@@ -2784,8 +2784,9 @@ LEFT JOIN I_ItemCategory c ON i.CategoryId = c.CategoryID
 LEFT JOIN I_ItemCategoryType t ON c.CategoryType = t.CategoryType
 GO
 
+/* POS sales lines; FilterDate (the receipt's day), BranchId and the categories are what report group 7 filters on. */
 CREATE VIEW vRptSalesPerItem AS
-SELECT p.BranchId, b.BranchName, q.SubRegionName, p.POSNo, p.POSDate, p.ShiftID, d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price,
+SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, q.SubRegionName, p.POSNo, p.POSDate, p.ShiftID, d.ItemID, d.ItemName, d.UOM, d.Qty, d.Price,
        d.Discount, d.Subtotal, 1 AS DetailTransactionCount, i.CategoryId AS CategoryID, c.CategoryType,
        (SELECT MAX(s.ClosingPeriod) FROM T_Shift s WHERE s.BranchID = p.BranchId AND s.ShiftDate = p.POSDate AND s.ShiftID = p.ShiftID) AS ClosingPeriod
 FROM S_POSDetail d
@@ -2984,6 +2985,16 @@ SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.GroupMemberID, p.Gro
 FROM S_POS p
 LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
 WHERE p.MemberID <> ''
+GO
+
+/* Price lists per supplier and item (report group 2 filters them by SupplierId, ItemId, CategoryType and CategoryID). */
+CREATE VIEW vRptSupplierPriceList AS
+SELECT p.SupplierID AS SupplierId, s.SupplierName, p.ItemId, i.ItemName, c.CategoryType, c.CategoryID, c.CategoryName,
+       p.UOMOrder, p.Price, p.DiscountRate, p.QtyMultiplyOrder, p.StartDate, p.EndDate
+FROM M_PriceList p
+LEFT JOIN M_Supplier s ON p.SupplierID = s.SupplierId
+LEFT JOIN I_Item i ON p.ItemId = i.ItemId
+LEFT JOIN I_ItemCategory c ON i.CategoryId = c.CategoryID
 GO
 
 /* ---------------------------------------------------------------------------------------------
@@ -3314,6 +3325,43 @@ BEGIN
 END
 GO
 
+/* The suppliers a report of group 3 is run for. */
+CREATE TYPE tSupplierFilterTable AS TABLE (
+    SupplierId varchar(50) NULL
+);
+GO
+
+/* Goods received per supplier and item between two days, for the suppliers in @SupplierFilterTable. */
+CREATE PROCEDURE pRptGRSupplier @Date1 datetime, @Date2 datetime, @SupplierFilterTable tSupplierFilterTable READONLY
+AS
+BEGIN
+    SET NOCOUNT ON;
+    SELECT g.SupplierID, g.SupplierName, d.ItemID, d.ItemName, d.UOM,
+           COUNT(DISTINCT g.GRNo) AS GRCount, SUM(d.Qty) AS Qty, SUM(d.SubTotal) AS SubTotal
+    FROM T_GR g
+    JOIN T_GRDetail d ON g.GRNo = d.GRNo
+    WHERE g.SupplierID IN (SELECT SupplierId FROM @SupplierFilterTable)
+      AND CONVERT(date, g.GRDate) >= CONVERT(date, @Date1) AND CONVERT(date, g.GRDate) <= CONVERT(date, @Date2)
+    GROUP BY g.SupplierID, g.SupplierName, d.ItemID, d.ItemName, d.UOM
+    ORDER BY g.SupplierID, d.ItemID;
+END
+GO
+
+/* The stock that came into and went out of one branch on one day: its posted movements per item. */
+CREATE PROCEDURE pRptStockInOut @Date datetime, @BranchID varchar(50)
+AS
+BEGIN
+    SET NOCOUNT ON;
+    SELECT m.BranchID, m.BranchName, m.ItemID, m.ItemName,
+           SUM(CASE WHEN m.Qty > 0 THEN m.Qty ELSE 0 END) AS QtyIn,
+           SUM(CASE WHEN m.Qty < 0 THEN -m.Qty ELSE 0 END) AS QtyOut
+    FROM R_StockMovement m
+    WHERE m.BranchID = @BranchID AND m.Posted = 1 AND CONVERT(date, m.TransactionDate) = CONVERT(date, @Date)
+    GROUP BY m.BranchID, m.BranchName, m.ItemID, m.ItemName
+    ORDER BY m.ItemID;
+END
+GO
+
 /* ---------------------------------------------------------------------------------------------
    Seed rows the start needs.
    Config: the six COMPANY_* rows that MainForm reads by position. GET_CONFIG has no ORDER BY, so
@@ -3342,15 +3390,21 @@ INSERT INTO M_SubRegion (SubRegionID, SubRegionName, RegionID, EntryUser, EntryD
 INSERT INTO M_Branch (BranchId, BranchName, BranchType, SubRegionID, Active, EntryUser, EntryDate) VALUES ('B001', 'MAIN STORE', 'STORE', 'SR01', 1, 'ADMIN', GETDATE());
 GO
 
-/* The database reports of the Report menu: ReportOrder picks the menu (2000s Purchasing, 4000s Other),
-   ReportGrp the filter form (1: supplier and date, 6: member, member group, branch and date); each
-   reads vRpt + ReportId. */
+/* The database reports of the Report menu: ReportOrder picks the menu (1000s Sales, 2000s Purchasing,
+   3000s Inventory, 4000s Other), ReportGrp the filter form (1: supplier and date, 2: supplier, category
+   and item, 3: supplier and date through pRpt + ReportId, 6: member, member group, branch and date,
+   7: branch, date and category, 8: the day of the program's branch through pRpt + ReportId); the others
+   read vRpt + ReportId. */
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('GRsum', 'Goods Receive Summary', 1, 2010);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('POvsGR', 'PO vs Goods Receive', 1, 2020);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('PurchInvoice', 'Purchase Invoice', 1, 2030);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('PurchaseReturn', 'Purchase Return', 1, 2040);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('MasterSupplier', 'Supplier Goods Receive', 1, 2050);
 INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('SalesMember', 'Member Sales', 6, 4010);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('SalesPerItem', 'Sales per Item and Category', 7, 1010);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('SupplierPriceList', 'Supplier Price List', 2, 2060);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('GRSupplier', 'Goods Receive per Supplier', 3, 2070);
+INSERT INTO R_Report (ReportId, ReportName, ReportGrp, ReportOrder) VALUES ('StockInOut', 'Stock In and Out of the Day', 8, 3010);
 GO
 
 /* One storage location for the branch (Delivery Order asks for one). */
