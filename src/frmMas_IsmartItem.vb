@@ -447,6 +447,7 @@ Public Class frmMas_IsmartItem
 
                     InsertGrid()
                     InsertBlank()
+                    chkStsActive.Checked = True
                     txtProduct.Focus()
                 Else
                     MsgBox("Save Fail", vbInformation)

@@ -165,7 +165,9 @@ Partial Public Class frmMas_PriceList
                     txtPLIDItem.Text = Trim(.Rows(0)("ItemId") & "")
                     txtPLNameItem.Text = Trim(.Rows(0)("ItemName") & "")
                     txtPLQtyMultiplyOrder.Text = Format(pc_FixNull(.Rows(0)("QtyMultiplyOrder"), 1), "#0")
-                    cboPLUOM.SelectedValue = Trim(pc_FixNull(.Rows(0)("UOMOrder"), "") & "")
+                    If Trim(pc_FixNull(.Rows(0)("UOMOrder"), "") & "") <> "" Then
+                        cboPLUOM.SelectedValue = Trim(pc_FixNull(.Rows(0)("UOMOrder"), "") & "")
+                    End If
                     Return True
                 End If
             End With

@@ -323,6 +323,7 @@ Partial Public Class frmTrn_GoodRcvDetail
             ' Edit mode stays on while the import panel is open. Cancel turns it off again.
             SetEditMode(True)
             Me.pnlImport.Visible = True
+            Me.pnlImport.BringToFront()
             Me.txtFileExcel.Text = ""
             Me.btnBrowseImp.Focus()
         Catch ex As Exception

@@ -449,6 +449,7 @@ Partial Public Class frmTrn_POS
             End If
 
         End With
+        txtIDItem.Focus()
 
     End Sub
 

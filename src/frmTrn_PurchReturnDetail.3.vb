@@ -211,6 +211,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 
             SetEditMode(True)
             pnlEdit.Visible = True
+            pnlEdit.BringToFront()
             Me.CancelButton = btnCancelEdit
             txtItemID.Text = Trim(txtID.Text)
             txtItemName.Text = Trim(dg1.Item(2, dg1.CurrentRow.Index).Value)

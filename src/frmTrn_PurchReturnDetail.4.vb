@@ -129,6 +129,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 
             SetEditMode(True)
             pnlAdd.Visible = True
+            pnlAdd.BringToFront()
             ' Esc now runs btnCancelAdd while the add panel is open.
             Me.CancelButton = btnCancelAdd
 
