@@ -188,6 +188,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                                 dg1.Item(11, intCurrRowGrid).Value = Format((dbImpQty * impdblFactor), "0.##")
                                 dg1.Item(12, intCurrRowGrid).Value = Trim(.Rows(0)("BaseUOM"))
                                 dg1.Item(13, intCurrRowGrid).Value = Format(impdblFactor, "#,##0")
+                                dg1.Item(14, intCurrRowGrid).Value = Format(pc_GetServerDateTime(), "yyyy-MM-dd")
 
                             End If
                         End With
