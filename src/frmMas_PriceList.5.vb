@@ -56,6 +56,7 @@ Partial Public Class frmMas_PriceList
         Try
             txtPLIDItem.Text = ""
             txtPLNameItem.Text = ""
+            cboPLUOM.SelectedIndex = -1
             dtpPLStartDate.Value = pc_GetServerDateTime()
             dtpPLEndDate.Value = pc_GetServerDateTime()
             txtPLDisc.Text = 0

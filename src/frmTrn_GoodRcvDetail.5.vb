@@ -196,6 +196,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                 Loop
 
                 fs.Close()
+                dg1_CurrentCellChanged(Me.dg1, Nothing)
                 oMst = Nothing
                 dtPLPOList = Nothing
                 dtPdtList = Nothing

@@ -449,6 +449,7 @@ Partial Public Class frmTrn_POSPayment
             If dblChange > 0 Then
                 dr = dsBPPPay.Tables(0).Rows.Add()
                 dr("BPPNo") = strBPPNo : dr("BPPDate") = m_dtPOSDate : dr("PaymentMethod") = "CHANGE"
+                dr("RefNo") = "" : dr("EDCId") = "" : dr("CardNo") = "" : dr("CardType") = "" : dr("VerifyNo") = ""
                 dr("Amount") = dblChange * -1 : dr("ExtraChargeRate") = 0 : dr("ExtraChargeAmount") = 0 : dr("TotalAmount") = dblChange * -1
             End If
             If tClsTrn.INSERT_BPP1(dsBPP, m_dsDataOriginal, dsBPPPay, Nothing) = False Then Return False

@@ -396,6 +396,8 @@ Public Class ReportTests
     Public Sub AReturnIsTakenOffCOGSDiscVATSalesMarginAndSummaryTwo()
         Dim strB As String = NewBranch("S"), strA As String = NewItem("A")
         Sale(strB, D, strA, 2, 16500, 1000, 10) : Sale(strB, D, strA, 1, 16500, 1000, 10) : SaleReturn(strB, D, strA, 1, 16500, 1000, 10)
+        ' A sale of one and its F11 return (negative Qty, positive Price and COGS) leave the figures as they were.
+        Sale(strB, D, strA, 1, 16500, 1000, 10) : SaleReturn(strB, D, strA, 1, 16500, 1000, 10, True)
 
         ' COGS, Discount, VAT exports vRptCOGSDiscVAT by branch and dates (group 4).
         AssertRow(rpt.GET_RPT_DATA4("COGSDiscVAT", Branches(strB), D, D).Tables(0).Rows(0), "Qty", 2, "GrossSales", 33000, "NetSales", 33000, "TaxAmount", 3300, "COGS", 2000)
@@ -540,13 +542,14 @@ Public Class ReportTests
                strNo, pi_dtDate, pi_strItem, "ITEM", "PCS", pi_dblQty, pi_dblCOGS, pi_dblPrice, pi_dblTaxRate, dblTax, pi_dblDisc, dblSub)
     End Sub
 
-    ''' <summary>The return of a one-line receipt as today's sales writes it: Qty, COGS, Price, TaxRate and the amounts negated.</summary>
+    ''' <summary>The return of a one-line receipt as today's sales writes it: Qty, COGS, Price, TaxRate and the amounts negated;
+    ''' as the POS's F11 Sales Return writes it (pi_blnPOS) COGS, Price and TaxRate stay positive.</summary>
     Private Sub SaleReturn(ByVal pi_strBranch As String, ByVal pi_dtDate As Date, ByVal pi_strItem As String, ByVal pi_dblQty As Double, ByVal pi_dblPrice As Double,
-                           ByVal pi_dblCOGS As Double, ByVal pi_dblTaxRate As Double)
+                           ByVal pi_dblCOGS As Double, ByVal pi_dblTaxRate As Double, Optional ByVal pi_blnPOS As Boolean = False)
         Sale(pi_strBranch, pi_dtDate, pi_strItem, pi_dblQty, pi_dblPrice, pi_dblCOGS, pi_dblTaxRate)
         Dim strWhere As String = " WHERE POSNo = " & pc_StrToSQL(m_strTag & "-P" & m_intDoc)
         Assert.True(da_ExecSQL("UPDATE S_POS SET Sts = 'R', TotalTaxAmount = -TotalTaxAmount, TotalTransaction = -TotalTransaction, TotalStruct = -TotalStruct" & strWhere))
-        Assert.True(da_ExecSQL("UPDATE S_POSDetail SET Qty = -Qty, COGS = -COGS, Price = -Price, TaxRate = -TaxRate, TaxAmount = -TaxAmount, Subtotal = -Subtotal" & strWhere))
+        Assert.True(da_ExecSQL("UPDATE S_POSDetail SET Qty = -Qty, TaxAmount = -TaxAmount, Subtotal = -Subtotal" & If(pi_blnPOS, "", ", COGS = -COGS, Price = -Price, TaxRate = -TaxRate") & strWhere))
     End Sub
 
     ''' <summary>A stock movement at 10:00 (plus the given time) leaving pi_dblAvail available.</summary>

@@ -2775,7 +2775,7 @@ GO
 
 CREATE VIEW vItemPerCategory AS
 SELECT p.BranchId, b.BranchName, p.POSDate, c.CategoryID AS CategoryId, c.CategoryName, c.CategoryType, t.CategoryTypeName,
-       d.ItemID, d.ItemName, d.Qty, ABS(d.Qty) * d.COGS AS COGS, d.Subtotal
+       d.ItemID, d.ItemName, d.Qty, CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * d.COGS) ELSE d.Qty * d.COGS END AS COGS, d.Subtotal
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
 LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
@@ -2800,7 +2800,7 @@ GO
 /* Price is the line's sales value and COGS its cost value, so the report's Price - COGS is the margin. */
 CREATE VIEW vRptSalesMargin AS
 SELECT p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName, c.CategoryID AS CategoryId, c.CategoryName, c.CategoryType,
-       d.Qty, d.Subtotal AS Price, ABS(d.Qty) * d.COGS AS COGS,
+       d.Qty, d.Subtotal AS Price, CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * d.COGS) ELSE d.Qty * d.COGS END AS COGS,
        (SELECT MAX(s.ClosingPeriod) FROM T_Shift s WHERE s.BranchID = p.BranchId AND s.ShiftDate = p.POSDate AND s.ShiftID = p.ShiftID) AS ClosingPeriod
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
@@ -2920,8 +2920,8 @@ GO
 /* Branch exports (report group 4): each row carries FilterDate (the document date) and BranchId. */
 CREATE VIEW vRptCOGSDiscVAT AS
 SELECT p.POSDate AS FilterDate, p.BranchId, b.BranchName, p.POSDate, d.ItemID, d.ItemName,
-       SUM(d.Qty) AS Qty, SUM(ABS(d.Qty) * d.Price) AS GrossSales, SUM(d.Discount) AS Discount,
-       SUM(d.Subtotal) AS NetSales, SUM(d.TaxAmount) AS TaxAmount, SUM(ABS(d.Qty) * d.COGS) AS COGS
+       SUM(d.Qty) AS Qty, SUM(CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * d.Price) ELSE d.Qty * d.Price END) AS GrossSales, SUM(d.Discount) AS Discount,
+       SUM(d.Subtotal) AS NetSales, SUM(d.TaxAmount) AS TaxAmount, SUM(CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * d.COGS) ELSE d.Qty * d.COGS END) AS COGS
 FROM S_POSDetail d
 JOIN S_POS p ON d.POSNo = p.POSNo
 LEFT JOIN M_Branch b ON p.BranchId = b.BranchId
@@ -3030,8 +3030,8 @@ BEGIN
 
     DELETE FROM T_ShiftDetail WHERE BranchID = @BranchId AND ShiftDate = @ShiftDate AND ShiftID = @ShiftID;
     INSERT INTO T_ShiftDetail (BranchID, ShiftDate, ShiftID, ItemID, QtySales, TotalCOGS, TotalSales, TotalTaxAmount, TotalDiscount, TotalDetail, DetailTransactionCount)
-    SELECT @BranchId, @ShiftDate, @ShiftID, d.ItemID, SUM(d.Qty), SUM(ABS(d.Qty) * COALESCE(d.COGS, 0)), SUM(d.Subtotal),
-           SUM(COALESCE(d.TaxAmount, 0)), SUM(COALESCE(d.Discount, 0)), SUM(ABS(d.Qty) * d.Price), COUNT(*)
+    SELECT @BranchId, @ShiftDate, @ShiftID, d.ItemID, SUM(d.Qty), SUM(CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * COALESCE(d.COGS, 0)) ELSE d.Qty * COALESCE(d.COGS, 0) END), SUM(d.Subtotal),
+           SUM(COALESCE(d.TaxAmount, 0)), SUM(COALESCE(d.Discount, 0)), SUM(CASE WHEN d.Qty < 0 THEN -ABS(d.Qty * d.Price) ELSE d.Qty * d.Price END), COUNT(*)
     FROM S_POSDetail d
     JOIN S_POS p ON d.POSNo = p.POSNo
     WHERE p.BranchId = @BranchId AND p.POSDate = @ShiftDate AND p.ShiftID = @ShiftID
