@@ -56,7 +56,8 @@ Partial Public Class frmMas_PriceList
         Try
             txtPLIDItem.Text = ""
             txtPLNameItem.Text = ""
-            cboPLUOM.SelectedIndex = -1
+            ' Twice: from a row after the first, the bound box lands on row 0 before it takes -1.
+            cboPLUOM.SelectedIndex = -1 : cboPLUOM.SelectedIndex = -1
             dtpPLStartDate.Value = pc_GetServerDateTime()
             dtpPLEndDate.Value = pc_GetServerDateTime()
             txtPLDisc.Text = 0
