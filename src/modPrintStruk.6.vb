@@ -57,7 +57,7 @@ Partial Module modPrintStruk
                 e.Graphics.DrawString("**SALES RETURN Receipt**", drawFontReceipt, System.Drawing.Brushes.Black, 0, h)
                 h += 30
 
-                Dim strLogo As String = G_strMyPath & "\Logo POS\shop logo blk.png"
+                Dim strLogo As String = IO.Path.Combine(G_strMyPath, "Logo POS", "shop logo blk.png")
                 Dim image1 As System.Drawing.Image = Drawing.Bitmap.FromFile(strLogo)
                 ' Convert pixels at the image's own DPI to hundredths of an inch, the default
                 ' printer page unit. For example, 300 px at 300 dpi gives 100 units, which is one
