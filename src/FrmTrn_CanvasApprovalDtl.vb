@@ -133,10 +133,9 @@ Public Class FrmTrn_CanvasApprovalDtl
             Dim bolPosted As Boolean = False
             Dim bolValid As Boolean = True
             Dim i As Integer
-            ' Only rows whose check column is True are compared. Exit For leaves i on the first
+            ' Every row is compared, because SaveData posts every row. Exit For leaves i on the first
             ' row dated after the approval date, so the message below names that row.
             For i = 0 To dg1.Rows.Count - 1
-                If dg1.Item(0, i).Value = True Then
                     bolPosted = True
                     ' The comparison is on dates only, because the picker value is cut to its Date
                     ' part.
@@ -145,7 +144,6 @@ Public Class FrmTrn_CanvasApprovalDtl
                         Exit For
                     End If
 
-                End If
             Next
             If bolValid = False Then
                 MsgBox("Receive Date is not Valid with Canvas Date in Canvas No : " & Trim(dg1.Item(1, i).Value), MsgBoxStyle.Information, FuncNm)
@@ -154,8 +152,9 @@ Public Class FrmTrn_CanvasApprovalDtl
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Return False
         End Try
-        ' The function returns True when no row fails, and also after an exception has been shown.
+        ' The function returns True when no row fails.
         Return True
     End Function
 
@@ -256,6 +255,16 @@ Public Class FrmTrn_CanvasApprovalDtl
                                     .Rows(j)("QtyBefore") = dsLastStock.Tables(0).Rows(0)("QtyAfter")
                                     .Rows(j)("COGSBefore") = dsLastStock.Tables(0).Rows(0)("COGSAfter")
                                 End If
+                                ' A row already built in this save for the same branch and item
+                                ' carries the newer balance.
+                                For m As Integer = j - 1 To 0 Step -1
+                                    If .Rows(m)("BranchID") = .Rows(j)("BranchID") AndAlso .Rows(m)("ItemID") = .Rows(j)("ItemID") Then
+                                        .Rows(j)("QtyLock") = .Rows(m)("QtyLock")
+                                        .Rows(j)("QtyBefore") = .Rows(m)("QtyAfter")
+                                        .Rows(j)("COGSBefore") = .Rows(m)("COGSAfter")
+                                        Exit For
+                                    End If
+                                Next
                                 ' Stock leaves the branch, so Qty is negative and in base units.
                                 ' With Qty 2 and Factor 12 it is -24.
                                 .Rows(j)("Qty") = -dsCanvas.Tables(0).Rows(l)("Qty") * Factor
