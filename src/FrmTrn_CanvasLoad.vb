@@ -195,6 +195,7 @@ Public Class FrmTrn_CanvasLoad
                 ' A False result is always reported as a posted load.
                 If cls.DELETE_CANVASLOAD(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", vbInformation)
+                    Call InsertGrid()
                 Else
                     MsgBox("Canvas Transaction can not Delete" & vbCr & "Canvas Transaction had been posted", vbInformation)
                 End If
