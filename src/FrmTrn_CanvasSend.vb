@@ -203,6 +203,7 @@ Public Class FrmTrn_CanvasSend
 
                 If pDeliver.DELETE_CANVAS(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    Call InsertGrid()
                 Else
                     ' A False result from DELETE_CANVAS is reported to the user as the transaction
                     ' being posted.
