@@ -16,10 +16,10 @@ Public Class FrmTrn_ClosingPeriodNew
         If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0).Item("ClosingPeriod")) Then
             dtpMax = CDate(dt.Rows(0).Item("ClosingPeriod"))
 
-            ' Only the month number is compared. If the last closing falls in the server's current
+            ' The month and the year are compared. If the last closing falls in the server's current
             ' month, nothing is due; otherwise the following month is offered, e.g. last closing
             ' March, server date May, so April is shown.
-            If Month(dtpMax) <> Month(dtpNow) Then
+            If Month(dtpMax) <> Month(dtpNow) OrElse Year(dtpMax) <> Year(dtpNow) Then
                 dtpMax = dtpMax.AddMonths(1)
                 strMax = dtpMax.ToString("MMMM-yyyy")
 
