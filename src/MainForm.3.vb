@@ -46,6 +46,10 @@ Partial Public Class MainForm
             Me.CustomerToolStripMenuItem.Visible = True
             Me.EDCToolStripMenuItem.Visible = True
             Me.CardTypeToolStripMenuItem.Visible = True
+            Me.PriceToolStripMenuItem4.Visible = True
+            Me.PriceListToolStripMenuItem.Visible = True
+            Me.CouponGroupToolStripMenuItem.Visible = True
+            Me.CouponToolStripMenuItem.Visible = True
             Me.POSToolStripMenuItem.Visible = True
             Me.SetoranToolStripMenuItem.Visible = True
             Me.PickUpToolStripMenuItem.Visible = True
@@ -93,7 +97,7 @@ Partial Public Class MainForm
             Me.SalesMarginToolStripMenuItem.Visible = True
             Me.DailySalesToolStripMenuItem.Visible = True
             Me.SalesPOSSummaryPerCategoryToolStripMenuItem.Visible = True
-            Me.ReconcileToolStripMenuItem.Visible = True
+            Me.RptReconcileToolStripMenuItem.Visible = True
             Me.COGSDiscountTaxToolStripMenuItem.Visible = True
             Me.StockTransfersToolStripMenuItem.Visible = True
             Me.InventoryToolStripMenuItem.Visible = True
@@ -243,8 +247,9 @@ Partial Public Class MainForm
                             End If
 
 
-                            ' A new item is created for every row. Two rows with the same ReportId
-                            ' give two separate entries with the same Name.
+                            ' A new item is created for every row. The entry that an earlier call
+                            ' added for the same ReportId is removed, so no stale entry stays.
+                            ToolStripROOT.DropDownItems.RemoveByKey(.Rows(i).Item("ReportId") & "ToolStripMenuItem")
                             toolstripItemReportGroupLevel4 = New Global.System.Windows.Forms.ToolStripMenuItem()
 
                             ' The name is the ReportId followed by a fixed suffix. A ReportId of
