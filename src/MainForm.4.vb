@@ -14,13 +14,18 @@ Partial Public Class MainForm
         Dim myWD As ManagementClass
         Dim myWMI As ManagementObject
         Dim count As Integer
+        Static blnStatusErrShown As Boolean
 
         Me.Cursor = Cursors.WaitCursor
         Try
-            ' Runs on every tick. An error shows a message box on each tick where it recurs.
+            ' Runs on every tick. An error shows a message box once, until a refresh succeeds again.
             Call InsertStatusPanel(m_blnLogIN)
+            blnStatusErrShown = False
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            If Not blnStatusErrShown Then
+                blnStatusErrShown = True
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            End If
         End Try
 
         ' m_intCount counts ticks. This block first runs on the 3601st tick and then every 3600
@@ -76,11 +81,12 @@ Partial Public Class MainForm
                 If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "Updates\QuadeToUpdater.exe") And _
                     System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "QuadeToUpdater.exe") Then
                     ' A running exe cannot be deleted or replaced, so every process with this name
-                    ' is killed first. Kill returns without waiting for the process to exit.
+                    ' is killed first. Kill returns at once, so each one is waited for.
                     Dim _MyProcess() As Process = System.Diagnostics.Process.GetProcessesByName("QuadeToUpdater")
                     'Kill QuadeToUpdater.exe process.
                     For i As Integer = 0 To _MyProcess.Length - 1
                         _MyProcess(i).Kill()
+                        _MyProcess(i).WaitForExit()
                     Next
                     If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "QuadeToUpdater.exe.bak") = True Then
                         My.Computer.FileSystem.DeleteFile(AppDomain.CurrentDomain.BaseDirectory & "QuadeToUpdater.exe.bak")
@@ -139,6 +145,7 @@ Partial Public Class MainForm
                     'Kill ImExStore.exe process.
                     For i As Integer = 0 To _MyProcess.Length - 1
                         _MyProcess(i).Kill()
+                        _MyProcess(i).WaitForExit()
                     Next
                     If System.IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "ImExStore.exe.bak") = True Then
                         My.Computer.FileSystem.DeleteFile(AppDomain.CurrentDomain.BaseDirectory & "ImExStore.exe.bak")
