@@ -107,7 +107,7 @@ Partial Public Class clsMaster
             ' apart from the item filters in lc_strWHERELIST.
             If Trim(pi_strSuppID) <> "" Then
                 lc_strWHERE &= IIf(lc_strWHERE = "", "", " AND ") & " a." & "SupplierID" & "=" & pc_StrToSQL(pi_strSuppID)
-                lc_strWHERE &= IIf(lc_strWHERE = "", "", " AND ") & " c." & "BranchID" & "=" & pc_StrToSQL(pi_strBranchID)
+                If Trim(pi_strBranchID) <> "" Then lc_strWHERE &= IIf(lc_strWHERE = "", "", " AND ") & " c." & "BranchID" & "=" & pc_StrToSQL(pi_strBranchID)
                 ' Drops price-list rows whose item failed the item filters in the subquery.
                 ' Without this, the left join would still return those rows with empty item
                 ' columns.
@@ -120,10 +120,12 @@ Partial Public Class clsMaster
                              " LEFT JOIN " & "I_ItemCategory" & " b ON a." & "CategoryId" & "= b." & "CategoryID" &
                              IIf(lc_strWHERELIST = "", "", " WHERE " & lc_strWHERELIST)
 
+                ' I_ItemDetail serves only the branch filter; joined without one, it would repeat
+                ' each item once per branch.
                 lc_strSQL = "SELECT a.*, b.ItemName, b.ItemType, b.StatusItem, b.CategoryName " &
                              "FROM " & "M_PriceList" & " a" &
                              " LEFT JOIN (" & lc_strSQL1 & ") b ON a." & "ItemId" & "= b." & "ItemId" &
-                             " LEFT JOIN " & "I_ItemDetail" & " c ON a." & "ItemId" & "= c." & "ItemId" &
+                             IIf(Trim(pi_strBranchID) = "", "", " LEFT JOIN " & "I_ItemDetail" & " c ON a." & "ItemId" & "= c." & "ItemId") &
                              IIf(lc_strWHERE = "", "", " WHERE " & lc_strWHERE) &
                              " ORDER BY a." & "ItemId"
             Else
