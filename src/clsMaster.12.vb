@@ -91,7 +91,7 @@ Partial Public Class clsMaster
             ' Unless only grouped items are requested, items with a null or empty group are added
             ' with OR, alongside any requested group.
             If Not pi_blnViewHasItemGrpOnly Then
-                v_strwhere = v_strwhere & IIf(v_strwhere = "", "", " OR ") & "(" & "b." & "ItemGroupID" & " IS NULL OR b." & "ItemGroupID" & "= '')"
+                v_strwhere = IIf(v_strwhere = "", "", "(" & v_strwhere & " OR ") & "(" & "b." & "ItemGroupID" & " IS NULL OR b." & "ItemGroupID" & "= '')" & IIf(v_strwhere = "", "", ")")
             End If
 
             v_strwhere = v_strwhere & IIf(v_strwhere = "", "", " AND ") & "a." & "Active" & "= 1"
