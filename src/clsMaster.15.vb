@@ -187,7 +187,7 @@ Partial Class clsMaster
             End If
 
             If Not pi_blnViewInUserID Then
-                strWhere = strWhere & IIf(strWhere = "", "", " OR ") & "(b." & "BranchID" & " IS NULL OR b." & "BranchID" & "= '')"
+                strWhere = IIf(strWhere = "", "", "(" & strWhere & " OR ") & "(b." & "BranchID" & " IS NULL OR b." & "BranchID" & "= '')" & IIf(strWhere = "", "", ")")
             End If
 
             strWhere = strWhere & IIf(strWhere = "", "", " AND ") & "a." & Fn.Active & "= 1"
@@ -195,6 +195,7 @@ Partial Class clsMaster
             strSQL = "SELECT a.*, b." & "BranchID" & ", CASE WHEN b." & "BranchID" & " <> '' THEN 1 ELSE 0 END AS STS " &
                         "FROM " & Tn.M_Branch & " a " &
                         "LEFT JOIN " & Tn.M_UserBranch & " b ON a." & "BranchId" & "=b." & "BranchID" &
+                        IIf(Trim(pi_strUserID) <> "", " AND b." & Fn.UserId & "=" & pc_StrToSQL(pi_strUserID), "") &
                         IIf(strWhere = "", "", " WHERE " & strWhere) &
                         " ORDER BY STS DESC, a." & Fn.BranchName
 
