@@ -21,6 +21,7 @@ Partial Public Class clsMaster
             End If
 
             ls_SQL = "SELECT a.*, b.AksesGroupCode, CASE WHEN b.AksesGroupCode <> '' THEN 1 ELSE 0 END AS STS FROM M_AksesGroup a LEFT JOIN M_UserAccessGroup b ON a.AccessGroupID=b.AksesGroupCode" & _
+                IIf(Trim(pi_strUserID) <> "", " AND b." & "UserId" & "=" & pc_StrToSQL(pi_strUserID), "") & _
                 IIf(ls_SQLAppend = "", "", " WHERE " & ls_SQLAppend) & _
                 " ORDER BY STS DESC, a." & "AccessGroupName"
 
