@@ -74,8 +74,8 @@ Partial Public Class clsMaster
                 STRFILTER = STRFILTER & IIf(STRFILTER = "", "", " AND ") & "(d." & "BranchWarehouseID" & " IS NULL OR d." & "BranchWarehouseID" & "= '')"
             End If
 
-            ' This test does not trim, so an ID of only spaces still adds a filter.
-            If Not pi_strWarehouseID = "" Then
+            ' This test trims, so an ID of only spaces adds no filter.
+            If Not Trim(pi_strWarehouseID) = "" Then
                 STRFILTER = STRFILTER & IIf(STRFILTER = "", "", " AND ") & "(d." & "BranchWarehouseID" & " = " & pc_StrToSQL(pi_strWarehouseID) & ")"
             End If
 
