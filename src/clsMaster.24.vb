@@ -189,10 +189,10 @@ Partial Public Class clsMaster
             End If
 
             If pi_blnLockBranch = True Then
-                ' Branch lock limits results to warehouses. Its query has no DISTINCT.
+                ' Branch lock limits results to warehouses. DISTINCT removes the repeats from the g/h join.
                 ls_strSQLCriteria = ls_strSQLCriteria & IIf(ls_strSQLCriteria = "", "", " AND ") & _
                 "a." & "BranchType" & "='WAREHOUSE'"
-                ls_strSQL = "SELECT a.*, b.* FROM M_Branch" & " a LEFT JOIN M_SubRegion b ON a.SubRegionID=b.SubRegionID" & _
+                ls_strSQL = "SELECT DISTINCT a.*, b.* FROM M_Branch" & " a" & ls_strJoin & " LEFT JOIN M_SubRegion b ON a.SubRegionID=b.SubRegionID" & _
                            IIf(ls_strSQLCriteria = "", "", " WHERE " & ls_strSQLCriteria) & _
                                            " ORDER BY a." & "BranchName"
             Else
