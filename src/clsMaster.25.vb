@@ -22,6 +22,7 @@ As DataSet
                         "LEFT JOIN M_Zone c ON a.ZoneID=c.ZoneID " + _
                         "WHERE BranchName LIKE '%LPG%'  " + _
                         "AND a.Active = 1 " + _
+                        "AND " + l_strWhere + " " + _
                         "ORDER BY a.BranchName"
             Return da_GetDS(l_strSQL)
 
@@ -96,7 +97,7 @@ As DataSet
             ' filter, which is joined with AND.
             If pi_blnViewHasBranchGrpOnly = False Then : l_strWhere &= IIf(l_strWhere = "", "", " OR ") + "(" + "b." + "BranchGroupID" + " IS NULL OR " + "b." + "BranchGroupID" + "= '')" : End If
 
-            l_strWhere &= IIf(l_strWhere = "", "", " AND ") + "a." + "Active" + "= 1"
+            l_strWhere = IIf(l_strWhere = "", "", "(" & l_strWhere & ") AND ") + "a." + "Active" + "= 1"
 
             ' A NULL BranchGroupID makes the CASE unknown, so ungrouped branches get STS 0 and
             ' sort after grouped ones.
@@ -126,7 +127,7 @@ As DataSet
             If pi_blnViewHasBranchWHOnly = False Then : l_strWhere &= IIf(l_strWhere = "", "", " OR ") + "(" + "b." + "BranchWarehouseID" + " IS NULL OR " + "b." + "BranchWarehouseID" + "= '')" : End If
 
             ' Only active branches of type STORE can be supplied by a warehouse.
-            l_strWhere &= IIf(l_strWhere = "", "", " AND ") + "a." + "Active" + "= 1" + " AND a." + "BranchType" + "=" + pc_StrToSQL("STORE")
+            l_strWhere = IIf(l_strWhere = "", "", "(" & l_strWhere & ") AND ") + "a." + "Active" + "= 1" + " AND a." + "BranchType" + "=" + pc_StrToSQL("STORE")
 
             ' COALESCE maps a NULL warehouse to an empty string, so stores with no link get STS 0
             ' and sort after linked ones.
@@ -155,7 +156,7 @@ As DataSet
             ' against the chosen warehouse.
             If pi_blnViewHasBranchWHOnly = False Then : l_strWhere &= IIf(l_strWhere = "", "", " OR ") + "(" + "b." + "BranchWarehouseID" + " IS NULL OR " + "b." + "BranchWarehouseID" + "= '' OR " + "b." + "BranchWarehouseID" + "<>" + pc_StrToSQL(pi_strIDBranchWH) + ")" : End If
 
-            l_strWhere &= IIf(l_strWhere = "", "", " AND ") + "a." + "Active" + "= 1" + " AND a." + "BranchType" + "=" + pc_StrToSQL("STORE")
+            l_strWhere = IIf(l_strWhere = "", "", "(" & l_strWhere & ") AND ") + "a." + "Active" + "= 1" + " AND a." + "BranchType" + "=" + pc_StrToSQL("STORE")
 
             ' A store linked to several warehouses with the same weekday columns collapses to one
             ' row. MAX sets STS to 1 if any of those links is the chosen warehouse. For example,
