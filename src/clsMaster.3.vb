@@ -88,7 +88,7 @@ Partial Public Class clsMaster
         Try
             If Trim(pi_strSupplierID) <> "" Then strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.SupplierId" & " LIKE '%" & Replace(pi_strSupplierID, "'", "''") & "%'"
             If Trim(pi_strSupplierName) <> "" Then strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "b.SupplierName" & " LIKE '%" & Replace(pi_strSupplierName, "'", "''") & "%'"
-            If Trim(pi_strSearch) <> "" Then strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.SupplierId" & " LIKE '%" & Replace(pi_strSearch, "'", "''") & "%'" & " OR b." & "SupplierName" & " LIKE '%" & Replace(pi_strSearch, "'", "''") & "%'"
+            If Trim(pi_strSearch) <> "" Then strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "(a.SupplierId" & " LIKE '%" & Replace(pi_strSearch, "'", "''") & "%'" & " OR b." & "SupplierName" & " LIKE '%" & Replace(pi_strSearch, "'", "''") & "%')"
             strSQL = "SELECT DISTINCT a.SupplierId, b.SupplierName, b.Active FROM M_PriceList a JOIN M_Supplier b ON a.SupplierId = b.SupplierId" & IIf(strFilter = "", "", " WHERE " & strFilter) & " ORDER BY " & "SupplierId"
             Return da_GetDS(strSQL)
         Catch ex As Exception
