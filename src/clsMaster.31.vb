@@ -268,14 +268,14 @@ Partial Public Class clsMaster
         Try
             ' Every filter given is ANDed. The combined search matches when either the ID or the
             ' name contains the text.
-            If Trim(pi_strRegionID) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "RegionID" & "=" & pc_StrToSQL(pi_strRegionID)
-            If Trim(pi_strCariRegionID) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "RegionID" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionID + "%")
-            If Trim(pi_strCariRegionName) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "RegionName" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionName + "%")
-            If Trim(pi_strCariRegionIDAndName) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "(" & "RegionID" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionIDAndName + "%") & " OR " & "RegionName" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionIDAndName + "%") & ")"
+            If Trim(pi_strRegionID) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "a.RegionID" & "=" & pc_StrToSQL(pi_strRegionID)
+            If Trim(pi_strCariRegionID) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "a.RegionID" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionID + "%")
+            If Trim(pi_strCariRegionName) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "a.RegionName" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionName + "%")
+            If Trim(pi_strCariRegionIDAndName) <> "" Then strFilter += IIf(strFilter = "", "", " AND ") & "(" & "a.RegionID" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionIDAndName + "%") & " OR " & "a.RegionName" & " LIKE " & pc_StrToSQL("%" + pi_strCariRegionIDAndName + "%") & ")"
 
-            strSQL = "SELECT * FROM M_Region " &
-                     "JOIN M_SubRegion b ON a.RegionID = b.SubRegionID " &
-                     "JOIN M_Branch c ON a.SubRegionID = c.SubRegionID" & IIf(strFilter = "", "", " WHERE " & strFilter)
+            strSQL = "SELECT * FROM M_Region a " &
+                     "JOIN M_SubRegion b ON a.RegionID = b.RegionID " &
+                     "JOIN M_Branch c ON b.SubRegionID = c.SubRegionID" & IIf(strFilter = "", "", " WHERE " & strFilter)
 
             Return da_GetDS(strSQL)
         Catch ex As Exception
