@@ -33,7 +33,7 @@ Partial Public Class clsMaster
                 Wherestr = Wherestr & IIf(Wherestr = "", "", " AND ") & "PaymentID" & "=" & pc_StrToSQL(pi_strID)
             End If
             If Trim(pi_strCariID) <> "" Then
-                Wherestr = Wherestr & IIf(Wherestr = "", "", " AND ") & "PaymentName" & " LIKE " & pc_StrToSQL("%" & pi_strCariID & "%")
+                Wherestr = Wherestr & IIf(Wherestr = "", "", " AND ") & "PaymentID" & " LIKE " & pc_StrToSQL("%" & pi_strCariID & "%")
             End If
             If Trim(pi_strCariName) <> "" Then
                 Wherestr = Wherestr & IIf(Wherestr = "", "", " AND ") & "PaymentName" & " LIKE " & pc_StrToSQL("%" & pi_strCariName & "%")
@@ -60,6 +60,7 @@ Partial Public Class clsMaster
             End If
             If pi_bln = True Then
                 Wherestr = Wherestr & IIf(Wherestr = "", "", " AND ") & "MONTH(" & "PriceChangeDate" & ")" & "=" & " MONTH(" & "GETDATE()" & ")"
+                Wherestr = Wherestr & " AND " & "YEAR(" & "PriceChangeDate" & ")" & "=" & " YEAR(" & "GETDATE()" & ")"
             End If
             Sqlstr = " SELECT * FROM T_PriceChange" _
                 & IIf(Wherestr = "", "", " WHERE " & Wherestr) _
