@@ -21,9 +21,9 @@ Partial Public Class clsMaster
                 lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND ") & "CategoryId" & "=" & pc_StrToSQL(pi_strID)
             End If
             If Trim(pi_strCariID) <> "" Then
-                ' Wrapping in % makes a contains-search: "ab" matches any name holding "ab"
+                ' Wrapping in % makes a contains-search: "ab" matches any ID holding "ab"
                 ' anywhere.
-                lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND ") & "CategoryName" & " LIKE " & pc_StrToSQL("%" & pi_strCariID & "%")
+                lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND ") & "CategoryId" & " LIKE " & pc_StrToSQL("%" & pi_strCariID & "%")
             End If
             If Trim(pi_strCariName) <> "" Then
                 lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND ") & "CategoryName" & " LIKE " & pc_StrToSQL("%" & pi_strCariName & "%")
@@ -102,7 +102,7 @@ Optional ByVal pi_strCariIDAndName As String = "") As DataSet
                 lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND b.") & "CouponGroupName" & " LIKE " & pc_StrToSQL("%" & pi_strCariName & "%")
             End If
             If Trim(pi_strCariIDAndName) <> "" Then
-                lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND b.") & "(" & "CouponGroupID" & " LIKE " & pc_StrToSQL("%" & pi_strCariIDAndName & "%") & " OR b." & "CouponGroupName" & " LIKE " & pc_StrToSQL("%" & pi_strCariIDAndName & "%") & ")"
+                lc_strFilter = lc_strFilter & IIf(lc_strFilter = "", "", " AND ") & "(" & "b." & "CouponGroupID" & " LIKE " & pc_StrToSQL("%" & pi_strCariIDAndName & "%") & " OR b." & "CouponGroupName" & " LIKE " & pc_StrToSQL("%" & pi_strCariIDAndName & "%") & ")"
             End If
 
             strSQL = "SELECT DISTINCT b.* FROM M_CouponGroup b" &
