@@ -69,8 +69,11 @@ Partial Public Class clsMaster
         Dim vl_strSQL As String = ""
         Dim vl_strCondition As String = ""
         Try
-            If Trim(pi_strPriceChange) <> "" And Trim(pi_strItemId) = "" Then
+            If Trim(pi_strPriceChange) <> "" Then
                 vl_strCondition = "a.PriceChangeNo=" & Pro.pc_StrToSQL(pi_strPriceChange)
+            End If
+            If Trim(pi_strItemId) <> "" Then
+                vl_strCondition &= IIf(vl_strCondition = "", "", " AND ") & "b.ItemId=" & Pro.pc_StrToSQL(pi_strItemId)
             End If
             vl_strSQL = "SELECT a.PriceChangeNo, b.ItemId, c.ItemName, b.ZoneId, d.ZoneName, b.SellingPrice, d.Active" & _
             " FROM T_PriceChange a" & _
