@@ -312,24 +312,21 @@ Partial Public Class clsMaster
 
     Public Function UPDATE_LISTSOH(ByVal pi_dsData As DataSet) As Boolean
         Dim llbStr_SQL As String = ""
-        Dim llbDbl_AfterQty As Double
         Dim llbDs_ListSOH As DataSet
 
         Try
             With pi_dsData.Tables(0)
                 If .Rows.Count > 0 Then
                     For llnInt_Row As Integer = 0 To .Rows.Count - 1
-                        llbDbl_AfterQty = 0
                         ' If the lookup fails and returns Nothing, the next line raises. The catch
                         ' then returns False before any statement of the batch has run.
                         llbDs_ListSOH = GET_LISTSOH(Trim(.Rows(llnInt_Row)("ItemID")))
                         ' Items without a T_ListSOH row are skipped entirely, with no deduction
                         ' and no picking line.
                         If llbDs_ListSOH.Tables(0).Rows.Count > 0 Then
-                            ' Only the first stock row for the item is used. Example: QtyAvailable
-                            ' 50, picked Qty 12 gives 38.
-                            llbDbl_AfterQty = llbDs_ListSOH.Tables(0).Rows(0)("QtyAvailable") - .Rows(llnInt_Row)("Qty")
-                            llbStr_SQL = llbStr_SQL & " UPDATE T_ListSOH SET QtyAvailable = " & llbDbl_AfterQty & " WHERE ItemId = " & pc_StrToSQL(.Rows(llnInt_Row)("ItemId"))
+                            ' The picked Qty is taken off the stored quantity, so two lines of one
+                            ' item both count. Example: QtyAvailable 50, picked 12 and 5 gives 33.
+                            llbStr_SQL = llbStr_SQL & " UPDATE T_ListSOH SET QtyAvailable = QtyAvailable - " & CDbl(.Rows(llnInt_Row)("Qty")) & " WHERE ItemId = " & pc_StrToSQL(.Rows(llnInt_Row)("ItemId"))
                             ' The AvgDay column is filled from the row's SCD field.
                             llbStr_SQL = llbStr_SQL & " INSERT INTO " & "T_PickingList" & " (" & _
                                         "PBNo" & ", " & _
