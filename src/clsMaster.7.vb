@@ -99,8 +99,23 @@ Partial Public Class clsMaster
         Try
             With pi_dsData.Tables(0)
                 If .Rows.Count > 0 Then
-                    ' This UPDATE sets only UpdateUser and UpdateDate on M_Customer.
+                    ' This UPDATE sets the customer details plus UpdateUser and UpdateDate on M_Customer.
                     strSQL = "UPDATE " & "M_Customer" & " SET " & _
+                    "CustomerName" & "=" & pc_StrToSQL(.Rows(0).Item("CustomerName")) & ", " & _
+                    "RegisterDate" & "=" & pc_StrToSQL(.Rows(0).Item("RegisterDate")) & ", " & _
+                    "ContractDate" & "=" & pc_StrToSQL(.Rows(0).Item("ContractDate")) & ", " & _
+                    "PICName" & "=" & pc_StrToSQL(.Rows(0).Item("PICName")) & ", " & _
+                    "Address" & "=" & pc_StrToSQL(.Rows(0).Item("Address")) & ", " & _
+                    "Phone1" & "=" & pc_StrToSQL(.Rows(0).Item("Phone1")) & ", " & _
+                    "Phone2" & "=" & pc_StrToSQL(.Rows(0).Item("Phone2")) & ", " & _
+                    "Email1" & "=" & pc_StrToSQL(.Rows(0).Item("Email1")) & ", " & _
+                    "Email2" & "=" & pc_StrToSQL(.Rows(0).Item("Email2")) & ", " & _
+                    "Email3" & "=" & pc_StrToSQL(.Rows(0).Item("Email3")) & ", " & _
+                    "Fax1" & "=" & pc_StrToSQL(.Rows(0).Item("Fax1")) & ", " & _
+                    "Fax2" & "=" & pc_StrToSQL(.Rows(0).Item("Fax2")) & ", " & _
+                    "Plafond" & "=" & pc_StrToSQL(.Rows(0).Item("Plafond")) & ", " & _
+                    "Remark" & "=" & pc_StrToSQL(.Rows(0).Item("Remark")) & ", " & _
+                    "Active" & "=" & pc_StrToSQL(.Rows(0).Item("Active")) & ", " & _
                     "UpdateUser" & "=" & pc_StrToSQL(.Rows(0).Item("UpdateUser")) & ", " & _
                     "UpdateDate" & "=" & pc_StrToSQL(.Rows(0).Item("UpdateDate")) & _
                     " WHERE " & "CustomerId" & "=" & pc_StrToSQL(.Rows(0).Item("CustomerId"))
