@@ -63,10 +63,10 @@ Partial Public Class clsMaster
         Dim strSQL As String = ""
         Dim strWHERE As String = ""
         Try
-            ' Only this parameter opens the WHERE clause. The later ones add OR terms and depend
-            ' on it being given first.
+            ' Each given parameter adds an OR term. The leading OR is dropped when the WHERE
+            ' clause is built.
             If Trim(pi_strAddr) <> "" Then
-                strWHERE &= " WHERE Item = " & pc_StrToSQL(pi_strAddr)
+                strWHERE &= " OR Item = " & pc_StrToSQL(pi_strAddr)
             End If
             If Trim(pi_strAddr2) <> "" Then
                 strWHERE &= " OR Item = " & pc_StrToSQL(pi_strAddr2)
@@ -84,7 +84,7 @@ Partial Public Class clsMaster
                 strWHERE &= " OR Item = " & pc_StrToSQL(pi_strTlpn)
             End If
 
-            strSQL = "SELECT * FROM Config" & IIf(strWHERE = "", "", strWHERE)
+            strSQL = "SELECT * FROM Config" & IIf(strWHERE = "", "", " WHERE " & Mid(strWHERE, 5))
             GET_CONFIG = da_GetDS(strSQL)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
