@@ -59,11 +59,10 @@ Partial Public Class clsReport
                         IIf(StrWhere = "", "", " WHERE " & StrWhere) &
                         " GROUP BY e." & FieldNm.RegionID & ", e." & FieldNm.RegionName & ", f.CategoryId, g." & FieldNm.CategoryName
 
-            ' For each branch and item, stock on hand is the QtyAfter of the highest
+            ' For each branch and item, stock on hand is the QtyAfter of the highest posted
             ' StockMovementID on or before the cutoff. The IS NOT NULL test keeps only those
-            ' latest movements. Posted and StatusItem are checked after that pick, so a branch and
-            ' item whose latest movement is unposted adds nothing. Quantities are split into store
-            ' and warehouse columns by branch type.
+            ' latest movements, and only stock items count. Quantities are split into store and
+            ' warehouse columns by branch type.
             strSQL2 = "SELECT e." & FieldNm.RegionID & ", f." & FieldNm.RegionName & ", b.CategoryId, g." & FieldNm.CategoryName & ", " &
                         "SUM(CASE WHEN d." & TblBranch.BranchType & " = '" & BranchType.STORE & "' THEN " & FieldNm.QtyAfter & " ELSE 0 END) AS SOHSTR, " &
                         "SUM(CASE WHEN d." & TblBranch.BranchType & " = '" & BranchType.WAREHOUSE & "' THEN " & FieldNm.QtyAfter & " ELSE 0 END) AS SOHDC " &
@@ -74,8 +73,8 @@ Partial Public Class clsReport
                         "SELECT x.BranchID, x.ItemID, (" &
                         "SELECT TOP 1 a." & FieldNm.StockMovementID & " AS " & FieldNm.StockMovementID &
                         " FROM " & TableNm.StockMovement & " a" &
-                        IIf(StrWhere2 = "", "WHERE ", " WHERE " & StrWhere2 & " AND ") &
-                        " a.BranchID=x.BranchID AND a.ItemID = x.ItemID" &
+                        IIf(StrWhere2 = "", " WHERE ", " WHERE " & StrWhere2 & " AND ") &
+                        " a." & FieldNm.Posted & "= 1 AND a.BranchID=x.BranchID AND a.ItemID = x.ItemID" &
                         " ORDER BY a." & FieldNm.StockMovementID & " DESC" &
                         ") AS " & FieldNm.StockMovementID &
                         " FROM " & TableNm.StockMovement & " x" &
@@ -181,8 +180,8 @@ Partial Public Class clsReport
                         "SELECT x.BranchID, x.ItemID, (" &
                         "SELECT TOP 1 a." & FieldNm.StockMovementID & " AS " & FieldNm.StockMovementID &
                         " FROM " & TableNm.StockMovement & " a" &
-                        IIf(StrWhere2 = "", "WHERE ", " WHERE " & StrWhere2 & " AND ") &
-                        " a.BranchID=x.BranchID AND a.ItemID = x.ItemID" &
+                        IIf(StrWhere2 = "", " WHERE ", " WHERE " & StrWhere2 & " AND ") &
+                        " a." & FieldNm.Posted & "= 1 AND a.BranchID=x.BranchID AND a.ItemID = x.ItemID" &
                         " ORDER BY a." & FieldNm.StockMovementID & " DESC" &
                         ") AS " & FieldNm.StockMovementID &
                         " FROM " & TableNm.StockMovement & " x" &
