@@ -55,7 +55,7 @@ Partial Public Class clsReport
                                     "SELECT x.BranchID, x.ItemID, (" & _
                                                     "SELECT TOP 1 a.StockMovementID AS StockMovementID " & _
                                                     "FROM " & "R_StockMovement" & " a" & IIf(strCriteria2 = "", " WHERE ", " WHERE " & strCriteria2 & " AND ") & _
-                                                    " a." & "BranchID" & "=x." & "BranchID" & _
+                                                    " a." & "Posted" & "= 1 AND a." & "BranchID" & "=x." & "BranchID" & _
                                                     " AND a." & "ItemID" & " = x." & "ItemID" & _
                                                     " ORDER BY a." & "StockMovementID" & " DESC) AS " & "StockMovementID" & _
                                     " FROM " & "R_StockMovement" & " x" & _
