@@ -15,7 +15,7 @@ Partial Public Class clsReport
         Dim lc_strSQL As String = ""
         Dim lc_strCriteria As String = ""
         Try
-            lc_strCriteria = lc_strCriteria & IIf(lc_strCriteria = "", "", " AND ") & "BranchId" & "=" & pc_StrToSQL(pi_strBranchID)
+            If pi_strBranchID <> "" Then lc_strCriteria = lc_strCriteria & IIf(lc_strCriteria = "", "", " AND ") & "BranchId" & "=" & pc_StrToSQL(pi_strBranchID)
 
             lc_strSQL = "SELECT * FROM vBranchPing" & IIf(lc_strCriteria = "", "", " WHERE " & lc_strCriteria)
 
