@@ -110,7 +110,7 @@ Partial Public Class clsReport
             End If
             With pi_dsItemCat.Tables(0)
                 If .Rows.Count > 0 Then
-                    strFltr = strFltr & IIf(strFltr = "", "", " AND ") & "b.categoryId IN ("
+                    strFltr = strFltr & IIf(strFltr = "", "", " AND ") & "a.categoryId IN ("
                     For intCtr As Integer = 0 To .Rows.Count - 1
                         strFltr = strFltr & pc_StrToSQL(.Rows(intCtr)("categoryId")) & IIf(intCtr = .Rows.Count - 1, "", ", ")
                     Next
