@@ -270,7 +270,7 @@ Partial Public Class clsReport
                            "	INNER JOIN M_Supplier c ON a.SupplierId = c.SupplierId " & _
                            "	INNER JOIN " & _
                            "	( " & _
-                           "		SELECT a.NRId, b.ItemName, SUM(b.Qty) Qty, SUM(b.Price) Price, SUM(b.Qty * b.Price) Total " & _
+                           "		SELECT a.NRId, b.ItemName, SUM(b.Qty) Qty, MAX(b.Price) Price, SUM(b.Qty * b.Price) Total " & _
                            " FROM T_PurchaseReturn a " & _
                            "		INNER JOIN	T_PurchaseReturnDetail b ON a.PRetNo = b.PRetNo " & _
                            "		WHERE NRID = " & ID & " " & _
