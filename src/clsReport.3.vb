@@ -53,24 +53,22 @@ Partial Public Class clsReport
             ' Rows stay if the document is unposted or the item has stock movement at that branch.
             strCriteria += IIf(strCriteria = "", "", " AND ") & "(a." & "StsPosted" & " <> 1 OR x." & "ItemID" & " IS NOT NULL)"
 
-            If clsMaster.GET_CONFIG_STR("BLIND_SYSTEM") <> "" Then
-                ' The setting is compared with the number 1, so a non-numeric value fails
-                ' conversion and ends in the Catch.
-                If clsMaster.GET_CONFIG_STR("BLIND_SYSTEM") = 1 Then
-                    ' Blind mode replaces counted and expected quantities with '##' and keeps only
-                    ' differing, non-own-use items, ordered by QtyDiff.
-                    strSQL = "SELECT a.ReconcileNo, a.ReconcileDate, a.StsPosted, a.BranchID, a.BranchName, a.Remark, a.Total, b.ItemID, " & _
-                        "c.Barcode1, c.Barcode2, c.Barcode3, b.ItemName, '##' AS Qty, b.UOM, b.COGS, '##' AS QtyAfter, " & _
-                        "b.COGSAfter, b.QtyDiff, b.SubTotal FROM T_Reconcile a JOIN T_ReconcileDetail b ON a.ReconcileNo= b.ReconcileNo " & _
-                        "LEFT JOIN (SELECT DISTINCT ItemID, BranchID FROM R_StockMovement) x ON x.ItemID= b.ItemID AND x.BranchID= a.BranchID " & _
-                        "LEFT JOIN I_Item c ON b.ItemID= c.ItemId" & IIf(strCriteria = "", "", " WHERE " & strCriteria & " AND QtyDiff<> 0 AND b.ItemID NOT IN(SELECT ItemID FROM I_ItemGrouping WHERE ItemGroupID= 'OWNUSE')") & " ORDER BY b." & "QtyDiff"
-                Else
-                    strSQL = "SELECT a.ReconcileNo, a.ReconcileDate, a.StsPosted, a.BranchID, a.BranchName, a.Remark, a.Total, b.ItemID, " & _
-                        "c.Barcode1, c.Barcode2, c.Barcode3, b.ItemName, b.Qty, b.UOM, b.COGS, b.QtyAfter, " & _
-                        "b.COGSAfter, b.QtyDiff, b.SubTotal FROM T_Reconcile a JOIN T_ReconcileDetail b ON a.ReconcileNo= b.ReconcileNo " & _
-                        "LEFT JOIN (SELECT DISTINCT ItemID, BranchID FROM R_StockMovement) x ON x.ItemID= b.ItemID AND x.BranchID= a.BranchID " & _
-                        "LEFT JOIN I_Item c ON b.ItemID= c.ItemId" & IIf(strCriteria = "", "", " WHERE " & strCriteria)
-                End If
+            ' The setting is compared with the number 1, so a non-numeric value fails
+            ' conversion and ends in the Catch.
+            If clsMaster.GET_CONFIG_STR("BLIND_SYSTEM") <> "" AndAlso clsMaster.GET_CONFIG_STR("BLIND_SYSTEM") = 1 Then
+                ' Blind mode replaces counted and expected quantities with '##' and keeps only
+                ' differing, non-own-use items, ordered by QtyDiff.
+                strSQL = "SELECT a.ReconcileNo, a.ReconcileDate, a.StsPosted, a.BranchID, a.BranchName, a.Remark, a.Total, b.ItemID, " & _
+                    "c.Barcode1, c.Barcode2, c.Barcode3, b.ItemName, '##' AS Qty, b.UOM, b.COGS, '##' AS QtyAfter, " & _
+                    "b.COGSAfter, b.QtyDiff, b.SubTotal FROM T_Reconcile a JOIN T_ReconcileDetail b ON a.ReconcileNo= b.ReconcileNo " & _
+                    "LEFT JOIN (SELECT DISTINCT ItemID, BranchID FROM R_StockMovement) x ON x.ItemID= b.ItemID AND x.BranchID= a.BranchID " & _
+                    "LEFT JOIN I_Item c ON b.ItemID= c.ItemId" & IIf(strCriteria = "", "", " WHERE " & strCriteria & " AND QtyDiff<> 0 AND b.ItemID NOT IN(SELECT ItemID FROM I_ItemGrouping WHERE ItemGroupID= 'OWNUSE')") & " ORDER BY b." & "QtyDiff"
+            Else
+                strSQL = "SELECT a.ReconcileNo, a.ReconcileDate, a.StsPosted, a.BranchID, a.BranchName, a.Remark, a.Total, b.ItemID, " & _
+                    "c.Barcode1, c.Barcode2, c.Barcode3, b.ItemName, b.Qty, b.UOM, b.COGS, b.QtyAfter, " & _
+                    "b.COGSAfter, b.QtyDiff, b.SubTotal FROM T_Reconcile a JOIN T_ReconcileDetail b ON a.ReconcileNo= b.ReconcileNo " & _
+                    "LEFT JOIN (SELECT DISTINCT ItemID, BranchID FROM R_StockMovement) x ON x.ItemID= b.ItemID AND x.BranchID= a.BranchID " & _
+                    "LEFT JOIN I_Item c ON b.ItemID= c.ItemId" & IIf(strCriteria = "", "", " WHERE " & strCriteria)
             End If
 
             Return da_GetDS(strSQL)
