@@ -90,12 +90,12 @@ Partial Public Class clsReport
                         "(SELECT TOP 1 a.StockMovementID AS StockMovementID FROM " & "R_StockMovement" & strYearAfterMovement & " a" & _
                         " LEFT JOIN " & "T_Shift" & strYearAfterMovement & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" & _
                         " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" & _
-                        " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") AND a." & "BranchID" & "= x." & "BranchID" & _
+                        " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" & "= x." & "BranchID" & _
                         " AND a." & "ItemID" & "=x." & "ItemID" & _
                         " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
                         ") AS " & "StockMovementID" & _
-                        " FROM " & "R_StockMovement" & strYearBeforeMovement & " x" & IIf(strQueryFilterItem = "", "", " WHERE " + strQueryFilterItem) & _
-                        " AND x." & "ItemID" & " NOT IN (SELECT x." & "ItemID" & " FROM " & "R_StockMovement" & strYearBeforeMovement & "  x)"
+                        " FROM " & "R_StockMovement" & strYearAfterMovement & " x" & " WHERE x." & "ItemID" & " NOT IN (SELECT y." & "ItemID" & " FROM " & "R_StockMovement" & strYearBeforeMovement & "  y)" & _
+                        IIf(strQueryFilterItem = "", "", " AND " + strQueryFilterItem)
                     End If
                 End If
             Else
@@ -109,7 +109,7 @@ Partial Public Class clsReport
                 " JOIN " & "I_ItemCategory" & " z ON b." & "CategoryId" & "= z." & "CategoryID" & _
                 " LEFT JOIN (SELECT x." & "BranchID" & ", x." & "ItemID" & ", (SELECT TOP 1 a." & "StockMovementID" & " AS " & "StockMovementID" & " FROM " & "R_StockMovement" & strYearBeforeMovement & " a" & " LEFT JOIN " & "T_Shift" & strYearBeforeMovement & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" & _
                 " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" & _
-                " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") AND a." & "BranchID" & "= x." & "BranchID" & _
+                " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" & "= x." & "BranchID" & _
                  " AND a." & "ItemID" & "=x." & "ItemID" & _
                 " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
                 ") AS " & "StockMovementID" & _
@@ -125,15 +125,15 @@ Partial Public Class clsReport
                 " JOIN " & "M_Branch" & " d ON a." & "BranchID" & "=d." & "BranchId" & _
                 " JOIN " & "I_Item" & " b ON a." & "ItemID" & "=b." & "ItemId" & _
                 " JOIN " & "I_ItemCategory" & " z ON b." & "CategoryId" & "= z." & "CategoryID" & _
-                " LEFT JOIN (SELECT x." & "BranchID" & ", x." & "ItemID" & ", (SELECT TOP 1 a." & "StockMovementID" & " AS " & "StockMovementID" & " FROM " & "R_StockMovement" & strYearBeforeMovement & " a" & " JOIN " & "T_Shift" & strYearBeforeMovement & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" & _
+                " LEFT JOIN (SELECT x." & "BranchID" & ", x." & "ItemID" & ", (SELECT TOP 1 a." & "StockMovementID" & " AS " & "StockMovementID" & " FROM " & "R_StockMovement" & strYearBeforeMovement & " a" & " LEFT JOIN " & "T_Shift" & strYearBeforeMovement & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" & _
                 " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" & _
-                " WHERE " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & " AND a." & "BranchID" & "= x." & "BranchID" & _
+                " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" + pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" & "= x." & "BranchID" & _
                  " AND a." & "ItemID" & "=x." & "ItemID" & _
                 " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
                 ") AS " & "StockMovementID" & _
                 " FROM " & "R_StockMovement" & strYearBeforeMovement & " x" & IIf(strQueryFilterItem = "", "", " WHERE " + strQueryFilterItem) + _
                 " GROUP BY x." & "BranchID" & ", x." & "ItemID" & ") c ON a." & "StockMovementID" & "=c." & "StockMovementID" & _
-                " WHERE c." & "StockMovementID" & " IS NOT NULL AND a." & "Posted" & "= 1 AND b." & "StatusItem" & "='STOCK'" + IIf(strQueryFilterBranch = "", "", " AND " + strQueryFilterBranch) & _
+                " WHERE c." & "StockMovementID" & " IS NOT NULL AND a." & "Posted" & "= 1 AND b." & "StatusItem" & "='STOCK'" + IIf(strQueryFilterBranch = "", "", " AND " + strQueryFilterBranch) + IIf(strQueryFilterNotZero = "", "", " AND " + strQueryFilterNotZero) & _
                 "GROUP BY a." & "ItemID" & ", a." & "ItemName" & ", b." & "ItemType" & ", b." & "BaseUOM" & _
                 " ORDER BY a." & "ItemID"
             End If
