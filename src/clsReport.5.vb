@@ -45,11 +45,11 @@ Partial Public Class clsReport
                 If Not pi_blnLst = True Then
 
                     If Not Trim(pi_strInIdItemCats1) = "" Then
-                        LstrSQLBranch = LstrSQLBranch & IIf(LstrSQLBranch = "", "", " AND ") & "z." & "CategoryType" & " in (" & pi_strInIdItemCats1 & ")"
+                        LstrSQLBranch = LstrSQLBranch & IIf(LstrSQLBranch = "", "", " AND ") & "c." & "CategoryType" & " in (" & pi_strInIdItemCats1 & ")"
                     End If
 
                     If Not Trim(pi_strInIdItemCats2) = "" Then
-                        LstrSQLBranch = LstrSQLBranch & IIf(LstrSQLBranch = "", "", " AND ") & "z." & "CategoryID" & " in (" & pi_strInIdItemCats2 & ")"
+                        LstrSQLBranch = LstrSQLBranch & IIf(LstrSQLBranch = "", "", " AND ") & "c." & "CategoryID" & " in (" & pi_strInIdItemCats2 & ")"
                     End If
 
                 End If
