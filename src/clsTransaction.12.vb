@@ -170,7 +170,7 @@ Partial Public Class clsTransaction
          If Trim(pi_strPOSNo) <> "" Then strCriteria = strCriteria & IIf(strCriteria = "", "", " AND ") & " a." & "POSNo" & "=" & pc_StrToSQL(pi_strPOSNo)
          ' The LEFT JOIN keeps detail lines that have no S_POSPromo row. For those lines,
          ' PromoName and PromoType are NULL.
-         strSQL = "SELECT a.*, b.PromoName, b.PromoType FROM S_POSPromoDetail a LEFT JOIN S_POSPromo b ON a.POSNo=b.POSNo" & IIf(strCriteria = "", "", " WHERE " & strCriteria)
+         strSQL = "SELECT a.*, b.PromoName, b.PromoType FROM S_POSPromoDetail a LEFT JOIN S_POSPromo b ON a.POSNo=b.POSNo AND a.ID=b.ID" & IIf(strCriteria = "", "", " WHERE " & strCriteria)
 
          Return da_GetDS(strSQL)
       Catch ex As Exception
