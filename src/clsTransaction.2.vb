@@ -67,7 +67,7 @@ Partial Public Class clsTransaction
                 End If
 
                 If Trim(pi_strGrpCouponID) <> "" Then
-                    ls_strWhere2 = IIf(ls_strWhere1 = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                    ls_strWhere2 += IIf(ls_strWhere1 = "" And ls_strWhere2 = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 End If
 
                 ' OverLimit is 1 when the promo's total count or this member's count has reached
@@ -84,12 +84,13 @@ Partial Public Class clsTransaction
                             " LEFT JOIN " & "vPromoLimit" & " l ON a." & "PromoNo" & "=l." & "PromoNo" & _
                             " LEFT JOIN " & "vPromoMemberLimit" & " m ON a." & "PromoNo" & "=m." & "PromoNo" & " AND m." & "MemberID" & " = " & pc_StrToSQL(pi_strMemberID) & _
                             " LEFT JOIN " & "T_PromoCouponGroup" & " z ON a." & "PromoNo" & "=z." & "PromoNo" & " AND z." & "CouponGroupID" & " = " & pc_StrToSQL(pi_strGrpCouponID) & _
-                            IIf(ls_strWhere1 = "", "", " WHERE " & ls_strWhere1) & IIf(ls_strWhere2 = "", "", ls_strWhere2) & _
+                            IIf(ls_strWhere1 = "", "", " WHERE " & ls_strWhere1) & IIf(ls_strWhere2 = "", "", IIf(ls_strWhere1 = "", " WHERE ", "") & ls_strWhere2) & _
                             " ORDER BY " & "ItemName"
                 Return da_GetDS2(ls_strSQL)
             Catch ex As Exception
             End Try
 
+            ls_strWhere2 = ""
             If Trim(pi_strGrpMemberID) <> "" Then
                 ' This query has no g join, so the group is compared on the promo row itself.
                 ls_strWhere2 = IIf(ls_strWhere1 = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
@@ -100,7 +101,7 @@ Partial Public Class clsTransaction
                         " FROM " & "T_PromoDiscountAmount" & " a" & _
                         " LEFT JOIN " & "T_Promo" & " b ON a." & "PromoNo" & "=b." & "PromoNo" & _
                         " LEFT JOIN " & "T_PromoBranch" & " c ON a." & "PromoNo" & "=c." & "PromoNo" & _
-                        IIf(ls_strWhere1 = "", "", " WHERE " & ls_strWhere1) & IIf(ls_strWhere2 = "", "", ls_strWhere2) & _
+                        IIf(ls_strWhere1 = "", "", " WHERE " & ls_strWhere1) & IIf(ls_strWhere2 = "", "", IIf(ls_strWhere1 = "", " WHERE ", "") & ls_strWhere2) & _
                         " ORDER BY " & "ItemName"
             Return da_GetDS(ls_strSQL)
 
