@@ -93,9 +93,9 @@ Partial Public Class clsTransaction
             ' invoices still returns one row per invoice number.
             strSQL = "SELECT DISTINCT a.*, v.PInvNo, v.PInvDate FROM T_GR a LEFT JOIN T_PInvGRDetail g ON g.GRNo = a.GRNo LEFT JOIN T_PInv v ON v.PInvNo = g.PInvNo"
             If Trim(pi_blPInv) Then
-                ' x holds receipts with an item whose received quantity exceeds the quantity on a
-                ' matching invoice line, e.g. 10 received, 6 invoiced gives 4 > 0.
-                strSQL = strSQL & " LEFT OUTER JOIN ( SELECT DISTINCT d.GRNo FROM T_GRDetail d JOIN T_PInvGRDetail g ON g.GRNo = d.GRNo AND g.ItemID = d.ItemID WHERE d.Qty - g.Qty > 0 ) x ON x.GRNo = a.GRNo"
+                ' x holds receipts with an item whose received quantity exceeds the total quantity
+                ' invoiced for it across all invoices, e.g. 10 received, 6 invoiced gives 4 > 0.
+                strSQL = strSQL & " LEFT OUTER JOIN ( SELECT DISTINCT d.GRNo FROM T_GRDetail d LEFT JOIN ( SELECT GRNo, ItemID, SUM(Qty) AS Qty FROM T_PInvGRDetail GROUP BY GRNo, ItemID ) g ON g.GRNo = d.GRNo AND g.ItemID = d.ItemID WHERE d.Qty - COALESCE(g.Qty, 0) > 0 ) x ON x.GRNo = a.GRNo"
             End If
             strSQL = strSQL & IIf(strWH = "", "", " WHERE " & strWH)
             Return da_GetDS(strSQL)
