@@ -144,12 +144,12 @@ keluar:
                          " LEFT JOIN " & "T_PInv v ON v.PInvNo = g.PInvNo"
 
             If Trim(pi_blPInv) Then
-                ' x lists returns where some line's returned quantity exceeds its invoiced
-                ' quantity. For example, 10 returned and 4 invoiced leaves 6, so the return
-                ' qualifies.
+                ' x lists returns where some line's returned quantity exceeds the quantity
+                ' invoiced for it across all invoices (none counts as 0). For example, 10
+                ' returned and 4 invoiced leaves 6, so the return qualifies.
                 strSQL += " LEFT OUTER JOIN ( SELECT DISTINCT d.PRetNo FROM " & "T_PurchaseReturnDetail d" & _
-                         " JOIN T_PInvReturnDetail g ON g.PRetNo = d.PRetNo AND g.ItemID = d.ItemID" & _
-                         " WHERE d.Qty - g.Qty > 0 ) x ON x.PRetNo = a.PRetNo"
+                         " LEFT JOIN ( SELECT PRetNo, ItemID, SUM(Qty) Qty FROM T_PInvReturnDetail GROUP BY PRetNo, ItemID ) g ON g.PRetNo = d.PRetNo AND g.ItemID = d.ItemID" & _
+                         " WHERE d.Qty - COALESCE(g.Qty, 0) > 0 ) x ON x.PRetNo = a.PRetNo"
             End If
 
             ' With no filter set, no WHERE is added and every return is listed.
