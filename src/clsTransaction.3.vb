@@ -62,10 +62,10 @@ Partial Public Class clsTransaction
             Try
                 If Trim(pi_strGrpMemberID) <> "" Then
                     ' Promotions with an empty GroupMemberID are kept for any member group.
-                    ls_OrderBy = IIf(ls_criteria = "", "", " AND ") & " (c." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                    ls_OrderBy = IIf(ls_criteria = "", " WHERE ", " AND ") & " (c." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
                 End If
                 If Trim(pi_strGrpCouponID) <> "" Then
-                    ls_OrderBy = IIf(ls_criteria = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                    ls_OrderBy = ls_OrderBy & IIf(ls_criteria = "" And ls_OrderBy = "", " WHERE ", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 End If
 
                 ls_sql = "SELECT a.*, c." & "PromoName" & ", c." & "Sunday" & ", c." & "Monday" & ", c." & "Tuesday" & ", c." & "Wednesday" _
@@ -93,8 +93,9 @@ Partial Public Class clsTransaction
 
             ' This query has no join to the group-member limit table, so the group is matched
             ' against the promotion itself.
+            ls_OrderBy = ""
             If Trim(pi_strGrpMemberID) <> "" Then
-                ls_OrderBy = IIf(ls_criteria = "", "", " AND ") & " (c." & "GroupMemberID" & "= '' OR c." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                ls_OrderBy = IIf(ls_criteria = "", " WHERE ", " AND ") & " (c." & "GroupMemberID" & "= '' OR c." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
             End If
 
             ls_sql = "SELECT a.*, c." & "PromoName" & ", c." & "Sunday" & ", c." & "Monday" & ", c." & "Tuesday" & ", c." & "Wednesday" _
