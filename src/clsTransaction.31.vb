@@ -44,6 +44,7 @@ Partial Public Class clsTransaction
                 ' Items never delivered get 0 instead of NULL, so the remaining quantity is the
                 ' full SO quantity. Example: SO qty 10, other DOs 3 and 2, gives QTYSISA 5.
                 _strSQL3 = "SELECT a.*,CASE WHEN b.QTYDO IS NULL THEN 0 ELSE b.QTYDO END AS QTYDO, a.Qty- CASE WHEN b.QTYDO IS NULL THEN 0 ELSE b.QTYDO END AS QTYSISA FROM T_SODetail a LEFT JOIN (" & _strSQL2 & ") b ON a.ItemID= b.ItemID WHERE a.SONo=" & pc_StrToSQL(pi_strSONo)
+                _str2SQL = _str2SQL & IIf(_str2SQL = "", "", " AND ") & "a." & "DONo" & " IN (SELECT DONo FROM T_DO WHERE SONo=" & pc_StrToSQL(pi_strSONo) & ")"
                 ' DO items not on the sales order get a NULL QTYSISA. An item on two SO lines
                 ' returns each of its DO lines twice.
                 _SQL = "SELECT a.*,b.QTYSISA FROM " & "T_DODetail" & " a LEFT JOIN (" & _strSQL3 & ") b ON a." & "ItemID" & "= b." & "ItemID" & " LEFT JOIN " & "I_Item" & " c ON a." & "ItemID" & "= c." & "ItemId" & IIf(_str2SQL = "", "", " WHERE " & _str2SQL)
@@ -90,6 +91,7 @@ Partial Public Class clsTransaction
             If Trim(pi_strSONo) <> "" Then
                 _strSQL2 = "SELECT a." & "ItemID, SUM(a.Qty) AS QTYDO FROM T_DODetail a LEFT JOIN T_DO b ON a.DONo= b.DONo WHERE b.SONo=" & pc_StrToSQL(pi_strSONo) & " AND a.DONo<>" & pc_StrToSQL(pi_strDONo) & " GROUP BY a.ItemID"
                 _strSQL3 = "SELECT a.*,CASE WHEN b.QTYDO IS NULL THEN 0 ELSE b.QTYDO END AS QTYDO, a.Qty- CASE WHEN b.QTYDO IS NULL THEN 0 ELSE b.QTYDO END AS QTYSISA FROM T_SODetail a LEFT JOIN (" & _strSQL2 & ") b ON a.ItemID= b.ItemID WHERE a.SONo=" & pc_StrToSQL(pi_strSONo)
+                _str2SQL = _str2SQL & IIf(_str2SQL = "", "", " AND ") & "a." & "DONo" & " IN (SELECT DONo FROM T_DO WHERE SONo=" & pc_StrToSQL(pi_strSONo) & ")"
 
                 _SQL = "SELECT a.*,b.QTYSISA FROM " & "vDODetail" & " a LEFT JOIN (" & _strSQL3 & ") b ON a." & "ItemID" & "= b." & "ItemID" & " LEFT JOIN " & "I_Item" & " c ON a." & "ItemID" & "= c." & "ItemId" & IIf(_str2SQL = "", "", " WHERE " & _str2SQL)
             Else
