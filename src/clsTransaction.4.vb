@@ -73,11 +73,11 @@ Partial Public Class clsTransaction
                 If Trim(pi_strGrpMemberID) <> "" Then
                     ' A promotion with an empty GroupMemberID applies to every member group.
                     ' Otherwise the member group must match through the g join.
-                    l_strGrpMemberID = IIf(l_strWHERE = "", "", " AND ") + " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) + ")"
+                    l_strGrpMemberID = IIf(l_strWHERE = "", " WHERE ", " AND ") + " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) + ")"
                 End If
 
                 If Trim(pi_strGrpCouponID) <> "" Then
-                    l_strGrpMemberID = IIf(l_strWHERE = "", "", " AND ") + " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                    l_strGrpMemberID += IIf(l_strWHERE = "" And l_strGrpMemberID = "", " WHERE ", " AND ") + " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 End If
 
                 ' Without a promo or item, one row per promotion is returned, ordered by PromoNo.
@@ -94,10 +94,15 @@ Partial Public Class clsTransaction
                 l_dsData = da_GetDS2(l_strSQL)
 
             Catch ex As Exception
+                l_strGrpMemberID = ""
                 If Trim(pi_strGrpMemberID) <> "" Then
                     ' The fallback query has no g join, so the member group is matched against
                     ' b.GroupMemberID instead.
-                    l_strGrpMemberID = IIf(l_strWHERE = "", "", " AND ") + " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                    l_strGrpMemberID = IIf(l_strWHERE = "", " WHERE ", " AND ") + " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                End If
+
+                If Trim(pi_strGrpCouponID) <> "" Then
+                    l_strGrpMemberID += IIf(l_strWHERE = "" And l_strGrpMemberID = "", " WHERE ", " AND ") + " EXISTS (SELECT 1 FROM T_PromoCouponGroup z WHERE z.PromoNo = a.PromoNo AND z.CouponGroupID = " & pc_StrToSQL(pi_strGrpCouponID) & ")"
                 End If
 
                 If Trim(pi_strPromoNo) = "" And Trim(pi_strItemID) = "" Then
