@@ -25,15 +25,15 @@ Partial Public Class clsTransaction
 
             If IsDate(pi_dtDateTerima1) And IsDate(pi_dtDateTerima2) Then
                 If pi_dtDateTerima1 = pi_dtDateTerima2 Then
-                    strFilter = "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima1)
+                    strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima1)
                 Else
-                    strFilter = "a.TransTerimaDate>=" & pc_StrToSQL(pi_dtDateTerima1) & " AND a.TransTerimaDate<=" & pc_StrToSQL(pi_dtDateTerima2)
+                    strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.TransTerimaDate>=" & pc_StrToSQL(pi_dtDateTerima1) & " AND a.TransTerimaDate<=" & pc_StrToSQL(pi_dtDateTerima2)
                 End If
             Else
                 If IsDate(pi_dtDateTerima1) Then
-                    strFilter = "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima1)
+                    strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima1)
                 ElseIf IsDate(pi_dtDateTerima2) Then
-                    strFilter = "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima2)
+                    strFilter = strFilter & IIf(strFilter = "", "", " AND ") & "a.TransTerimaDate=" & pc_StrToSQL(pi_dtDateTerima2)
                 End If
             End If
 
