@@ -47,16 +47,16 @@ Partial Public Class clsTransaction
 
             If IsDate(pi_dtDateTerima1) And IsDate(pi_dtDateTerima2) Then
                 If pi_dtDateTerima1 = pi_dtDateTerima2 Then
-                    strTmp = "a.CanvassingDate=" & pc_StrToSQL(pi_dtDateTerima1)
+                    strTmp += IIf(strTmp = "", "", " AND ") & "a.CanvassingSendDate=" & pc_StrToSQL(pi_dtDateTerima1)
                 Else
-                    strTmp = "a.CanvassingDate>=" & pc_StrToSQL(pi_dtDateTerima1) &
-                             " AND a.CanvassingDate<=" & pc_StrToSQL(pi_dtDateTerima2)
+                    strTmp += IIf(strTmp = "", "", " AND ") & "a.CanvassingSendDate>=" & pc_StrToSQL(pi_dtDateTerima1) &
+                             " AND a.CanvassingSendDate<=" & pc_StrToSQL(pi_dtDateTerima2)
                 End If
             Else
                 If IsDate(pi_dtDateTerima1) Then
-                    strTmp = "a.CanvassingDate=" & pc_StrToSQL(pi_dtDateTerima1)
+                    strTmp += IIf(strTmp = "", "", " AND ") & "a.CanvassingSendDate=" & pc_StrToSQL(pi_dtDateTerima1)
                 ElseIf IsDate(pi_dtDateTerima2) Then
-                    strTmp = "a.CanvassingDate=" & pc_StrToSQL(pi_dtDateTerima2)
+                    strTmp += IIf(strTmp = "", "", " AND ") & "a.CanvassingSendDate=" & pc_StrToSQL(pi_dtDateTerima2)
                 End If
             End If
 
