@@ -98,7 +98,7 @@ Partial Public Class clsTransaction
             dtMaster = pi_dsData.Tables(0)
             If dtMaster.Rows.Count > 0 Then
                 If dtMaster.Rows(0)("ClosingPeriod") <> "ShiftDate" Then
-                    SQL = " UPDATE T_Shift SET ClosingPeriod=" & pc_StrToSQL("2017-03-01") &
+                    SQL = " UPDATE T_Shift SET ClosingPeriod=" & pc_StrToSQL(dtMaster.Rows(0)("ClosingPeriod")) &
                           " WHERE ShiftDate BETWEEN " & pc_StrToSQL(dtMaster.Rows(0)("ShiftDateFrom")) & " AND " & pc_StrToSQL(dtMaster.Rows(0)("ShiftDateTo")) &
                           " AND ClosingPeriod IS NULL"
                 Else
