@@ -48,11 +48,11 @@ Partial Public Class clsTransaction
 
             Try
                 If Trim(pi_strGrpMemberID) <> "" Then
-                    strWhereM = IIf(strWhere = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                    strWhereM = IIf(strWhere = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
                 End If
 
                 If Trim(pi_strGrpCouponID) <> "" Then
-                    strWhereM = IIf(strWhere = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                    strWhereM = strWhereM & IIf(strWhere = "" And strWhereM = "", " WHERE ", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 End If
 
                 If Trim(pi_strPromoNo) = "" And Trim(pi_strItemID) = "" Then
@@ -83,8 +83,9 @@ Partial Public Class clsTransaction
                 Return da_GetDS2(strSQL)
 
             Catch ex As Exception
+                strWhereM = ""
                 If Trim(pi_strGrpMemberID) <> "" Then
-                    strWhereM = IIf(strWhere = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                    strWhereM = IIf(strWhere = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
                 End If
 
                 If Trim(pi_strPromoNo) = "" And Trim(pi_strItemID) = "" Then
