@@ -66,13 +66,13 @@ Partial Public Class clsTransaction
 
         Try
             If Not Trim(pi_strReconcileNo) = "" Then
-                ' The "a." prefix is only added before the second and later conditions, so the
-                ' first condition's column is unqualified.
-                lo_StrWhere = lo_StrWhere & IIf(lo_StrWhere = "", "", " AND a.") & "ReconcileNo" & "=" & pc_StrToSQL(pi_strReconcileNo)
+                ' The "a." prefix is added before every condition, so each column refers to the
+                ' detail table.
+                lo_StrWhere = lo_StrWhere & IIf(lo_StrWhere = "", "a.", " AND a.") & "ReconcileNo" & "=" & pc_StrToSQL(pi_strReconcileNo)
             End If
 
             If Not Trim(pi_strItemID) = "" Then
-                lo_StrWhere = lo_StrWhere & IIf(lo_StrWhere = "", "", " AND a.") & "ItemID" & "=" & pc_StrToSQL(pi_strItemID)
+                lo_StrWhere = lo_StrWhere & IIf(lo_StrWhere = "", "a.", " AND a.") & "ItemID" & "=" & pc_StrToSQL(pi_strItemID)
             End If
 
             ' Because the category join is an inner join, a line is returned only when its item
