@@ -56,7 +56,7 @@ Partial Public Class clsTransaction
             ' The completed-status filter is always added, so only records with status C are
             ' counted.
             strPOSCriteria = strPOSCriteria & IIf(strPOSCriteria = "", "", " AND ") & "b." & "Sts" & "=" & pc_StrToSQL("C")
-            strBppCriteria = strBppCriteria & IIf(strPOSCriteria = "", "", " AND ") & "b." & "Sts" & "=" & pc_StrToSQL("C")
+            strBppCriteria = strBppCriteria & IIf(strBppCriteria = "", "", " AND ") & "b." & "Sts" & "=" & pc_StrToSQL("C")
 
             ' Cash is counted net of change: a payment of 100 with change of 20 counts as 80.
             ' UNION ALL keeps identical sale and bill-payment rows, and the outer GROUP BY adds
