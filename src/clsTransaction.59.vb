@@ -139,27 +139,27 @@ Partial Public Class clsTransaction
             dt_Data = pi_dsData.Tables(0)
             With dt_Data
                 If .Rows.Count > 0 Then
-                    ' The stock-on-hand list is read once, before the loop. Two picking rows with
-                    ' the same new ItemId therefore both take the INSERT path.
+                    ' The stock-on-hand list is read once, before the loop. Each inserted picking
+                    ' row is added to it, so a later row with the same branch and item updates.
                     ds = ldc.GET_LISTSOH("")
 
                     For li_Row As Integer = 0 To .Rows.Count - 1
-                        ' When the stock-on-hand list is empty, every picking row is inserted.
+                        ' When the stock-on-hand list is empty, the picking row is inserted.
                         If ds.Tables(0).Rows.Count > 0 Then
                             Dim lb_Found As Boolean = False
                             For li_Row2 As Integer = 0 To ds.Tables(0).Rows.Count - 1
                                 ' ItemIds are compared after trimming, so padded and unpadded ids
-                                ' match. The UPDATE below is keyed on ItemId alone, not on
-                                ' BranchId.
-                                If Trim(ds.Tables(0).Rows(li_Row2).Item("ItemId")) = Trim(.Rows(li_Row).Item("ItemId")) Then
+                                ' match. The UPDATE below is keyed on ItemId and BranchId.
+                                If Trim(ds.Tables(0).Rows(li_Row2).Item("ItemId")) = Trim(.Rows(li_Row).Item("ItemId")) AndAlso Trim(ds.Tables(0).Rows(li_Row2).Item("BranchId")) = Trim(.Rows(li_Row).Item("BranchId")) Then
                                     ' CDbl throws on a null or non-numeric QtyAvailable. The catch
                                     ' below then reports it and returns False, and nothing is
                                     ' executed.
                                     ls_sql = ls_sql & "" & _
                                              " UPDATE T_ListSOH SET " & _
-                                             "QtyAvailable = " & CDbl(.Rows(li_Row).Item("QtyAvailable")) & _
+                                             "QtyAvailable = " & CDbl(.Rows(li_Row).Item("QtyAvailable")).ToString(System.Globalization.CultureInfo.InvariantCulture) & _
                                              " WHERE " & _
-                                             "ItemId = " & pc_StrToSQL(.Rows(li_Row).Item("ItemId"))
+                                             "ItemId = " & pc_StrToSQL(.Rows(li_Row).Item("ItemId")) & _
+                                             " AND BranchId = " & pc_StrToSQL(.Rows(li_Row).Item("BranchId"))
                                     ' The inner loop does not stop here. Each further matching row
                                     ' appends another identical UPDATE.
                                     lb_Found = True
@@ -198,6 +198,7 @@ Partial Public Class clsTransaction
                                          pc_StrToSQL(.Rows(li_Row).Item("StockDate")) & ", " & _
                                          pc_StrToSQL(.Rows(li_Row).Item("StockDateTime")) & _
                                          ")"
+                                ds.Tables(0).ImportRow(.Rows(li_Row))
                             End If
                         Else
                             ls_sql = ls_sql & "" & _
@@ -230,6 +231,7 @@ Partial Public Class clsTransaction
                                      pc_StrToSQL(.Rows(li_Row).Item("StockDate")) & ", " & _
                                      pc_StrToSQL(.Rows(li_Row).Item("StockDateTime")) & _
                                      ")"
+                            ds.Tables(0).ImportRow(.Rows(li_Row))
                         End If
                     Next
                 End If
