@@ -120,13 +120,13 @@ Partial Public Class clsTransaction
                 If Trim(pi_strGrpMemberID) <> "" Then
                     ' A blank b.GroupMemberID means the promo is open to every member group.
                     ' Otherwise the member group must have a row in T_PromoGroupMemberLimit.
-                    strWhere2 = strWhere2 & IIf(strWhere = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                    strWhere2 = strWhere2 & IIf(strWhere = "" And strWhere2 = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
                 End If
 
                 If Trim(pi_strGrpCouponID) <> "" Then
                     ' z is a LEFT JOIN, so this condition keeps only promos linked to the coupon
                     ' group.
-                    strWhere2 = strWhere2 & IIf(strWhere = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                    strWhere2 = strWhere2 & IIf(strWhere = "" And strWhere2 = "", " WHERE ", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 End If
 
                 ' With no promo or item given, this returns one header row per promo ordered by
@@ -180,10 +180,11 @@ Partial Public Class clsTransaction
                 'DO NOTHING
             End Try
 
-            ' strWhere2 is reassigned rather than appended, so the coupon condition is dropped.
+            ' strWhere2 starts again, so the coupon condition (z is not joined here) is dropped.
             ' Group membership is then checked only against b.GroupMemberID.
+            strWhere2 = ""
             If Trim(pi_strGrpMemberID) <> "" Then
-                strWhere2 = IIf(strWhere = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                strWhere2 = IIf(strWhere = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
             End If
 
             If Trim(pi_strPromoNo) = "" And Trim(pi_strItemID) = "" Then
