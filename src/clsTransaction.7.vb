@@ -64,7 +64,7 @@ Partial Public Class clsTransaction
             ' simpler query below runs instead.
             Try
                 If Trim(pi_strGrpMemberID) <> "" Then ls_strMember = IIf(ls_strCriteria = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
-                If Trim(pi_strGrpCouponID) <> "" Then ls_strMember = IIf(ls_strCriteria = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                If Trim(pi_strGrpCouponID) <> "" Then ls_strMember = ls_strMember & IIf(ls_strCriteria & ls_strMember = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
                 ' The first column counts each bundle's detail lines, and ORDER BY 1 DESC puts
                 ' bundles with the most lines first.
                 ls_strSQL = "SELECT (SELECT COUNT(*) FROM T_PromoBundlingDetail d WHERE a." & "PromoNo" & "=d." & "PromoNo" & "), a.*, b.PromoName, b.Sunday, b.Monday, b.Tuesday, b.Wednesday, b.Thursday, b.Friday, " & _
@@ -79,7 +79,7 @@ Partial Public Class clsTransaction
                             " LEFT JOIN " & "vPromoLimit" & " l ON a." & "PromoNo" & "=l." & "PromoNo" & _
                             " LEFT JOIN " & "vPromoMemberLimit" & " m ON a." & "PromoNo" & "=m." & "PromoNo" & " AND m." & "MemberID" & " = " & pc_StrToSQL(pi_strMemberID) & _
                             " LEFT JOIN " & "T_PromoCouponGroup" & " z ON a." & "PromoNo" & "=z." & "PromoNo" & " AND z." & "CouponGroupID" & " = " & pc_StrToSQL(pi_strGrpCouponID) & _
-                            IIf(ls_strCriteria = "", "", " WHERE " & ls_strCriteria) & IIf(ls_strMember = "", "", ls_strMember) & _
+                            IIf(ls_strCriteria & ls_strMember = "", "", " WHERE " & ls_strCriteria & ls_strMember) & _
                             " ORDER BY 1 DESC, a." & "PromoNo"
 
                 ' Exit Function stops the fallback query from overwriting a successful result.
@@ -89,7 +89,8 @@ Partial Public Class clsTransaction
             End Try
             ' The fallback has no join to T_PromoGroupMemberLimit, so the member group is matched
             ' on b.GroupMemberID. An empty GroupMemberID still means the promo is open to every
-            ' group.
+            ' group. The coupon condition is dropped, as z is not joined here.
+            ls_strMember = ""
             If Trim(pi_strGrpMemberID) <> "" Then ls_strMember = IIf(ls_strCriteria = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
             ' Without the limit views, OverLimit is fixed at 0, so no bundle is flagged as over
             ' its limit.
@@ -98,7 +99,7 @@ Partial Public Class clsTransaction
                         " FROM T_PromoBundling a " & _
                         "JOIN T_Promo b ON a.PromoNo=b.PromoNo " & _
                         "JOIN T_PromoBranch c ON a.PromoNo=c.PromoNo" & _
-                        IIf(ls_strCriteria = "", "", " WHERE " & ls_strCriteria) & IIf(ls_strMember = "", "", ls_strMember) & _
+                        IIf(ls_strCriteria & ls_strMember = "", "", " WHERE " & ls_strCriteria & ls_strMember) & _
                         " ORDER BY 1 DESC, a." & "PromoNo"
 
             GET_PROMOBUNDLING_POS = da_GetDS(ls_strSQL)
