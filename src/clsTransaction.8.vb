@@ -144,8 +144,8 @@ Partial Public Class clsTransaction
             End If
 
             If Not pi_blnViewSelected Then
-                strCriteria = strCriteria & IIf(strCriteria = "", "", " OR ") _
-                & "(b." & "BranchID" & " IS NULL OR b." & "BranchID" & "= '')"
+                strCriteria = IIf(strCriteria = "", "", "(" & strCriteria & " OR ") _
+                & "(b." & "BranchID" & " IS NULL OR b." & "BranchID" & "= '')" & IIf(strCriteria = "", "", ")")
             End If
 
             If Trim(pi_strZoneID) <> "" Then
@@ -271,12 +271,12 @@ Partial Public Class clsTransaction
             End If
 
             If Not pi_blnViewSelected Then
-                strCriteria = strCriteria & IIf(strCriteria = "", "", " OR ") _
-                & "(b." & "GroupMemberID" & " IS NULL OR b." & "GroupMemberID" & "= '')"
+                strCriteria = IIf(strCriteria = "", "", "(" & strCriteria & " OR ") _
+                & "(b." & "GroupMemberID" & " IS NULL OR b." & "GroupMemberID" & "= '')" & IIf(strCriteria = "", "", ")")
             End If
 
             If Trim(pi_strGroupMemberID) <> "" Then
-                strCriteria = strCriteria & IIf(strCriteria = "", "", " AND ") & "b." & "GroupMemberID" & "=" _
+                strCriteria = strCriteria & IIf(strCriteria = "", "", " AND ") & "a." & "GroupMemberID" & "=" _
                 & pc_StrToSQL(pi_strGroupMemberID)
             End If
 
