@@ -54,8 +54,8 @@ Partial Public Class clsTransaction
 
             Try
                 ' An empty b.GroupMemberID makes the promo match every member group.
-                If Trim(pi_strGrpMemberID) <> "" Then strSQL2 = IIf(strFilter = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
-                If Trim(pi_strGrpCouponID) <> "" Then strSQL2 = IIf(strFilter = "", "", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
+                If Trim(pi_strGrpMemberID) <> "" Then strSQL2 = IIf(strFilter = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR g." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                If Trim(pi_strGrpCouponID) <> "" Then strSQL2 = strSQL2 & IIf(strFilter = "" AndAlso strSQL2 = "", " WHERE ", " AND ") & " z." & "CouponGroupID" & "=" & pc_StrToSQL(pi_strGrpCouponID)
 
                 ''Cek Promo Discount Keterbatasan Transaksi Promo
 
@@ -82,7 +82,8 @@ Partial Public Class clsTransaction
             Catch Ex1 As Exception
                 ' The fallback matches the member group against b.GroupMemberID and leaves out the
                 ' limit views.
-                If Trim(pi_strGrpMemberID) <> "" Then strSQL2 = IIf(strFilter = "", "", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
+                strSQL2 = ""
+                If Trim(pi_strGrpMemberID) <> "" Then strSQL2 = IIf(strFilter = "", " WHERE ", " AND ") & " (b." & "GroupMemberID" & "= '' OR b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strGrpMemberID) & ")"
 
                 strSQL = "SELECT a.*, b." & "PromoName" & ", b." & "Sunday" & ", b." & "Monday" & ", b." & "Tuesday" & ", b." & "Wednesday" & ", b." & "Thursday" & ", b." & "Friday" & _
                             ", b." & "Saturday" & ", b." & "MaksimalKelipatan" & ", b." & "Remark" & ", " & _
