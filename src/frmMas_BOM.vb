@@ -257,7 +257,7 @@ Public Class frmMas_BOM
 
             objCls = Nothing : dsData = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -326,6 +326,7 @@ Public Class frmMas_BOM
                 ' After a successful save the form returns to browse mode and shows the stored
                 ' rows again.
                 btnCancel_Click(btnCancel, Nothing)
+                InsertGrid()
             Else
                 MsgBox("Save Fail", MsgBoxStyle.Information, vbNullString)
             End If
@@ -696,8 +697,8 @@ Public Class frmMas_BOM
         Dim strMsgTitle As String = "Edit Item Source BOM"
         Try
 
-            ' Zero passes here; only negative quantities are refused.
-            If CDbl(txtQtyEdit.Text) < 0 Then
+            ' Zero and negative quantities are refused.
+            If CDbl(txtQtyEdit.Text) <= 0 Then
                 MsgBox("Qty Source must not be lower than 0", MsgBoxStyle.Information, strMsgTitle)
                 txtQtyEdit.Focus()
                 Exit Sub
