@@ -365,7 +365,7 @@ Public Class frmMas_BranchGroup
             lo_clsMaster = Nothing
             lo_ds = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             lo_clsMaster = Nothing
             lo_ds = Nothing
@@ -500,6 +500,7 @@ Public Class frmMas_BranchGroup
                     ' next entry.
                     InsertGrid()
                     InsertBlank()
+                    InsertGridBranchBlank()
                     txtID.Focus()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
@@ -517,6 +518,7 @@ Public Class frmMas_BranchGroup
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' Cancel is reused to return to browse mode after a successful save.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
