@@ -175,7 +175,7 @@ Public Class frmMas_BranchST
                     ' none matches, the loop ends with the last item still selected.
                     For z = 0 To cboSubRegion.Items.Count - 1
                         cboSubRegion.SelectedIndex = z
-                        If cboSubRegion.SelectedValue = lo_datatable.Rows(i).Item("SubRegionID") Then Exit For
+                        If cboSubRegion.SelectedValue = lo_datatable.Rows(i).Item("SubRegionID") & "" Then Exit For
                     Next z
                     txtAddress.Text = Trim(lo_datatable.Rows(i).Item("Address") & "")
                     txtPhone1.Text = Trim(lo_datatable.Rows(i).Item("Phone1") & "")
@@ -188,7 +188,7 @@ Public Class frmMas_BranchST
                     ' item selected.
                     For z = 0 To cboBranchCategory.Items.Count - 1
                         cboBranchCategory.SelectedIndex = z
-                        If cboBranchCategory.SelectedValue = lo_datatable.Rows(i).Item("BranchCategory") Then Exit For
+                        If cboBranchCategory.SelectedValue = lo_datatable.Rows(i).Item("BranchCategory") & "" Then Exit For
                     Next z
 
                     txtOldBranchID.Text = Trim(lo_datatable.Rows(i).Item("OldBranchId") & "")
@@ -289,8 +289,8 @@ Public Class frmMas_BranchST
 
     ''' <summary>
     ''' Checks run in this order: ID present, ID unused (Add mode only), name present. The first
-    ''' failure shows its tab, focuses the field and returns False. An exception returns False with
-    ''' no message.
+    ''' failure shows its tab, focuses the field and returns False. An exception shows its message
+    ''' and returns False.
     ''' </summary>
     Private Function IsValid() As Boolean
         Dim lo_class As New clsMaster
@@ -331,6 +331,7 @@ Public Class frmMas_BranchST
         Catch ex As Exception
             lo_class = Nothing
             lo_dataset = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
         Return True
@@ -391,7 +392,7 @@ Public Class frmMas_BranchST
             lo_datasetX2 = Nothing
             lo_datasetZ = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             lo_class = Nothing
             lo_dataset = Nothing
@@ -523,6 +524,7 @@ Public Class frmMas_BranchST
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' On success the form returns to browse mode and reloads the current row.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
