@@ -308,8 +308,8 @@ Public Class frmMas_BranchWH
     End Sub
 
     ''' <summary>
-    ''' Checks the ID first, then duplicates (add mode only), then the name. Any exception returns
-    ''' False with no message, so Save does nothing.
+    ''' Checks the ID first, then duplicates (add mode only), then the name. Any exception shows its
+    ''' message and returns False, so Save does nothing.
     ''' </summary>
     Private Function IsValid() As Boolean
         Dim dsData As DataSet
@@ -344,6 +344,7 @@ Public Class frmMas_BranchWH
         Catch ex As Exception
             clsMaster = Nothing
             dsData = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
         Return True
@@ -422,7 +423,7 @@ Public Class frmMas_BranchWH
             dsMaster = Nothing
             dsItem = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsMaster = Nothing
             dsMaster = Nothing
@@ -557,8 +558,9 @@ Public Class frmMas_BranchWH
                 If SaveData() Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' Returns to browse mode and reloads the panel from the row still selected in
-                    ' dg1. The list itself is not reloaded here.
+                    ' dg1; the list itself is reloaded after that.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
@@ -663,6 +665,7 @@ Public Class frmMas_BranchWH
         Me.Cursor = Cursors.WaitCursor
         Dim clsMaster As clsMaster
         Try
+            xlWBook = Nothing
             xlApp = New Excel.Application
             xlWBook = xlApp.Workbooks.Open(Trim(pi_str))
             xlWSht = xlWBook.Sheets(1)
@@ -715,7 +718,7 @@ Public Class frmMas_BranchWH
             clsMaster = Nothing
             dsHead = Nothing
             xlWSht = Nothing
-            xlWBook.Close()
+            If xlWBook IsNot Nothing Then xlWBook.Close()
             xlApp.UserControl = True
             xlApp.Quit()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
