@@ -214,7 +214,7 @@ Public Class frmMas_CardType
             L_dsSave = Nothing
             Me.Cursor = Cursors.Default
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             L_objMaster = Nothing
             L_dsSave = Nothing
@@ -360,6 +360,7 @@ Public Class frmMas_CardType
                 MsgBox("Save Success", vbInformation)
                 ' Returns to browse mode and reloads the fields from the grid's current row.
                 btnCancel_Click(btnCancel, Nothing)
+                InsertGrid()
             Else
                 MsgBox("Save Fail", vbInformation)
             End If
