@@ -205,7 +205,7 @@ Public Class frmMas_CouponGroup
             dtM = Nothing
 
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsM = Nothing
             dtM = Nothing
@@ -223,7 +223,10 @@ Public Class frmMas_CouponGroup
         Try
             ' Comparing the enum with Nothing tests for its zero value, which btnCancel_Click sets
             ' when leaving add or edit mode.
-            If m_FormMode = Nothing Then frmMas_CouponGroup_Load(Nothing, Nothing)
+            If m_FormMode = Nothing Then
+                frmMas_CouponGroup_Load(Nothing, Nothing)
+                dg1_CurrentCellChanged(dg1, Nothing)
+            End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -241,6 +244,7 @@ Public Class frmMas_CouponGroup
             ' Enter-to-advance is wired only for the editable controls in the detail panel.
             For Each ctl As Control In pnlData2.Controls
                 If Not (TypeOf ctl Is Panel Or TypeOf ctl Is Label Or TypeOf ctl Is DataGridView) Then
+                    RemoveHandler ctl.KeyDown, AddressOf Control_KeyDown
                     AddHandler ctl.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
