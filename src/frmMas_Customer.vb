@@ -401,7 +401,7 @@ Public Class frmMas_Customer
             dsTemp = Nothing
             Me.Cursor = Cursors.Default
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsM = Nothing
             dsTemp = Nothing
@@ -511,10 +511,9 @@ Public Class frmMas_Customer
             If IsValid() Then
                 If SaveData() Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
-                    ' Going back to browse reloads the saved record from the database. dg1 itself
-                    ' is not re-queried, so a changed name appears in the list only after the next
-                    ' search.
+                    ' Going back to browse reloads the saved record, and dg1 is re-queried after it.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
@@ -738,13 +737,11 @@ Public Class frmMas_Customer
         dlgFile.FilterIndex = 1
         dlgFile.RestoreDirectory = True
         If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim dbSheet As OleDb.OleDbConnection = New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & dlgFile.FileName & "; Extended Properties=Excel 12.0;")
-            Dim Adp As OleDb.OleDbDataAdapter
             Dim dtTable As New DataTable
             Dim DsTemp As New DataSet
+            ' The sheet is read through Excel in importExcel, which reports its own errors; no OLE DB
+            ' connection is opened (none is needed, and Mono has no OLE DB).
             Me.Cursor = Cursors.WaitCursor
-            dbSheet.Open()
-            Adp = New OleDb.OleDbDataAdapter("Select * from [sheet1$]", dbSheet)
             strFile = dlgFile.FileName
             importExcel(strFile)
             Me.Cursor = Cursors.Default
@@ -765,6 +762,7 @@ Public Class frmMas_Customer
         Try
             ' The Excel application object is created anew on every import and quit at the end, on
             ' both the success and the error path.
+            xlWBook = Nothing
             xlApp = New Microsoft.Office.Interop.Excel.ApplicationClass
             xlWBook = xlApp.Workbooks.Open(Trim(pi_str))
             xlWSht = xlWBook.Sheets(1)
@@ -869,9 +867,11 @@ Public Class frmMas_Customer
             dsCustBranch = Nothing
             xlWSht = Nothing
             Me.Cursor = Cursors.WaitCursor
-            xlWBook.Close()
-            xlApp.UserControl = True
-            xlApp.Quit()
+            If xlWBook IsNot Nothing Then xlWBook.Close()
+            If xlApp IsNot Nothing Then
+                xlApp.UserControl = True
+                xlApp.Quit()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Me.Cursor = Cursors.Default
         End Try
