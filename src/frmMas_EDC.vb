@@ -255,8 +255,6 @@ Public Class frmMas_EDC
 
             Cursor = Cursors.Default
 
-            SaveData = True
-
         Catch ex As Exception
             objData = Nothing
             dsData = Nothing
@@ -293,6 +291,7 @@ Public Class frmMas_EDC
             ' Enter moves focus through the detail fields. Labels never receive this handler.
             For Each ctl As Control In pnlData2.Controls
                 If Not (TypeOf ctl Is Panel Or TypeOf ctl Is Label Or TypeOf ctl Is DataGridView) Then
+                    RemoveHandler ctl.KeyDown, AddressOf Control_KeyDown
                     AddHandler ctl.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
@@ -414,6 +413,7 @@ Public Class frmMas_EDC
             If IsValid() Then
                 If SaveData() Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
+                    InsertGrid()
                     ' Saving returns to browse mode through the Cancel routine.
                     btnCancel_Click(btnCancel, Nothing)
                 Else
