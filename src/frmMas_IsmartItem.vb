@@ -103,6 +103,7 @@ Public Class frmMas_IsmartItem
 
         Catch ex As Exception
             ' A lookup error is reported to the caller the same way as an item that is not found.
+            po_txtName.Text = ""
             Return False
         End Try
     End Function
@@ -325,7 +326,7 @@ Public Class frmMas_IsmartItem
             ds = Nothing
             Me.Cursor = Cursors.Default
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             o_clsMst = Nothing
             ds = Nothing
@@ -360,6 +361,7 @@ Public Class frmMas_IsmartItem
             Dim ctl As Control
             For Each ctl In pnlData2.Controls
                 If Not (TypeOf ctl Is Panel Or TypeOf ctl Is Label Or TypeOf ctl Is DataGridView) Then
+                    RemoveHandler ctl.KeyDown, AddressOf Control_KeyDown
                     AddHandler ctl.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
@@ -464,6 +466,7 @@ Public Class frmMas_IsmartItem
                 If SaveData() = True Then
                     MsgBox("Save Success", vbInformation)
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", vbInformation)
                 End If
