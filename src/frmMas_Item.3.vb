@@ -85,13 +85,14 @@ Partial Public Class frmMas_Item
                     txtPoint.Text = Format(pc_FixNull(.Rows(0).Item("Point"), 0), "#0")
                     ' The base unit is found by stepping SelectedIndex through every entry until
                     ' SelectedValue matches. Each step raises SelectedIndexChanged, and if nothing
-                    ' matches, the last entry stays selected.
+                    ' matches, the selection is cleared.
                     For i = 0 To cboBaseUOM.Items.Count - 1
                         cboBaseUOM.SelectedIndex = i
                         If cboBaseUOM.SelectedValue = .Rows(0).Item("BaseUOM") Then
                             Exit For
                         End If
                     Next
+                    If i = cboBaseUOM.Items.Count Then cboBaseUOM.SelectedIndex = -1
 
                     cboUOM.SelectedValue = .Rows(0).Item("UOMOrder")
 
