@@ -79,9 +79,17 @@ Partial Public Class frmMas_Item
 
     Private Sub cboCategory_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboCategory.KeyPress
         Try
-            ' Focus goes to the panel holding the type radio buttons; Enter on any of those
-            ' buttons moves on to the first barcode.
-            If Asc(e.KeyChar) = Keys.Enter Then Me.pnlType.Focus()
+            ' Focus goes to the checked type radio button (the first one when none is checked);
+            ' Enter on any of those buttons moves on to the first barcode.
+            If Asc(e.KeyChar) = Keys.Enter Then
+                If Me.rboBrgSndr.Checked Then
+                    Me.rboBrgSndr.Focus()
+                ElseIf Me.rboJoinBisnis.Checked Then
+                    Me.rboJoinBisnis.Focus()
+                Else
+                    Me.rboKonsinyasi.Focus()
+                End If
+            End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
