@@ -254,7 +254,7 @@ Public Class frmMas_ItemCategory
             v_dtsMst = Nothing
 
             Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             v_clsMst = Nothing
             v_dtsMst = Nothing
@@ -295,6 +295,7 @@ Public Class frmMas_ItemCategory
                 If Not (TypeOf ObjFrm Is Panel Or TypeOf ObjFrm Is Label Or TypeOf ObjFrm Is DataGridView) Then
                     ' Enter moves focus to the next control in tab order. Labels and panels never
                     ' take this handler.
+                    RemoveHandler ObjFrm.KeyDown, AddressOf Control_KeyDown
                     AddHandler ObjFrm.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
@@ -390,6 +391,7 @@ Public Class frmMas_ItemCategory
                 MsgBox("Save Success", MsgBoxStyle.Information)
                 ' Cancel is reused to return to browse mode and reload the current row.
                 btnCancel_Click(btnCancel, Nothing)
+                InsertGrid()
             Else
                 MsgBox("Save Fail", MsgBoxStyle.Information)
             End If
