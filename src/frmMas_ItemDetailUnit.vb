@@ -180,6 +180,7 @@ Public Class frmMas_ItemDetailUnit
                 .Rows(0).Item("WeightUnit") = Trim(cboWeightUnit.SelectedValue)
             End With
 
+            SaveData = True
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Add
                     SaveData = frmMas_Item.Grid_Add(_ds)
@@ -190,7 +191,7 @@ Public Class frmMas_ItemDetailUnit
 
             _ds = Nothing
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             _ds = Nothing
