@@ -304,7 +304,7 @@ Public Class frmMas_ItemGroup
             clsMaster = Nothing
             ds = Nothing
             Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsMaster = Nothing
             ds = Nothing
@@ -435,6 +435,7 @@ Public Class frmMas_ItemGroup
                     ' come after it to leave them empty for the next entry, and the mode stays
                     ' Add.
                     InsertBlank()
+                    InsertGridItemBlank()
                     txtID.Focus()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
@@ -451,6 +452,7 @@ Public Class frmMas_ItemGroup
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' Cancel is reused to return to browse mode and reload the selected row.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
