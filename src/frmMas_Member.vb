@@ -298,6 +298,7 @@ Public Class frmMas_Member
             O_dt.Rows(0).Item("UpdateUser") = G_strUserID
             O_dt.Rows(0).Item("UpdateDate") = pc_GetServerDateTime()
             O_dt = Nothing
+            SaveData = True
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Add
                     SaveData = O_clsMaster.INSERT_MEMBER(O_dsTmp)
@@ -307,7 +308,6 @@ Public Class frmMas_Member
             O_clsMaster = Nothing
             O_dsTmp = Nothing
             Me.Cursor = Cursors.Default
-            SaveData = True
         Catch ex As Exception
             O_clsMaster = Nothing
             O_dsTmp = Nothing
@@ -428,6 +428,7 @@ Public Class frmMas_Member
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' Reuses Cancel to go back to browse mode and reload the current grid row.
                     btnCancel_Click(btnCancel, Nothing)
+                    Call InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
