@@ -339,7 +339,7 @@ Public Class frmMas_MemberGroup
             lds_Header = Nothing
 
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             lobj_master = Nothing
             lds_Header = Nothing
@@ -476,6 +476,7 @@ Public Class frmMas_MemberGroup
                     ' fields for the next entry.
                     InsertGrid()
                     InsertBlank()
+                    InsertGridAccGrpBlank()
                     txtID.Focus()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
@@ -494,6 +495,8 @@ Public Class frmMas_MemberGroup
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' After a save, Cancel returns the form to browse mode.
                     btnCancel_Click(btnCancel, Nothing)
+                    Call InsertGrid()
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
