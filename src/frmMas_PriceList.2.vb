@@ -93,7 +93,7 @@ Partial Public Class frmMas_PriceList
                 btnSearch2.Enabled = False
                 txtSearch2.Enabled = False
                 btnPrint2.Enabled = False
-                lblEntry.Text = "" : lblUpdate.Text = ""
+                lblEntry.Text = "" : lblUpdate.Text = "" : lblMode2.Text = ""
             End If
             dt2 = Nothing
 
@@ -244,6 +244,7 @@ Partial Public Class frmMas_PriceList
                 If m_FormMode = FormModeEnum.Enum_Add Then dg2.Rows.Clear()
                 ' The cancel handler leaves add or edit mode and reloads the current supplier.
                 btnCancel_Click(btnCancel, Nothing)
+                InsertGrid()
             Else
                 MsgBox("Save Fail", MsgBoxStyle.Information)
             End If
@@ -290,7 +291,6 @@ Partial Public Class frmMas_PriceList
 
             clsMaster = Nothing : ds = Nothing
             Me.Cursor = Cursors.Default
-            SaveData = True
         Catch ex As Exception
             clsMaster = Nothing : ds = Nothing
             Me.Cursor = Cursors.Default
