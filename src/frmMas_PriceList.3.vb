@@ -141,7 +141,7 @@ Partial Public Class frmMas_PriceList
             Dim dt As DataSet
             dt = rpt.GET_REP_PCL(Trim(txtID.Text))
 
-            Dim objPackage As New ExcelPackage()
+            Using objPackage As New ExcelPackage()
             Dim objWorkBook As ExcelWorkbook = objPackage.Workbook
 
             Dim objWorkSheet As ExcelWorksheet
@@ -179,6 +179,7 @@ Partial Public Class frmMas_PriceList
                 Next
             Next
             objPackage.SaveAs(New FileInfo(SFD.FileName))
+            End Using
 
             MsgBox("Create Report Success", MsgBoxStyle.Information)
             ' The file is already saved and success has been reported, so a failure to open it is
@@ -221,7 +222,7 @@ Partial Public Class frmMas_PriceList
             Dim dt As DataSet
             dt = rpt.GET_REP_PCLAUTO(Trim(txtID.Text))
 
-            Dim objPackage As New ExcelPackage()
+            Using objPackage As New ExcelPackage()
             Dim objWorkBook As ExcelWorkbook = objPackage.Workbook
 
             Dim objWorkSheet As ExcelWorksheet
@@ -254,6 +255,7 @@ Partial Public Class frmMas_PriceList
                 Next
             Next
             objPackage.SaveAs(New FileInfo(SFD.FileName))
+            End Using
 
             MsgBox("Create Report Success", MsgBoxStyle.Information)
             Try
