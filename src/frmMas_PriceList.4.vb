@@ -14,6 +14,7 @@ Partial Public Class frmMas_PriceList
         Dim mdtmStart, mdtmEnd As Date
         Dim mintCount As Integer
         Dim mblnOK As Boolean
+        Dim mintExcelPid As Integer = 0
         Try
             If Trim(txtFileExcel.Text) = "" Then
                 MsgBox("File Location not Found", MsgBoxStyle.Information, strFunctionName)
@@ -33,11 +34,14 @@ Partial Public Class frmMas_PriceList
             End If
 
             If mblnOK Then
-                ' Snapshot of the Excel processes running before this import starts. Only
-                ' processes missing from this list are killed after Quit, so Excel windows the
-                ' user already had open survive.
+                ' Snapshot of the Excel processes running before this import starts. Only the
+                ' process started by this import, if missing from this list, is killed after
+                ' Quit, so other Excel windows of the user survive.
                 Dim write As Object = System.Diagnostics.Process.GetProcessesByName("Excel")
                 xlApp = New Excel.Application
+                For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("Excel")
+                    If Not CType(write, System.Diagnostics.Process()).Any(Function(w) w.Id = p.Id) Then mintExcelPid = p.Id
+                Next
                 xlWBook = xlApp.Workbooks.Open(Trim(txtFileExcel.Text))
                 xlWSht = xlWBook.Sheets(1)
 
@@ -114,9 +118,8 @@ Partial Public Class frmMas_PriceList
                 xlWBook.Close()
                 xlApp.UserControl = True
                 xlApp.Quit()
-                ' Any Excel process that is not in the earlier snapshot is treated as this
-                ' import's instance and killed. That includes any Excel the user opened while the
-                ' import ran.
+                ' Only the Excel process that belongs to this import's instance and is not in
+                ' the earlier snapshot is killed.
                 Dim excels = System.Diagnostics.Process.GetProcessesByName("Excel")
                 If excels.Length > 0 Then
                     For i As Integer = 0 To excels.Length - 1
@@ -127,7 +130,7 @@ Partial Public Class frmMas_PriceList
                                 Exit For
                             End If
                         Next
-                        If Not ok Then excels(i).Kill()
+                        If Not ok AndAlso excels(i).Id = mintExcelPid Then excels(i).Kill()
                     Next
                 End If
 
@@ -135,14 +138,19 @@ Partial Public Class frmMas_PriceList
             End If
 
         Catch ex As Exception
-            ' This path closes the workbook and quits, but unlike the normal path it does not kill
-            ' leftover Excel processes.
+            ' This path closes the workbook, quits, and kills the Excel process started by this
+            ' import if it is still running.
             xlWSht = Nothing
             If xlWBook IsNot Nothing Then xlWBook.Close()
             If xlApp IsNot Nothing Then
                 xlApp.UserControl = True
                 xlApp.Quit()
             End If
+            xlWBook = Nothing
+            xlApp = Nothing
+            For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("Excel")
+                If mintExcelPid <> 0 AndAlso p.Id = mintExcelPid Then p.Kill()
+            Next
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
