@@ -265,8 +265,8 @@ Partial Public Class frmMas_Promo
         Dim objClass As New clsMaster
         Dim ds As DataSet
 
-        ' Returns False for an empty id without querying. On a failed query it returns False with
-        ' no message.
+        ' Returns False for an empty id without querying. On a failed query it clears the name and
+        ' UOM, shows the error and returns False.
         GetItemInfo = True
 
         If Trim(po_txtId.Text) = "" Then
@@ -292,6 +292,9 @@ Partial Public Class frmMas_Promo
             End With
 
         Catch ex As Exception
+            po_txtName.Text = ""
+            po_lblUOM.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             GetItemInfo = False
         End Try
     End Function
