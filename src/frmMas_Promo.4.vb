@@ -71,10 +71,15 @@ Partial Public Class frmMas_Promo
                     dtpEffectDate2.Checked = True
                 End If
 
-                ' The time columns are converted without a null check. A DBNull here makes CDate
-                ' throw, and the Catch then skips every later section.
-                dtpEffectTime1.Value = CDate(dt.Rows(0)("EffectiveTimeFrom"))
-                dtpEffectTime2.Value = CDate(dt.Rows(0)("EffectiveTimeTo"))
+                ' A time picker is checked only when its column is not null.
+                If Not IsDBNull(dt.Rows(0)("EffectiveTimeFrom")) Then
+                    dtpEffectTime1.Value = CDate(dt.Rows(0)("EffectiveTimeFrom"))
+                    dtpEffectTime1.Checked = True
+                End If
+                If Not IsDBNull(dt.Rows(0)("EffectiveTimeTo")) Then
+                    dtpEffectTime2.Value = CDate(dt.Rows(0)("EffectiveTimeTo"))
+                    dtpEffectTime2.Checked = True
+                End If
 
                 ' Only a stored 1 ticks the weekday; any other value leaves it unticked.
                 chkMinggu.Checked = IIf(dt.Rows(0)("Sunday") = 1, True, False)
@@ -163,9 +168,9 @@ Partial Public Class frmMas_Promo
                     dg3(2, i).Value = Trim(dtDisc.Rows(i)("ItemName"))
                     dg3(3, i).Value = Trim(dtDisc.Rows(i)("UOM"))
                     ' "#,##0" rounds to a whole number with thousands separators, so 1234.6 shows
-                    ' as "1,235" and a rate of 12.5 shows as "13".
+                    ' as "1,235"; the rate keeps its fractional part, so 12.5 shows as "12.5".
                     dg3(4, i).Value = Format(dtDisc.Rows(i)("Qty"), "#,##0")
-                    dg3(5, i).Value = Format(dtDisc.Rows(i)("DiscountRate"), "#,##0")
+                    dg3(5, i).Value = Format(dtDisc.Rows(i)("DiscountRate"), "#,##0.##")
                 Next
             End If
             dtDisc = Nothing
