@@ -124,6 +124,7 @@ Partial Public Class frmMas_Promo
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             scm = Nothing
             ds = Nothing
+            Return False
         End Try
 
         Return True
