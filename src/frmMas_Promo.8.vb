@@ -206,7 +206,7 @@ Partial Public Class frmMas_Promo
                         ' from the collection. A forward loop would then skip the next row.
                         For i As Integer = .Rows.Count - 1 To 0 Step -1
                             ' Every tier row of the item is removed, not just one.
-                            If .Rows(i).Item("ItemID") = prmID Then .Rows(i).Delete()
+                            If .Rows(i).RowState <> DataRowState.Deleted AndAlso .Rows(i).Item("ItemID") = prmID Then .Rows(i).Delete()
                         Next
                     End If
                 End With
@@ -298,7 +298,7 @@ Partial Public Class frmMas_Promo
                                 With dsDataMultiLevelPrice.Tables(0)
                                     If .Rows.Count > 0 Then
                                         For i As Integer = .Rows.Count - 1 To 0 Step -1
-                                            If .Rows(i).Item("ItemID") = pi_dsData.Tables(0).Rows(0).Item("ItemID") Then .Rows(i).Delete()
+                                            If .Rows(i).RowState <> DataRowState.Deleted AndAlso .Rows(i).Item("ItemID") = pi_dsData.Tables(0).Rows(0).Item("ItemID") Then .Rows(i).Delete()
                                         Next
                                     End If
                                 End With
