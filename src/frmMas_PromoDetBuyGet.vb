@@ -96,6 +96,11 @@ Public Class frmMas_PromoDetBuyGet
                 txtQtyBuy.Focus()
                 Exit Sub
             End If
+            If Trim(txtItemNameBuy.Text) = "" Then
+                MsgBox("Item Buy not found", MsgBoxStyle.Information, lc_Title)
+                txtItemIDBuy.Focus()
+                Exit Sub
+            End If
             ' An item ID may appear only once in the buy list. A repeat is refused rather than
             ' added to the existing row's quantity.
             If dg1.RowCount > 0 Then
@@ -160,6 +165,11 @@ Public Class frmMas_PromoDetBuyGet
             If txtQtyGet.Text <= 0 Then
                 MsgBox("Qty Get must not be lower than 0", MsgBoxStyle.Information, lc_Title)
                 txtQtyGet.Focus()
+                Exit Sub
+            End If
+            If Trim(txtItemNameGet.Text) = "" Then
+                MsgBox("Item Get not found", MsgBoxStyle.Information, lc_Title)
+                txtItemIDGet.Focus()
                 Exit Sub
             End If
             ' Checked only within the get list, so one item may appear in both lists.
@@ -323,6 +333,7 @@ Public Class frmMas_PromoDetBuyGet
             End With
 
             ' Any mode other than add or edit hands nothing over.
+            SaveData = True
             Select Case m_FormMode
                 Case modPublic.FormModeEnum.Enum_Add
                     SaveData = frmMas_Promo.GridBuyGet_Add(ldt_Buy, ldt_Get)
@@ -331,7 +342,6 @@ Public Class frmMas_PromoDetBuyGet
             End Select
             ldt_Buy = Nothing
             ldt_Get = Nothing
-            SaveData = True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             ldt_Buy = Nothing
