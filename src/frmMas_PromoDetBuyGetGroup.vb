@@ -144,6 +144,7 @@ Public Class frmMas_PromoDetBuyGetGroup
             Return True
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
 
@@ -173,6 +174,12 @@ Public Class frmMas_PromoDetBuyGetGroup
                         Exit For
                     End If
                 Next
+            End If
+
+            If Trim(txtItemGroupNameBuy.Text) = "" Then
+                MsgBox("Group Buy not found", MsgBoxStyle.Information, strTitle)
+                txtItemGroupIDBuy.Focus()
+                Exit Sub
             End If
 
             If Not lb_IsExists Then
@@ -238,6 +245,11 @@ Public Class frmMas_PromoDetBuyGetGroup
             If CDbl(txtQtyGet.Text) <= 0 Then
                 MsgBox("Qty Get must not be lower than 0", MsgBoxStyle.Information, strTitle)
                 txtQtyGet.Focus()
+                Exit Sub
+            End If
+            If Trim(txtItemGroupNameGet.Text) = "" Then
+                MsgBox("Group Get not found", MsgBoxStyle.Information, strTitle)
+                txtItemGroupIDGet.Focus()
                 Exit Sub
             End If
 
@@ -373,6 +385,7 @@ Public Class frmMas_PromoDetBuyGetGroup
             End With
 
             'Add detail Buy Group
+            SaveData = True
             Select Case m_FormMode
                 ' Add and Edit pass the same two sets to different frmMas_Promo methods; any other
                 ' mode passes nothing back.
@@ -387,7 +400,7 @@ Public Class frmMas_PromoDetBuyGetGroup
             ds_DataBuy = Nothing
             ds_DataGet = Nothing
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             ds_DataBuy = Nothing
