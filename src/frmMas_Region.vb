@@ -353,8 +353,9 @@ Public Class frmMas_Region
                 If SaveData() Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
 
+                    InsertGrid()
                     ' Cancel returns to browse mode and reloads the details of the selected grid
-                    ' row; the grid itself is not refreshed here.
+                    ' row; the grid itself is refreshed just above.
                     btnCancel_Click(btnCancel, Nothing)
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
