@@ -227,7 +227,7 @@ Public Class frmMas_Salesman
             clsM = Nothing
             DS = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsM = Nothing
             DS = Nothing
@@ -363,6 +363,7 @@ Public Class frmMas_Salesman
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     ' Returns to browse mode through the Cancel path, which reloads the detail
                     ' panel from the current grid row.
+                    InsertGrid()
                     btnCancel_Click(btnCancel, Nothing)
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
