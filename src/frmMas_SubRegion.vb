@@ -267,7 +267,7 @@ Public Class frmMas_SubRegion
             objMas = Nothing
             objDS = Nothing
             Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             objMas = Nothing
             objDS = Nothing
@@ -306,6 +306,7 @@ Public Class frmMas_SubRegion
                 ' Enter in any input of the detail panel moves focus to the next control in tab
                 ' order.
                 If Not TypeOf ctl Is Panel And Not TypeOf ctl Is Label And Not TypeOf ctl Is DataGridView Then
+                    RemoveHandler ctl.KeyDown, AddressOf Control_KeyDown
                     AddHandler ctl.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
@@ -406,6 +407,7 @@ Public Class frmMas_SubRegion
                     ' Returns to browse mode through the cancel path, which reloads the detail
                     ' panel from the selected grid row.
                     btnCancel_Click(btnCancel, Nothing)
+                    Call InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
