@@ -377,7 +377,7 @@ Partial Public Class frmMas_Supplier
             clsM = Nothing
             dsMst = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             clsM = Nothing
             dsMst = Nothing
