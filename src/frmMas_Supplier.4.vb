@@ -440,8 +440,8 @@ Partial Public Class frmMas_Supplier
             If blnFound = True Then
                 For lngRow = 0 To dg2.RowCount - 1 Step 1
                     If Trim(dg2.Item(1, lngRow).Value) = Trim(txtPLIDItemEdit.Text) Then
-                        dg2.Item(3, lngRow).Value = Format(dtpPLStartDateEdit.Value, "dd-MMM yyyy")
-                        dg2.Item(4, lngRow).Value = Format(dtpPLEndDateEdit.Value, "dd-MMM yyyy")
+                        dg2.Item(3, lngRow).Value = Format(dtpPLStartDateEdit.Value, "dd-MMM-yyyy")
+                        dg2.Item(4, lngRow).Value = Format(dtpPLEndDateEdit.Value, "dd-MMM-yyyy")
                         dg2.Item(5, lngRow).Value = Format(CDbl(txtPLDiscEdit.Text), "0.##")
                         dg2.Item(6, lngRow).Value = Format(CDbl(txtPLPriceEdit.Text), "#,##0.00")
                         dg2.Item(7, lngRow).Value = Format(CDbl(txtPLQtyMultiplyOrderEdit.Text), "#0")
