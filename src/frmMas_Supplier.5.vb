@@ -152,7 +152,7 @@ Partial Public Class frmMas_Supplier
             End With
             If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
                 dsTmp = clsRep.GET_REP_PCL(Trim(txtID.Text))
-                Dim package As New ExcelPackage
+                Using package As New ExcelPackage
                 Dim sh As ExcelWorksheet
                 Dim book As ExcelWorkbook = package.Workbook
                 If book.Worksheets.Count > 0 Then
@@ -189,6 +189,7 @@ Partial Public Class frmMas_Supplier
                 Next
 
                 package.SaveAs(New FileInfo(SFD.FileName))
+                End Using
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
                 ' The workbook is already saved, so a failure to open it, such as no program
                 ' registered for .xlsx, is not reported.
