@@ -153,6 +153,7 @@ Public Class frmMas_UOM
                 .Rows(0)("UpdateUser") = G_strUserID
                 .Rows(0)("UpdateDate") = pc_GetServerDateTime()
             End With
+            SaveData = True
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Add
                     SaveData = objUtil.INSERT_UOM(ds)
@@ -160,7 +161,7 @@ Public Class frmMas_UOM
             objUtil = Nothing
             ds = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             objUtil = Nothing
             ds = Nothing
@@ -194,6 +195,7 @@ Public Class frmMas_UOM
                 If Not (TypeOf (ctl) Is Panel Or _
                         TypeOf (ctl) Is Label Or _
                         TypeOf (ctl) Is DataGridView) Then
+                    RemoveHandler ctl.KeyDown, AddressOf Control_KeyDown
                     AddHandler ctl.KeyDown, AddressOf Control_KeyDown
                 End If
             Next
@@ -270,6 +272,7 @@ Public Class frmMas_UOM
                 MsgBox("Save Success", MsgBoxStyle.Information)
                 ' Save returns to browse mode through the cancel path.
                 btnCancel_Click(btnCancel, Nothing)
+                InsertGrid()
             Else
                 MsgBox("Save Fail", MsgBoxStyle.Information)
             End If
