@@ -325,11 +325,12 @@ Public Class frmMas_User
             End If
 
 
-            If dg2.RowCount > 0 Then
+            syncUserBranchDataset()
+            If dsDataUserBranch.Tables(0).Rows.Count > 0 Then
                 'PengecekanBranch
 
-                For intX = 0 To dg2.RowCount - 1
-                    If dg2(0, intX).Value = True Then
+                For intX = 0 To dsDataUserBranch.Tables(0).Rows.Count - 1
+                    If dsDataUserBranch.Tables(0).Rows(intX)("Selected") = 1 Then
                         AllDataOnGridNotSelected = False
                         Exit For
                     End If
@@ -350,6 +351,7 @@ Public Class frmMas_User
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objData = Nothing
             ds = Nothing
+            Return False
         End Try
         Return True
     End Function
@@ -437,7 +439,7 @@ Public Class frmMas_User
             ds = Nothing
 
             Me.Cursor = Cursors.Default
-            Return True
+            Return blnCek
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objMaster = Nothing
@@ -553,6 +555,7 @@ Public Class frmMas_User
                 If SaveData() = True Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
@@ -726,7 +729,7 @@ Public Class frmMas_User
     Private Sub txtSearchBranchID_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearchBranchID.LostFocus
         Try
             GetBranchInfo(txtSearchBranchID, txtSearchBranchName)
-            InsertBlank()
+            If m_FormMode <> FormModeEnum.Enum_Add And m_FormMode <> FormModeEnum.Enum_Edit Then InsertBlank()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
