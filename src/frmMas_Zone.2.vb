@@ -332,6 +332,7 @@ Partial Public Class frmMas_Zone
             istrID = Trim(txtID.Text)
 
             txtName.Text = ""
+            chkPosted.Checked = False
 
             dg2.Rows.Clear()
             dg3.Rows.Clear()
