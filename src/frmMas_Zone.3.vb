@@ -153,7 +153,7 @@ Partial Public Class frmMas_Zone
             objMaster = Nothing
             dsUser = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objMaster = Nothing
