@@ -83,6 +83,7 @@ Public Class frmMas_ZoneDetailItem
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             clsMaster = Nothing
             dstMinMaxPrice = Nothing
+            Return False
         End Try
         Return True
     End Function
@@ -113,7 +114,7 @@ Public Class frmMas_ZoneDetailItem
             ' without sending it.
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Edit
-                    SaveData = frmMas_Zone.Grid_Edit(dst)
+                    If Not frmMas_Zone.Grid_Edit(dst) Then Return False
                 Case Else
 
             End Select
