@@ -21,6 +21,7 @@ Partial Public Class frmRpt_NewReport
         Dim strSQL As String = ""
         Dim strCompany As String = G_strCompanyName
         Dim ds As DataSet
+        Dim ConnSource As ADODB.Connection = Nothing
 
         Try
             Dim d1 As Date = dtp1_Date1.Value
@@ -31,7 +32,7 @@ Partial Public Class frmRpt_NewReport
             If chkXLS.Checked = True Then
                 Dim rs As New ADODB.Recordset
                 Dim strConnType As String = "Provider=SQLOLEDB.1;" & G_strConn
-                Dim ConnSource As New ADODB.Connection
+                ConnSource = New ADODB.Connection
                 Dim row, col As Integer
                 Dim strFromClose As String
                 Dim strToClose As String
@@ -97,12 +98,6 @@ Partial Public Class frmRpt_NewReport
                 Xbk = Nothing
                 myData = Nothing
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
-                ' A failure to open the file is ignored, because the export has already finished.
-                Try
-                    Process.Start(SFD.FileName)
-                Catch ex As Exception
-
-                End Try
             Else
                 Dim strFromClose As String
                 Dim strToClose As String
@@ -144,6 +139,7 @@ Partial Public Class frmRpt_NewReport
             clsR = Nothing
             ds = Nothing
         Catch ex As Exception
+            If ConnSource IsNot Nothing AndAlso ConnSource.State <> ADODB.ObjectStateEnum.adStateClosed Then ConnSource.Close()
             clsR = Nothing
             ds = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -205,6 +201,7 @@ Partial Public Class frmRpt_NewReport
         Dim strSQL As String = ""
         Dim strCompany As String = G_strCompanyName
         Dim ds As DataSet
+        Dim ConnSource As ADODB.Connection = Nothing
 
         Try
             ' Builds the 1st of the picked start month by formatting day, month name and year as
@@ -222,7 +219,7 @@ Partial Public Class frmRpt_NewReport
             If chkXLS.Checked = True Then
                 Dim rs As New ADODB.Recordset
                 Dim strConnType As String = "Provider=SQLOLEDB.1;" & G_strConn
-                Dim ConnSource As New ADODB.Connection
+                ConnSource = New ADODB.Connection
                 Dim row, col As Integer
 
                 If cboFromClosed.Text <> "" And cboToClosed.Text <> "" Then
@@ -268,11 +265,6 @@ Partial Public Class frmRpt_NewReport
                 Xbk = Nothing
                 myData = Nothing
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
-                Try
-                    Process.Start(SFD.FileName)
-                Catch ex As Exception
-
-                End Try
 
             Else
                 If cboFromClosed.Text <> "" And cboToClosed.Text <> "" Then
@@ -306,6 +298,7 @@ Partial Public Class frmRpt_NewReport
             clsR = Nothing
             ds = Nothing
         Catch ex As Exception
+            If ConnSource IsNot Nothing AndAlso ConnSource.State <> ADODB.ObjectStateEnum.adStateClosed Then ConnSource.Close()
             clsR = Nothing
             ds = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")

@@ -60,6 +60,11 @@ Public Enum LockTypeEnum
     adLockBatchOptimistic = 4
 End Enum
 
+Public Enum ObjectStateEnum
+    adStateClosed = 0
+    adStateOpen = 1
+End Enum
+
 ''' <summary>A set of rows with a current position; the rows are kept in a DataTable.</summary>
 Public Class Recordset
     Private ReadOnly m_fields As Fields
@@ -127,6 +132,12 @@ Public Class Recordset
         If EOF Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted.")
         Return m_table.Rows(m_position)
     End Function
+
+    Public ReadOnly Property State As Integer
+        Get
+            Return If(m_open, 1, 0)
+        End Get
+    End Property
 
     Friend ReadOnly Property IsOpen As Boolean
         Get
