@@ -32,7 +32,7 @@ Partial Public Class frmRpt_NewReport
 
                 ds = clsR.GET_RPT_STOCKONHAND_PB(DtFrom, m_dsBranchSelected)
 
-                Dim l_Objepl As New ExcelPackage
+                Using l_Objepl As New ExcelPackage
                 Dim l_objsheet As ExcelWorksheet
                 Dim l_objwb As ExcelWorkbook
                 l_objwb = l_Objepl.Workbook
@@ -82,15 +82,14 @@ Partial Public Class frmRpt_NewReport
                     ' Cover days is stock on hand divided by daily outbound; 50 on hand at 10 a
                     ' day lasts 5 days.
                     l_objsheet.Cells(ROWINDEX, 12).Formula = "G" & ROWINDEX & "/K" & ROWINDEX : l_objsheet.Cells(ROWINDEX, 12).Style.Numberformat.Format = "#,##0.00"
-                    ' A null lead time or outstanding PO is written as empty text rather than
-                    ' zero.
-                    l_objsheet.Cells(ROWINDEX, 13).Value = IIf(IsDBNull(ro("LeadTime")), "", ro("LeadTime")) : l_objsheet.Cells(ROWINDEX, 13).Style.Numberformat.Format = "#,##0.00"
+                    ' A null lead time or outstanding PO is written as the number zero.
+                    l_objsheet.Cells(ROWINDEX, 13).Value = IIf(IsDBNull(ro("LeadTime")), 0, ro("LeadTime")) : l_objsheet.Cells(ROWINDEX, 13).Style.Numberformat.Format = "#,##0.00"
                     ' The same configured safety stock days value is read for every row.
                     l_objsheet.Cells(ROWINDEX, 14).Value = clsM.GET_CONFIG_STR("AUTO_PR_SSD") : l_objsheet.Cells(ROWINDEX, 14).Style.Numberformat.Format = "#,##0.00"
                     ' Reorder point is daily outbound times lead time plus safety stock days; 10 ×
                     ' (7 + 3) = 100.
                     l_objsheet.Cells(ROWINDEX, 15).Formula = "K" & ROWINDEX & "*(M" & ROWINDEX & "+N" & ROWINDEX & ")" : l_objsheet.Cells(ROWINDEX, 15).Style.Numberformat.Format = "#,##0.00"
-                    l_objsheet.Cells(ROWINDEX, 16).Value = IIf(IsDBNull(ro("OutsPO")), "", ro("OutsPO")) : l_objsheet.Cells(ROWINDEX, 16).Style.Numberformat.Format = "#,##0.00"
+                    l_objsheet.Cells(ROWINDEX, 16).Value = IIf(IsDBNull(ro("OutsPO")), 0, ro("OutsPO")) : l_objsheet.Cells(ROWINDEX, 16).Style.Numberformat.Format = "#,##0.00"
                     ' Suggested purchase is reorder point minus stock on hand minus outstanding
                     ' PO; 100 − 50 − 20 = 30, and a negative result means no purchase is needed.
                     l_objsheet.Cells(ROWINDEX, 17).Formula = "O" & ROWINDEX & "-G" & ROWINDEX & "-P" & ROWINDEX : l_objsheet.Cells(ROWINDEX, 17).Style.Numberformat.Format = "#,##0.00"
@@ -99,6 +98,7 @@ Partial Public Class frmRpt_NewReport
                 Next
 
                 l_Objepl.SaveAs(New System.IO.FileInfo(SFD.FileName))
+                End Using
 
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
                 ' The file is already saved, so a failure to open it is ignored.
@@ -109,6 +109,8 @@ Partial Public Class frmRpt_NewReport
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = OldCultureInfo
         End Try
 
     End Sub
