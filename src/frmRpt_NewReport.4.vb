@@ -44,7 +44,7 @@ Partial Public Class frmRpt_NewReport
                 Dim rowDataSetSCD As DataSet = clsR.GET_RPT_SCD1(dtpDate, dtp2Date, m_dsBranchSelected, pi_intMode, _
                                                                  strInIdItemCats1, strInIdItemCats2, strInIdItems1)
 
-                Dim objPackage As ExcelPackage = New ExcelPackage
+                Using objPackage As ExcelPackage = New ExcelPackage
                 Dim ObjWorkbook As ExcelWorkbook = objPackage.Workbook
                 Dim objWorkSheet As ExcelWorksheet
 
@@ -216,6 +216,7 @@ Partial Public Class frmRpt_NewReport
 
                 ' An existing file with the chosen name is replaced.
                 objPackage.SaveAs(New System.IO.FileInfo(SFD.FileName))
+                End Using
                 MsgBox("Create Report Success", vbInformation)
 
                 ' The file is already saved, so a failure to open it, for example when no program
@@ -230,6 +231,8 @@ Partial Public Class frmRpt_NewReport
         Catch ex As Exception
             ' A failure in the query or the save lands here and shows only the message.
             MsgBox(ex.Message, vbCritical, "ERROR")
+        Finally
+            Thread.CurrentThread.CurrentCulture = orgCult
         End Try
     End Sub
 
