@@ -117,6 +117,8 @@ Partial Public Class frmRpt_NewReport
         Catch ex As Exception
             objRpt = Nothing
             dsCheck = Nothing
+            If objGetData IsNot Nothing AndAlso objGetData.State <> ADODB.ObjectStateEnum.adStateClosed Then objGetData.Close()
+            If cmdSQL IsNot Nothing AndAlso cmdSQL.State <> ADODB.ObjectStateEnum.adStateClosed Then cmdSQL.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
@@ -270,7 +272,7 @@ Partial Public Class frmRpt_NewReport
                     ' below, so no viewer opens while chkXLS is checked.
                     If SFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         dtDate1 = dtp5_Date1.Value
-                        Dim pck As New ExcelPackage()
+                        Using pck As New ExcelPackage()
                         Dim wb As ExcelWorkbook = pck.Workbook
                         Dim ws As ExcelWorksheet
                         ' A new package has no sheets, so a "Waste" sheet is added.
@@ -313,6 +315,7 @@ Partial Public Class frmRpt_NewReport
                             Next
                         Next
                         pck.SaveAs(New FileInfo(SFD.FileName))
+                        End Using
                         MsgBox("Create Report Success", MsgBoxStyle.Information)
                         'open excel file
                         Try
@@ -561,9 +564,9 @@ Partial Public Class frmRpt_NewReport
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
                 'open excel file
                 Try
-                    ' Opens the path held in SFD. Any error while opening it is swallowed so the
-                    ' success message stands.
-                    Process.Start(SFD.FileName)
+                    ' Opens the file the export saved; a recordset export saves none and leaves SFD
+                    ' empty. Any error while opening it is swallowed so the success message stands.
+                    If SFD.FileName <> "" Then Process.Start(SFD.FileName)
                 Catch ex As Exception
                 End Try
 
@@ -572,6 +575,8 @@ Partial Public Class frmRpt_NewReport
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = currentCulture
         End Try
     End Sub
 
