@@ -15,13 +15,15 @@ Partial Public Class frmRpt_NewReport
     ''' step throws.
     ''' </summary>
     Public Function ExportUseRecordSet(ByVal strSql As String) As Boolean
+        'connection
+        Dim rs_Data As New Recordset
+        Dim G_cnnDB As New ADODB.Connection
+        ' Nothing is saved to a file here, so no earlier file name is left for the caller to open.
+        SFD.FileName = ""
         Try
-            'connection
-            Dim rs_Data As New Recordset
             ' The OLE DB provider is put in front here, so the shared connection string supplies
             ' only the remaining keywords.
             Dim G_strConn1 As String = "Provider=SQLOLEDB.1;" & modPublic.G_strConn
-            Dim G_cnnDB As New ADODB.Connection
 
             G_cnnDB.ConnectionString = G_strConn1
             ' ConnectionTimeout is in seconds (15 * 60 = 900) and covers opening the connection,
@@ -66,6 +68,8 @@ Partial Public Class frmRpt_NewReport
             'end
             Return True
         Catch ex As Exception
+            If rs_Data IsNot Nothing AndAlso (rs_Data.State And ObjectStateEnum.adStateOpen) <> 0 Then rs_Data.Close()
+            If G_cnnDB IsNot Nothing AndAlso (G_cnnDB.State And ObjectStateEnum.adStateOpen) <> 0 Then G_cnnDB.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
@@ -98,7 +102,7 @@ Partial Public Class frmRpt_NewReport
                 .Filter = "XLSX File (*.xlsx)|*.xlsx"
             End With
             If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim pck As ExcelPackage = New ExcelPackage
+                Using pck As ExcelPackage = New ExcelPackage
                 '-----ใส่ชื่อ sheet 
                 Dim wbook As ExcelWorkbook = pck.Workbook
                 Dim wsheet As ExcelWorksheet
@@ -144,12 +148,17 @@ Partial Public Class frmRpt_NewReport
 
                 Next
                 pck.SaveAs(New FileInfo(SFD.FileName))
+                End Using
             End If
             'end
             Return True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
+        Finally
+            Thread.CurrentThread.CurrentCulture = cultAmerica
+            xlApp.DisplayAlerts = False
+            xlApp.Quit()
         End Try
     End Function
 
@@ -466,8 +475,7 @@ Partial Public Class frmRpt_NewReport
             cboFilter2.Visible = False
 
             Select Case cboFilter.SelectedIndex
-                ' Case 0 leaves the item, supplier and member panels in whatever state the
-                ' previous choice set.
+                ' Case 0 enables the item, supplier and member panels and clears m_blnAllPnl.
                 Case 0
                     lblCap_Filter.Visible = True
                     cboFilter2.Visible = True
@@ -480,6 +488,10 @@ Partial Public Class frmRpt_NewReport
                     btnDellAllBranch.Enabled = True
                     chkSelectAllBranch.Enabled = True
                     chkActiveOnly.Enabled = True
+                    pnlItem.Enabled = True
+                    pnlSupplier.Enabled = True
+                    pnlMember.Enabled = True
+                    m_blnAllPnl = False
                     InsertClstBranch()
                 Case 1
                     lblCap_Filter.Visible = True
@@ -533,8 +545,8 @@ Partial Public Class frmRpt_NewReport
                     pnlMember.Enabled = True
                     InsertCboSubRegion(cboFilter2)
                     lblCap_Filter.Text = "Sub Region"
-                ' Case 4 turns off every branch control and panel and sets m_blnAllPnl. No other
-                ' case sets it back to False.
+                ' Case 4 turns off every branch control and panel and sets m_blnAllPnl. Only case 0
+                ' sets it back to False.
                 Case 4
                     lblCap_Filter.Visible = True
                     cboFilter2.Visible = False

@@ -33,6 +33,9 @@ Public Class Application
     ''' <summary>How many sheets Workbooks.Add puts in a new workbook.</summary>
     Public Property SheetsInNewWorkbook As Integer = 1
 
+    ''' <summary>Kept for the callers; Quit never asks before it closes.</summary>
+    Public Property DisplayAlerts As Boolean = True
+
     ''' <summary>When True the workbooks stay with the user after the program lets go.</summary>
     Public Property UserControl As Boolean
 
