@@ -215,8 +215,8 @@ Public Class frmRpt_StockOnHand
             End With
 
             If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim ds As DataSet = clsRpt.GET_STOCKONHAND(dtpDate1.Value, Trim(txtSearchBranchID.Text), Trim(txtSearchItemID.Text), "SCD DESC, AvgSales", 100)
-                Dim xlPackage As New ExcelPackage
+                Dim ds As DataSet = clsRpt.GET_STOCKONHAND(dtpDate1.Value, Trim(txtSearchBranchID.Text), Trim(txtSearchItemID.Text), "SCD DESC, AvgSales", 1000)
+                Using xlPackage As New ExcelPackage
                 Dim WSh As ExcelWorksheet
                 With xlPackage.Workbook
 
@@ -268,6 +268,7 @@ Public Class frmRpt_StockOnHand
                     End Try
 
                 End With
+                End Using
             End If
 
 
