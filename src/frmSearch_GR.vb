@@ -16,6 +16,7 @@ Public Class frmSearch_GR
     Dim m_strStsPInv As String
     Dim m_blPInv As Boolean
     Dim m_dtRange As Boolean
+    Dim m_blLoadFailed As Boolean
 
     ''' <summary>
     ''' Returns False only when loading failed; the error message has already been shown by then.
@@ -42,7 +43,7 @@ Public Class frmSearch_GR
 
             InsertGrid()
 
-            Return True
+            Return Not m_blLoadFailed
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
@@ -57,6 +58,7 @@ Public Class frmSearch_GR
         Dim i As Integer
 
         Try
+            m_blLoadFailed = False
             Me.Cursor = Cursors.WaitCursor
 
             strSearch = Trim(txtSearch.Text)
@@ -96,6 +98,7 @@ Public Class frmSearch_GR
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            m_blLoadFailed = True
             clsTrans = Nothing
             dsData = Nothing
 
@@ -116,6 +119,7 @@ Public Class frmSearch_GR
             strID = Trim(txtID.Text)
             dg2.Rows.Clear()
             dblQty = 0
+            lblTotQty.Text = Format(dblQty, "#,##0")
             If strID = "" Then Exit Sub
 
             dsData = clsTrans.GET_GR2(strID, "", "", "", True)
