@@ -164,6 +164,7 @@ Public Class frmSearch_PRetMulti
             strID = Trim(txtID.Text)
             dg2.Rows.Clear()
             dblQty = 0
+            lblTotQty.Text = Format(dblQty, "#,##0")
             If strID = "" Then
                 Exit Sub
             End If
