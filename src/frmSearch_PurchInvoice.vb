@@ -2,6 +2,7 @@ Public Class frmSearch_PurchInvoice
 
     Public p_strID As String
     Dim m_strBranchID, m_strSuppID, m_strHasDN As String
+    Dim m_blnGridFailed As Boolean
 
     ''' <summary>
     ''' Returns False when loading the grid fails; the error has already been shown to the user.
@@ -18,7 +19,7 @@ Public Class frmSearch_PurchInvoice
             m_strHasDN = pi_strHasDN
             txtSearch.Text = ""
             Call InsertGrid()
-            SetFormSearchPInv = True
+            SetFormSearchPInv = Not m_blnGridFailed
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             SetFormSearchPInv = False
@@ -31,6 +32,7 @@ Public Class frmSearch_PurchInvoice
         Dim strSearch As String
         Dim i As Integer
         Dim ds As DataSet
+        m_blnGridFailed = False
         Try
             Me.Cursor = Cursors.WaitCursor
             strSearch = Trim(txtSearch.Text)
@@ -60,6 +62,7 @@ Public Class frmSearch_PurchInvoice
             ds = Nothing
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            m_blnGridFailed = True
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objTR = Nothing
             ds = Nothing
