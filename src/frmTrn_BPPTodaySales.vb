@@ -61,12 +61,13 @@ Public Class frmTrn_BPPTodaySales
             End If
             oDt = Nothing
 
-            ' This selects each item in turn until its text matches. If nothing matches, the last
-            ' item stays selected rather than ALL.
+            ' This selects each item in turn until its text matches. If nothing matches, ALL is
+            ' selected.
             For intRow = 0 To cboUserID.Items.Count - 1
                 cboUserID.SelectedIndex = intRow
                 If cboUserID.Text = m_strUserID Then Exit For
             Next
+            If cboUserID.Text <> m_strUserID Then cboUserID.SelectedIndex = 0
 
             oDs = oCls.GET_BPP_TODAYSALES_CASHIERID(dtpDate1.Value, dtpDate2.Value, G_strBranchID)
             oDt = oDs.Tables(0)
@@ -338,6 +339,8 @@ Public Class frmTrn_BPPTodaySales
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        Finally
+            If oService.State = System.ServiceModel.CommunicationState.Faulted Then oService.Abort() Else oService.Close()
         End Try
     End Sub
 
