@@ -104,6 +104,7 @@ Public Class frmTrn_CreditNote
                 clsT = New clsTransaction()
                 If clsT.DELETE_CN(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     ' Any False result from DELETE_CN is reported as the note already being
                     ' posted.
