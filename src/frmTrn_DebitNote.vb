@@ -107,6 +107,7 @@ Public Class frmTrn_DebitNote
                 obj = New clsTransaction
                 If obj.DELETE_DN(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    Call InsertGrid()
                 Else
                     MsgBox("Debit Note can not Delete" & vbCr & "Debit Note had been posted", MsgBoxStyle.Information)
                 End If
