@@ -194,6 +194,7 @@ Public Class frmTrn_DelOrder
                 ' A False result is reported to the user as the order having been posted.
                 If obj.DELETE_DO(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Delivery Order can not Delete" & ControlChars.Cr & "Delivery Order had been posted", MsgBoxStyle.Information)
                 End If
