@@ -201,6 +201,7 @@ Public Class frmTrn_GoodRcv
                 ' A False result is reported to the user as the receipt being already posted.
                 If clsTrn.DELETE_GR(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Goods Receive can not Delete" & Chr(13) & "Goods Receive had been posted", MsgBoxStyle.Information)
                 End If
