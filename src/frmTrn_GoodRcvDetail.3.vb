@@ -149,7 +149,7 @@ Partial Public Class frmTrn_GoodRcvDetail
             End If
 
             ' Expiry records are written before the receipt itself. Any error in this block is
-            ' ignored, so it never stops the save.
+            ' passed on, so the save stops and returns False.
             Try
                 dtDetail = dsDetail.Tables(0)
                 ' Update Ta_ItemExpired
@@ -174,6 +174,7 @@ Partial Public Class frmTrn_GoodRcvDetail
 
                 dtDetail = Nothing
             Catch ex As Exception
+                Throw
             End Try
 
             dsAPData = pc_GetDSTemplate("R_Transaction")
