@@ -264,14 +264,12 @@ Partial Public Class frmTrn_GoodRcvDetail
                 dg1.Item(6, lRow).Value = Format(CDbl(lblAdd_Price.Text), "#,##0.##")
                 dg1.Item(7, lRow).Value = Format(CDbl(lblAdd_DiscRate1.Text), "#,##0.##")
                 dg1.Item(8, lRow).Value = Format(CDbl(lblAdd_DiscRate2.Text), "#,##0.##")
-                ' The factor is stored with the "#,##0.##" format, so it keeps only two decimals.
-                ' A factor of 0.125 is kept as 0.13, and column 11 is then computed from that
-                ' rounded value.
-                dg1.Item(13, lRow).Value = Format(CDbl(txtFactorAdd.Text), "#,##0.##")
+                ' The factor in txtFactorAdd is stored to four decimals, the scale of I_ItemUnit,
+                ' and column 11 is computed from the same factor.
+                dg1.Item(13, lRow).Value = Format(CDbl(txtFactorAdd.Text), "#,##0.####")
                 ' Received quantity in base units is the received qty times the factor. For
-                ' example, 3 boxes with factor 12 gives 36 in column 11. Column 13 must be filled
-                ' first because this line reads it back.
-                dg1.Item(11, lRow).Value = Format(CDbl(dg1.Item(4, lRow).Value) * CDbl(dg1.Item(13, lRow).Value), "#,##0.##")
+                ' example, 3 boxes with factor 12 gives 36 in column 11.
+                dg1.Item(11, lRow).Value = Format(CDbl(dg1.Item(4, lRow).Value) * CDbl(txtFactorAdd.Text), "#,##0.##")
                 dg1.Item(12, lRow).Value = Trim(txtBaseUOMAdd.Text)
                 dg1.Item(14, lRow).Value = Format(dtExpAdd.Value, "yyyy-MM-dd")
 
