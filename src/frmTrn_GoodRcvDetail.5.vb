@@ -16,6 +16,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         Dim dbQtyAvailable As Double
         Dim intCurrRowGrid As Integer
         Dim oMst As clsMaster
+        Dim fs As StreamReader = Nothing
 
 
         Try
@@ -54,7 +55,7 @@ Partial Public Class frmTrn_GoodRcvDetail
 
             If IsSuccess = True Then
 
-                Dim fs As New StreamReader(Trim(txtFileExcel.Text))
+                fs = New StreamReader(Trim(txtFileExcel.Text))
                 lsLine = New List(Of String)
                 line = fs.ReadLine
                 oMst = New clsMaster
@@ -86,7 +87,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                         dtPLPOList = oMst.GET_SUPPLIER_PRICELIST2("", dtPdtList.Tables(0).Rows(0)("ItemId"), "", "", "")
                         dtBatchList = oSys.GET_LASTSTOCKMOVEMENT(G_strBranchID, dtPdtList.Tables(0).Rows(0)("ItemId"), False)
                     End If
-                    If dtBatchList.Tables(0).Rows.Count > 0 Then
+                    If dtBatchList.Tables.Count > 0 AndAlso dtBatchList.Tables(0).Rows.Count > 0 Then
                         dbQtyAvailable = CDbl(dtBatchList.Tables(0).Rows(0)("QtyAvailable"))
                     Else
                         dbQtyAvailable = 0.0
@@ -95,7 +96,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                     ' An item is skipped when the item, price-list or stock lookup returns no
                     ' rows. Answering No ends the import but keeps the rows already added, and
                     ' SetEditMode(False) still runs.
-                    If dtPLPOList.Tables(0).Rows.Count <= 0 Or dtPdtList.Tables(0).Rows.Count <= 0 Or dtBatchList.Tables(0).Rows.Count <= 0 Then
+                    If dtPdtList.Tables(0).Rows.Count <= 0 OrElse dtPLPOList.Tables(0).Rows.Count <= 0 OrElse dtBatchList.Tables(0).Rows.Count <= 0 Then
                         If MsgBox("Item not found" & vbCr & "Do you want to continue next row?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, strTitle) = MsgBoxResult.No Then
                             Exit Do
                         Else
@@ -203,6 +204,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                 SetEditMode(False)
             End If
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             oMst = Nothing
             oSys = Nothing
             dtPLPOList = Nothing
@@ -222,8 +224,8 @@ Partial Public Class frmTrn_GoodRcvDetail
         Dim p As Process
         Try
 
-            ' Nothing happens when the utility is missing at this path, and any error is dropped
-            ' by the empty Catch.
+            ' Nothing happens when the utility is missing at this path, and any error is shown
+            ' by the Catch.
             If System.IO.File.Exists(strFileName) Then
                 pi = New ProcessStartInfo
                 pc = New Process
@@ -241,17 +243,17 @@ Partial Public Class frmTrn_GoodRcvDetail
                     While i < pcarr.Length
                         p = pcarr(i)
                         If p.ProcessName = "Data_Read" Then
-                            ' Each running Data_Read is killed and a new one is started right
-                            ' after it, so as many copies start as were killed.
+                            ' Each running Data_Read is killed, and one new copy is started
+                            ' after the loop.
                             p.Kill()
-                            pc = Process.Start(pi)
                         End If
                         i += 1
                     End While
+                    pc = Process.Start(pi)
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical, "ERROR")
         End Try
     End Sub
 
