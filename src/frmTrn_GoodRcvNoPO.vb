@@ -175,6 +175,7 @@ Public Class frmTrn_GoodRcvNoPO
                 odb = New clsTransaction
                 If odb.DELETE_GR(Trim(txtID.Text)) Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     ' Any False result from DELETE_GR is reported as the receipt being already
                     ' posted.
@@ -349,7 +350,7 @@ Public Class frmTrn_GoodRcvNoPO
                 Dim ds As DataSet = ocls.GET_GR_CONSDETAIL(Trim(txtID.Text))
                 '== Start Excel Command
 
-                Dim oExcel As New OfficeOpenXml.ExcelPackage
+                Using oExcel As New OfficeOpenXml.ExcelPackage
                 Dim oBook As OfficeOpenXml.ExcelWorkbook = oExcel.Workbook
                 Dim oSheet As OfficeOpenXml.ExcelWorksheet
                 ' A new package has no worksheets, so "Sheet1" is added. EPPlus worksheet indexes
@@ -385,6 +386,7 @@ Public Class frmTrn_GoodRcvNoPO
                 Next
                 '== Save file into disk
                 oExcel.SaveAs(New IO.FileInfo(SFD.FileName))
+                End Using
 
                 ' The file is already saved here, so if opening it in the default program fails, a
                 ' success message is shown instead.
