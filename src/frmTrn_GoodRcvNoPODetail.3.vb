@@ -160,7 +160,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
             Try
                 ' Expiry dates are refreshed only for non-consignment receipts. Each item is
                 ' updated if it already has a row, otherwise inserted. This runs before the
-                ' receipt itself is stored, and an error here does not stop the save.
+                ' receipt itself is stored, and an error here is passed on, so the save stops.
                 If chkConsigment.Checked = False Then
                     With dsDT.Tables(0)
                         If .Rows.Count > 0 Then
@@ -177,6 +177,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                     End With
                 End If
             Catch ex As Exception
+                Throw
             End Try
 
             ' These two sets reach the data layer only in edit mode. INSERT_GR is not given them.
@@ -331,7 +332,7 @@ Jump:
                     frmTrn_GoodRcvNoPODetailItem.MyParForm = Me
                     frmTrn_GoodRcvNoPODetailItem.ShowDialog()
                 End If
-                If dg1.Rows.Count = 0 Then
+                If dg1.Rows.Count > 0 Then
                     chkConsigment.Enabled = False
                 End If
             End If
