@@ -169,6 +169,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         Dim IsOK, IsFinish As Boolean, Qty, Disc, Amount, GrossAmount, TotalDisc As Double, NewRow As Integer, Line, Line2 As Long
         Dim Dt As New DataSet, DtTax As DataSet, DtItm As DataSet
         Dim strTitleMsg As String = "Import Text File", strMsg As String = ""
+        Dim oRead As System.IO.StreamReader = Nothing
 
         Try
             If Trim(txtFileExcel.Text) = "" Then
@@ -183,7 +184,6 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                 Exit Sub
             End If
 
-            Dim oRead As System.IO.StreamReader
             Dim Lst As List(Of String)
 
             IsOK = True
@@ -337,6 +337,8 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
         Catch ex As Exception
             clsMc = Nothing : clsSys = Nothing : Dt = Nothing : DtTax = Nothing : DtItm = Nothing
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+        Finally
+            If oRead IsNot Nothing Then oRead.Close()
         End Try
     End Sub
 
@@ -363,20 +365,20 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                     ProDoor = Process.Start(proFile)
                 ElseIf ProcessList.Length > 0 Then
                     Dim p As Process
-                    ' Every running process named Data_Read is killed, and a new copy is started
-                    ' after each kill. Any exception in this method is swallowed without a
-                    ' message.
+                    ' Every running process named Data_Read is killed, and one new copy is started
+                    ' after the loop. Any exception in this method is shown in a message.
                     For Each p In Process.GetProcesses()
                         If p.ProcessName = "Data_Read" Then
                             p.Kill()
-                            ProDoor = Process.Start(proFile)
                         End If
                     Next p
+                    ProDoor = Process.Start(proFile)
                 End If
             End If
 
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
 
