@@ -301,9 +301,9 @@ Public Class frmTrn_GoodRcvNoPODetailItem
                 Exit Function
             End If
 
-            ' Expiry is compared with the server's date, not the local clock. A date on or before
-            ' today is rejected, so the default set in edit mode must be changed.
-            If dtExp.Value <= Format(pc_GetServerDateTime, "yyyy-MM-dd") Then
+            ' Expiry is compared with the server's date, not the local clock. A date before today
+            ' is rejected, as in the Goods Receive with a PO; the time of day plays no part.
+            If dtExp.Value.Date < Format(pc_GetServerDateTime, "yyyy-MM-dd") Then
                 MsgBox("Exp Date not be lower then today", MsgBoxStyle.Information, cl_strModule)
                 dtExp.Focus()
                 Exit Function
@@ -337,6 +337,7 @@ Public Class frmTrn_GoodRcvNoPODetailItem
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             clsMaster = Nothing
             ds = Nothing
+            Exit Function
         End Try
         IsValid = True
     End Function
@@ -392,6 +393,7 @@ Public Class frmTrn_GoodRcvNoPODetailItem
                 End With
             End With
 
+            SaveData = True
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Add
                     SaveData = MyParForm.Grid_Add(ds)
@@ -402,7 +404,6 @@ Public Class frmTrn_GoodRcvNoPODetailItem
             ds = Nothing
 
             Me.Cursor = Cursors.Default
-            SaveData = True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             ds = Nothing
