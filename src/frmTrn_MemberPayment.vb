@@ -39,7 +39,8 @@ Public Class frmTrn_MemberPayment
             With l_ds.Tables(0)
                 If .Rows.Count > 0 Then
                     txtMemberName.Text = Trim(pc_FixNull(.Rows(0).Item("MemberName"), ""))
-                    m_dblPlafond = CDbl(.Rows(0).Item("Plafond"))
+                    ' A member with no plafond reads as zero.
+                    m_dblPlafond = CDbl(pc_FixNull(.Rows(0).Item("Plafond"), 0))
                     ' Whole numbers with grouping, e.g. 1234567.8 shows as 1,234,568.
                     txtMemberPlafond.Text = Format(m_dblPlafond, "#,##0")
 
@@ -63,9 +64,9 @@ Public Class frmTrn_MemberPayment
 
             Return True
         Catch ex As Exception
-            ' Any lookup failure, such as a null Plafond reaching CDbl, ends here as False and is
-            ' not rethrown.
-            Return False
+            ' Any lookup failure ends here and is rethrown to the caller, which shows it and
+            ' returns False.
+            Throw
         End Try
     End Function
 
