@@ -133,6 +133,7 @@ Public Class frmTrn_OwnUse
                 objTrn = New clsTransaction
                 If objTrn.DELETE_OWNUSE(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", vbInformation)
+                    Call InsertGrid()
                 Else
                     ' A False result is reported as an already posted record. For posted rows the
                     ' Delete button is already disabled.
