@@ -153,6 +153,7 @@ Public Class frmTrn_PODetailItem
             Return True
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
     End Function
@@ -316,6 +317,7 @@ Public Class frmTrn_PODetailItem
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             clsM = Nothing
             ds = Nothing
+            Return False
         End Try
         Return True
     End Function
@@ -378,7 +380,7 @@ Public Class frmTrn_PODetailItem
 
             ds = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return bolRet
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             ds = Nothing
