@@ -345,7 +345,7 @@ Partial Public Class frmTrn_POS
                             If CDbl(clsMast.GET_CONFIG_STR("CLOSED_DAY_SYSTEM")) = 1 Then
                                 dsShift = clsSys.GET_SHIFT("", "")
                                 dtShift = dsShift.Tables(0)
-                                If dtShift.Rows.Count > 0 Then
+                                If dtShift.Rows.Count > 2 Then
                                     ' The stock count is only demanded when the unclosed shift
                                     ' matches the third row returned by GET_SHIFT.
                                     If dsTrans.Tables(0).Rows(0).Item("ShiftID") = Trim(dtShift.Rows(2).Item("ShiftID")) Then
