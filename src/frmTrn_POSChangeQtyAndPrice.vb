@@ -77,8 +77,8 @@ Public Class frmTrn_POSChangeQtyAndPrice
                     ' Empty or non-numeric text makes CDbl throw, which shows the error box.
                     txtInput.Text = Format(CDbl(txtInput.Text) + 1, "#,##0")
                 Case Keys.Down
-                    ' Stepping down stops when the value is exactly 1.
-                    If CDbl(txtInput.Text) = 1 Then Exit Sub
+                    ' Stepping down stops when the value is 1 or less.
+                    If CDbl(txtInput.Text) <= 1 Then Exit Sub
                     txtInput.Text = Format(CDbl(txtInput.Text) - 1, "#,##0")
             End Select
         Catch ex As Exception
