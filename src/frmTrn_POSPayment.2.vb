@@ -160,10 +160,10 @@ Partial Public Class frmTrn_POSPayment
                         dg2.Item(2, lintRowDet).Value = Format(dtDataGrid2.Rows(n)("Qty"), "#,##0")
                         dg2.Item(3, lintRowDet).Value = ""
                         dg2.Item(4, lintRowDet).Value = Format(dtDataGrid2.Rows(n)("Price"), "#,##0")
-                        ' The total is worked out from the formatted cells, so it uses rounded
-                        ' values. For example, Qty 1.5 shows as "2", and at a price of 10,000 the
-                        ' total becomes 20,000 rather than 15,000.
-                        dg2.Item(5, lintRowDet).Value = Format(CDbl(dg2.Item(2, lintRowDet).Value) * CDbl(dg2.Item(4, lintRowDet).Value), "#,##0")
+                        ' The total is worked out from the row's own Qty and Price, so it is not
+                        ' affected by the rounding of the displayed cells. For example, Qty 1.5 at
+                        ' a price of 10,000 gives 15,000.
+                        dg2.Item(5, lintRowDet).Value = Format(CDbl(dtDataGrid2.Rows(n)("Qty")) * CDbl(dtDataGrid2.Rows(n)("Price")), "#,##0")
                         lintRowDet = lintRowDet + 1
                     Next
                 End If
@@ -506,9 +506,9 @@ Partial Public Class frmTrn_POSPayment
                             dg2.Item(2, lintRowDet).Value = Format(dtDataGrid.Rows(intRow)("Qty"), "#,##0")
                             dg2.Item(3, lintRowDet).Value = Trim(dtDataGrid.Rows(intRow)("UOM"))
                             dg2.Item(4, lintRowDet).Value = Format(dtDataGrid.Rows(intRow)("Price"), "#,##0")
-                            ' The same rounding applies here, because the total multiplies the
-                            ' displayed quantity and price.
-                            dg2.Item(5, lintRowDet).Value = Format(CDbl(dg2.Item(2, lintRowDet).Value) * CDbl(dg2.Item(4, lintRowDet).Value), "#,##0")
+                            ' The total multiplies the row's own quantity and price, not the
+                            ' rounded displayed values.
+                            dg2.Item(5, lintRowDet).Value = Format(CDbl(dtDataGrid.Rows(intRow)("Qty")) * CDbl(dtDataGrid.Rows(intRow)("Price")), "#,##0")
                             lintRowDet = lintRowDet + 1
                         End If
                     Next
