@@ -48,11 +48,11 @@ Partial Public Class frmTrn_POSPayment
                 If dsPromoDet.Tables(0).Rows.Count > 0 Then
                     If pi_dsData.Tables(0).Rows.Count > 0 Then
                         Dim dsCoupon As DataSet
-                        If Not Trim(dsPromo.Tables(0).Rows(0).Item("PromoNo")) = "" Then
-                            dsCoupon = clsTrans.GET_PROMOCOUPONGRP(Trim(dsPromo.Tables(0).Rows(0).Item("PromoNo")), False, "")
+                        If Not Trim(dsPromo.Tables(0).Rows(J).Item("PromoNo")) = "" Then
+                            dsCoupon = clsTrans.GET_PROMOCOUPONGRP(Trim(dsPromo.Tables(0).Rows(J).Item("PromoNo")), False, "")
                             If dsCoupon.Tables(0).Rows.Count > 0 Then
                                 If Trim(dsCoupon.Tables(0).Rows(0).Item("CouponGroupID")) = m_strGrpCouponID Then
-                                    If Not Trim(dsCoupon.Tables(0).Rows(0).Item("PromoNo")) = Trim(dsPromo.Tables(0).Rows(0).Item("PromoNo")) Then
+                                    If Not Trim(dsCoupon.Tables(0).Rows(0).Item("PromoNo")) = Trim(dsPromo.Tables(0).Rows(J).Item("PromoNo")) Then
                                         If J <> dsPromo.Tables(0).Rows.Count - 1 Then
                                             Continue For
                                         Else
