@@ -55,7 +55,7 @@ CheckPromo:
                                 dsPromoCouponGrp = l_objData.GET_PROMOCOUPONGRP(Trim(dsPromoPur.Tables(0).Rows(0).Item("PromoNo")), False)
                                 If dsPromoCouponGrp.Tables(0).Rows.Count > 0 Then
                                     If Trim(dsPromoCouponGrp.Tables(0).Rows(0).Item("CouponGroupID")) = m_strGrpCouponID Then
-                                        If Trim(dsPromoCouponGrp.Tables(0).Rows(0).Item("PromoNo")) <> Trim(dsPromo.Tables(0).Rows(0).Item("PromoNo")) Then
+                                        If Trim(dsPromoCouponGrp.Tables(0).Rows(0).Item("PromoNo")) <> Trim(dsPromo.Tables(0).Rows(i).Item("PromoNo")) Then
                                             ' Skips to the next promotion row by advancing i and
                                             ' jumping back inside the loop. On the last row the
                                             ' method ends.
