@@ -224,6 +224,7 @@ Partial Public Class frmTrn_POSPayment
         Dim strHeader As String = "Input Cash Payment"
         Dim blnFound As Boolean
         Dim intRow As Integer
+        Dim intCashRow As Integer
         Dim dblTotalPayment As Double = 0
 
         Try
@@ -235,16 +236,17 @@ Partial Public Class frmTrn_POSPayment
             End If
 
             If dg1.RowCount > 0 Then
-                ' The loop stops at the first CASH row. dblTotalPayment therefore sums only the
-                ' rows above it, and intRow is left pointing at that CASH row.
+                ' dblTotalPayment sums every payment row, and intRow is left pointing at the
+                ' first CASH row.
                 For intRow = 0 To dg1.RowCount - 1
-                    If Trim(dg1.Item(1, intRow).Value) = "CASH" Then
+                    If Trim(dg1.Item(1, intRow).Value) = "CASH" And Not blnFound Then
                         blnFound = True
-                        Exit For
+                        intCashRow = intRow
                     End If
 
                     dblTotalPayment += CDbl(dg1.Item(2, intRow).Value)
                 Next
+                intRow = intCashRow
             End If
 
             If dblTotalPayment > 0 Then
