@@ -281,6 +281,10 @@ Partial Public Class frmTrn_POSPayment
                                     Try
                                         sd.voucherTransaction(vms_Username, vms_Password, .Rows(intD).Item("RefNo"), Trim(strTrnNo), m_dtPOSDate.ToString("yyyy-MM-dd"), CInt(m_strShiftID), Trim(G_strBranchID), "NON FUEL")
                                     Catch ex As Exception
+                                        MsgBox("Connection Error!", MsgBoxStyle.Critical, "ERROR")
+                                        Me.Cursor = Cursors.Default
+                                        Savedata = False
+                                        Exit Function
                                     End Try
                                 End If
                             Next
@@ -311,6 +315,7 @@ Partial Public Class frmTrn_POSPayment
                                         BPP_IN.Inquiry(rq)
                                     Catch ex As Exception
                                         MsgBox("Connection Error!", MsgBoxStyle.Critical, "ERROR")
+                                        Me.Cursor = Cursors.Default
                                         Savedata = False
                                         Exit Function
                                     End Try
@@ -339,12 +344,12 @@ Partial Public Class frmTrn_POSPayment
                                         rs = BPP_IN.Payment(rq)
                                         If rs.Result = 0 Then
                                             MsgBox("[" & rs.Code & "] " & rs.Message, MsgBoxStyle.Critical, "ERROR")
+                                            Me.Cursor = Cursors.Default
                                             Savedata = False
                                             Exit Function
                                         Else
                                             tClsTrn.INSERTUPDATE_BPPPAYMENT(rq.ID, rq.RefType, rq.RefNo, "", rq.Amount, rs.Status, rq.BranchID, rq.UserID, strTrnNo, m_dtPOSDate, "")
                                             m_strReceiptExtraData = m_strReceiptExtraData & rs.Receipt.Replace("|", vbCrLf)
-                                            Exit For
                                         End If
                                     Catch ex As Exception
                                         m_strReceiptExtraData = m_strReceiptExtraData & "PENDING TRANSACTION" & vbCrLf
@@ -376,6 +381,7 @@ Partial Public Class frmTrn_POSPayment
                         rs = BPP_IN.Payment(rq)
                         If rs.Result = 0 Then
                             MsgBox("[" & rs.Code & "] " & rs.Message, MsgBoxStyle.Critical, "ERROR")
+                            Me.Cursor = Cursors.Default
                             Savedata = False
                             Exit Function
                         Else
@@ -384,6 +390,7 @@ Partial Public Class frmTrn_POSPayment
                         End If
                     Catch ex As Exception
                         MsgBox("Connection Error! " & vbCrLf & "Please Check Your Connection and Try again!", MsgBoxStyle.Critical, "ERROR")
+                        Me.Cursor = Cursors.Default
                         Savedata = False
                         Exit Function
                     End Try
@@ -400,7 +407,7 @@ Partial Public Class frmTrn_POSPayment
 
                 Me.Cursor = Cursors.Default
 
-                Savedata = True
+                Savedata = iResult
             Else
                 Savedata = False
             End If
