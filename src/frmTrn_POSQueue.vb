@@ -60,6 +60,7 @@ Public Class frmTrn_POSQueue
         Catch ex As Exception
             objData = Nothing
             dtsPOS = Nothing
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "ERROR")
             Return False
         End Try
     End Function
@@ -72,8 +73,8 @@ Public Class frmTrn_POSQueue
             End If
 
             If Savedata_Queue() Then
-                ' The dialog is disposed before the blank sale starts. A failed park returns False
-                ' with no message and leaves the current sale on the till.
+                ' The dialog is disposed before the blank sale starts. A failed park shows the error,
+                ' returns False and leaves the current sale on the till.
                 btnCancel_Click(btnCancel, Nothing)
                 frmTrn_POS.InsertBlank()
 
