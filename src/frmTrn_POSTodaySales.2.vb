@@ -78,7 +78,7 @@ Partial Public Class frmTrn_POSTodaySales
                             dg2.Item(5, i).Value = Format(.Rows(i)("Price"), "#,##0")
                             dg2.Item(6, i).Value = Format(.Rows(i)("TaxRate"), "0.##")
                             dg2.Item(7, i).Value = Format(.Rows(i)("TaxAmount"), "#,##0")
-                            dg2.Item(8, i).Value = Format(.Rows(i)("Subtotal"), "#,##0")
+                            dg2.Item(8, i).Value = Format(pc_FixNull(.Rows(i)("Discount"), 0), "#,##0")
                             dg2.Item(9, i).Value = Format(.Rows(i)("Subtotal"), "#,##0")
                             dg2.Item(10, i).Value = ""
                             dg2.Item(11, i).Value = ""
