@@ -24,7 +24,7 @@ Partial Public Class frmTrn_POSTodaySales
         Dim day As TimeSpan
 
         ' Today has no time of day. A sale dated yesterday at 15:00 gives 0.375 days and is
-        ' refused below, so whole days are counted only when column 18 holds no time.
+        ' accepted below, so whole days are counted only when column 18 holds no time.
         day = hd - tg
 
         Dim BPPNo As String
@@ -51,7 +51,7 @@ Partial Public Class frmTrn_POSTodaySales
                 ' source sale's date.
                 pc_GetPOSDateShift(m_dtPOSDate, m_strShiftID)
 
-                If day.TotalDays >= 1 Then
+                If day.TotalDays < 1 Then
 
 
                     'Tabel p.Header 
@@ -130,7 +130,7 @@ Partial Public Class frmTrn_POSTodaySales
                         End With
                     End If
                     ' The source header ds4 is passed along with the three new sets.
-                    c.INSERT_BPP1(ds1, ds2, ds3, ds4)
+                    If c.INSERT_BPP1(ds1, ds2, ds3, ds4) = False Then Return False
                     txtID.Text = BPPNo
                     ' p_Status_BPP was set to the row's status at the start and is cleared only
                     ' after a successful insert.
@@ -145,9 +145,8 @@ Partial Public Class frmTrn_POSTodaySales
                 Return False
             End Try
         Else
-            ' Any status other than PENDING ends the whole application through End.
+            ' Any status other than PENDING is refused.
             MsgBox("STATUS HARUS PENDING", MsgBoxStyle.Critical)
-            End
             Return False
         End If
 
