@@ -288,10 +288,10 @@ Partial Public Class frmTrn_POSTodaySales
                             .Rows(lint)("CardNo") = ""
                             .Rows(lint)("CardType") = ""
                             .Rows(lint)("VerifyNo") = ""
-                            .Rows(lint)("Amount") = CDbl(dsPost.Tables(0).Rows(lint)("Amount") * -1)
+                            .Rows(lint)("Amount") = CDbl(dsPost.Tables(0).Compute("Sum(Amount)", "") * -1)
                             .Rows(lint)("ExtraChargeRate") = 0
                             .Rows(lint)("ExtraChargeAmount") = 0
-                            .Rows(lint)("TotalAmount") = CDbl(dsPost.Tables(0).Rows(lint)("TotalAmount") * -1)
+                            .Rows(lint)("TotalAmount") = CDbl(dsPost.Tables(0).Compute("Sum(TotalAmount)", "") * -1)
 
 
                         End With
@@ -396,10 +396,10 @@ Partial Public Class frmTrn_POSTodaySales
                 ' here. The original header dsPOS1 is passed along with the new return.
                 lbl_res = clsT.INSERT_BPP1(dsBPP, dsBPPDet, dsBPPPay, dsPOS1)
             End If
-            ' The new return number is shown once either branch has finished.
-            txtID.Text = lstrPOSNo
+            ' The new return number is shown once the return has been saved.
+            If lbl_res Then txtID.Text = lstrPOSNo
 
-            Return True
+            Return lbl_res
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
