@@ -18,6 +18,7 @@ Partial Public Class frmTrn_POSTodaySales
         Dim blnHaveBOM As Boolean
         Dim blnMain As Boolean
         Dim dblUnitCost As Double
+        Dim intPrev As Integer
 
         ProcessPosted = False
 
@@ -120,6 +121,12 @@ Partial Public Class frmTrn_POSTodaySales
                                 .Rows(intRow).Item("QtyBefore") = ds2.Tables(0).Rows(0).Item("QtyAfter")
                                 .Rows(intRow).Item("COGSBefore") = ds2.Tables(0).Rows(0).Item("COGSAfter")
                             End If
+                            intPrev = FindLastBatchRow(dsPost2.Tables(0), intRow, .Rows(intRow).Item("BranchID"), .Rows(intRow).Item("ItemID"))
+                            If intPrev >= 0 Then
+                                .Rows(intRow).Item("QtyLock") = .Rows(intPrev).Item("QtyLock")
+                                .Rows(intRow).Item("QtyBefore") = .Rows(intPrev).Item("QtyAfter")
+                                .Rows(intRow).Item("COGSBefore") = .Rows(intPrev).Item("COGSAfter")
+                            End If
                             '***************************************************************************************
 
                             .Rows(intRow).Item("Qty") = dsData2.Tables(0).Rows(i).Item("Qty") * dblFactor * (-1)
@@ -150,10 +157,9 @@ Partial Public Class frmTrn_POSTodaySales
                                 'BOM Sub Items Stock
                                 .Rows.Add()
                                 .Rows(intRow).Item("TransactionNo") = dsData.Tables(0).Rows(0).Item("POSNo")
-                                ' TransactionDate here is the plain server date, not GET_DATESHIFT
-                                ' as on the main row, so the two rows of one item can carry
-                                ' different dates.
-                                .Rows(intRow).Item("TransactionDate") = pc_GetServerDateTime.Date
+                                ' TransactionDate here uses GET_DATESHIFT as on the main row, so
+                                ' the two rows of one item carry the same date.
+                                .Rows(intRow).Item("TransactionDate") = clsSystem.GET_DATESHIFT(pc_GetServerDateTime)
                                 .Rows(intRow).Item("TransactionDateTime") = pc_GetServerDateTime()
                                 .Rows(intRow).Item("DocumentDate") = dsData.Tables(0).Rows(0).Item("POSDate")
                                 .Rows(intRow).Item("TransactionType") = "POS BOM"
@@ -242,7 +248,7 @@ Partial Public Class frmTrn_POSTodaySales
 
                             .Rows.Add()
                             .Rows(intRow).Item("TransactionNo") = dsData.Tables(0).Rows(0).Item("POSNo")
-                            .Rows(intRow).Item("TransactionDate") = pc_GetServerDateTime.Date
+                            .Rows(intRow).Item("TransactionDate") = clsSystem.GET_DATESHIFT(pc_GetServerDateTime)
                             .Rows(intRow).Item("TransactionDateTime") = pc_GetServerDateTime()
                             .Rows(intRow).Item("DocumentDate") = dsData.Tables(0).Rows(0).Item("POSDate")
                             .Rows(intRow).Item("TransactionType") = "POS BOM"
@@ -296,6 +302,12 @@ Partial Public Class frmTrn_POSTodaySales
                                 .Rows(intRow).Item("QtyBefore") = ds2.Tables(0).Rows(0).Item("QtyAfter")
                                 .Rows(intRow).Item("COGSBefore") = ds2.Tables(0).Rows(0).Item("COGSAfter")
                             End If
+                            intPrev = FindLastBatchRow(dsPost2.Tables(0), intRow, .Rows(intRow).Item("BranchID"), .Rows(intRow).Item("ItemID"))
+                            If intPrev >= 0 Then
+                                .Rows(intRow).Item("QtyLock") = .Rows(intPrev).Item("QtyLock")
+                                .Rows(intRow).Item("QtyBefore") = .Rows(intPrev).Item("QtyAfter")
+                                .Rows(intRow).Item("COGSBefore") = .Rows(intPrev).Item("COGSAfter")
+                            End If
                             '***************************************************************************************
 
                             .Rows(intRow).Item("Qty") = dsData3.Tables(0).Rows(i).Item("Qty") * dblFactor * (-1)
@@ -340,6 +352,16 @@ Partial Public Class frmTrn_POSTodaySales
         ds = Nothing
         ds2 = Nothing
 
+    End Function
+
+    Private Function FindLastBatchRow(ByVal dt As DataTable, ByVal intBefore As Integer, ByVal objBranchID As Object, ByVal objItemID As Object) As Integer
+        Dim j As Integer
+        For j = intBefore - 1 To 0 Step -1
+            If Object.Equals(dt.Rows(j).Item("BranchID"), objBranchID) AndAlso Object.Equals(dt.Rows(j).Item("ItemID"), objItemID) Then
+                Return j
+            End If
+        Next
+        Return -1
     End Function
 
 End Class
