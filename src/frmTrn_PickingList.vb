@@ -84,7 +84,7 @@ Public Class frmTrn_PickingList
 
     ''' <summary>
     ''' This copies the request's lines into dsPB, with ItemID and ItemName trimmed. When the
-    ''' request has no lines, dsPB keeps whatever it held before.
+    ''' request has no lines, dsPB is left as an empty template.
     ''' </summary>
     Public Sub Get_PB(ByVal pi_PBNo As String)
         Dim oDS As DataSet
@@ -92,9 +92,9 @@ Public Class frmTrn_PickingList
         Dim objMast As clsMaster = New clsMaster
         Try
             oDS = objTrans.GET_PB2(pi_PBNo, "")
+            dsPB = pc_GetDSTemplate("T_PermintaanBarangDetail")
             With oDS.Tables(0)
                 If .Rows.Count > 0 Then
-                    dsPB = pc_GetDSTemplate("T_PermintaanBarangDetail")
                     For i As Integer = 0 To .Rows.Count - 1
                         dsPB.Tables(0).Rows.Add()
                         dsPB.Tables(0).Rows(i).Item("ItemID") = Trim(.Rows(i).Item("ItemID"))
@@ -127,6 +127,7 @@ Public Class frmTrn_PickingList
         Dim oMast As clsMaster = New clsMaster
         Dim oDS2 As DataSet
         Dim intIdxOrder As Integer
+        Dim dicSisa As New System.Collections.Generic.Dictionary(Of String, Double)
         Try
             With dsPB.Tables(0)
                 If .Rows.Count > 0 Then
@@ -138,6 +139,9 @@ Public Class frmTrn_PickingList
                     For i As Integer = 0 To .Rows.Count - 1
 
                         oDS2 = oMast.GET_LISTSOH(Trim(.Rows(i).Item("ItemID")))
+                        If oDS2.Tables(0).Rows.Count > 0 AndAlso dicSisa.ContainsKey(Trim(.Rows(i).Item("ItemID"))) Then
+                            oDS2.Tables(0).Rows(0).Item("QtyAvailable") = dicSisa(Trim(.Rows(i).Item("ItemID")))
+                        End If
 
                         If oDS2.Tables(0).Rows.Count > 0 Then
                             dblOrder = 0
@@ -157,8 +161,7 @@ Public Class frmTrn_PickingList
                                     dblOrderSisa = dblStock - dblOrder
                                 End If
 
-                                oDS2.Tables(0).Rows.Add()
-                                oDS2.Tables(0).Rows(0).Item("QtyAvailable") = dblOrderSisa
+                                dicSisa(Trim(.Rows(i).Item("ItemID"))) = dblOrderSisa
 
                                 dsFix.Tables(0).Rows.Add()
                                 dsFix.Tables(0).Rows(intIdxOrder).Item("PBNo") = Trim(txtID.Text)
