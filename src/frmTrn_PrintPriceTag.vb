@@ -77,8 +77,9 @@ Public Class frmTrn_PrintPriceTag
         Dim li_int As Integer
 
         Try
-            ' Only the source list's item count is checked here, not whether a row is selected.
+            ' The source list must have items and a selected row.
             If lstTampung.Items.Count <= 0 Then Exit Sub
+            If lstTampung.SelectedIndex < 0 Then Exit Sub
 
             For li_int = 0 To lstPrint.Items.Count - 1
                 ' Duplicates are detected by comparing the whole display line, not just the item
