@@ -134,6 +134,7 @@ Public Class frmTrn_Production
                 Dim MySQL As New clsTransaction
                 If MySQL.DELETE_PROD(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     ' A False result is always reported as a posted production.
                     MsgBox("Production can not Delete" & Chr(13) & "Production had been posted", MsgBoxStyle.Information)
@@ -173,9 +174,10 @@ Public Class frmTrn_Production
         btnEdit.Text = "&Edit"
         btnDelete.Enabled = False
         If Trim(txtID.Text) <> "" Then
+            btnDelete.Enabled = True
             If dg1(1, dg1.CurrentRow.Index).Value = True Then
                 btnEdit.Text = "&View"
-                btnDelete.Enabled = True
+                btnDelete.Enabled = False
             End If
 
         End If
