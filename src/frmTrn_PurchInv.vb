@@ -348,6 +348,7 @@ Public Class frmTrn_PurchInv
                 ' A False result is reported to the user as the invoice having been posted.
                 If CNT.DELETE_PINV(Trim(txtID.Text)) Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Purchase Invoice can not Delete" & vbCr & "Purchase Invoice had been posted", MsgBoxStyle.Information)
                 End If
