@@ -258,8 +258,9 @@ keluar:
                 ' True is returned even when no supplier row matched.
                 Return True
             Catch ex As Exception
-                ' Failures return False with no message. Fields set before the failure keep their
+                ' Failures show the error and return False. Fields set before the failure keep their
                 ' new values.
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
                 Return False
             End Try
         End If
@@ -311,6 +312,7 @@ keluar:
                 ' As with suppliers, True means the lookup ran, not that a branch was found.
                 Return True
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
                 Return False
             End Try
         End If
