@@ -69,9 +69,8 @@ Partial Public Class frmTrn_PurchInvDetail
                 dblDisc = CDbl(txtDiscAmount.Text)
             End If
             ' The rate is derived back from the amount so both boxes agree. When received minus
-            ' returns is zero, Double division raises no error; the rate comes out as NaN or
-            ' infinity instead of 0.
-            txtDiscRate.Text = Format((dblDisc / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet)) * 100, "0.00")
+            ' returns is zero, the entered rate is kept rather than replaced with NaN.
+            If (dblSubTotalBefDisc - dblSubTotalBefDiscPRet) <> 0 Then txtDiscRate.Text = Format((dblDisc / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet)) * 100, "0.00")
             txtDiscAmount.Text = Format(dblDisc, "#,##0.00")
 
             If pi_dblTaxAmount <> 0 Then
@@ -82,7 +81,7 @@ Partial Public Class frmTrn_PurchInvDetail
                 ' rate then gives 67.50 on 675.
                 dblTax = ((dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc) * (CDbl(txtTaxRate.Text) / 100))
             End If
-            txtTaxRate.Text = Format((dblTax / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc)) * 100, "0.00")
+            If (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc) <> 0 Then txtTaxRate.Text = Format((dblTax / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc)) * 100, "0.00")
             txtTaxAmount.Text = Format(dblTax, "#,##0.00")
 
             If pi_dblPPHAmount <> 0 Then
@@ -90,7 +89,7 @@ Partial Public Class frmTrn_PurchInvDetail
             Else
                 dblPPH = ((dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc) * (CDbl(txtPPHRate.Text) / 100))
             End If
-            txtPPHRate.Text = Format((dblPPH / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc)) * 100, "0.00")
+            If (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc) <> 0 Then txtPPHRate.Text = Format((dblPPH / (dblSubTotalBefDisc - dblSubTotalBefDiscPRet - dblDisc)) * 100, "0.00")
             txtPPHAmount.Text = Format(dblPPH, "#,##0.00")
 
             ' CDbl fails on empty or non-numeric text. The catch then shows the message, leaves
@@ -313,8 +312,8 @@ Partial Public Class frmTrn_PurchInvDetail
             ' return by txtIDdg3.
             If Trim(txtIDdg4.Text) = "" Then Exit Sub
 
-            dg1.Enabled = False
-            dg2.Enabled = False
+            dg3.Enabled = False
+            dg4.Enabled = False
 
             pnlData.Enabled = False
             pnlAmount.Enabled = False
