@@ -33,11 +33,11 @@ Partial Public Class frmTrn_PurchInvDetail
             For i As Integer = 0 To pi_dsPRet.Tables(0).Rows.Count - 1
 
                 Dim isExist As Boolean = False
-                If dg1.RowCount > 0 Then
-                    For j As Integer = 0 To dg1.RowCount - 1
-                        ' A return counts as already listed when its trimmed number matches column
-                        ' 1 of any dg1 row; such returns are not loaded again.
-                        If Trim(pi_dsPRet.Tables(0).Rows(i).Item("PRetNo")) = Trim(dg1.Item(1, j).Value) Then
+                If dg3.RowCount > 0 Then
+                    For j As Integer = 0 To dg3.RowCount - 1
+                        ' A return counts as already listed when its trimmed number matches the
+                        ' PRetNo column of any dg3 row; such returns are not loaded again.
+                        If Trim(pi_dsPRet.Tables(0).Rows(i).Item("PRetNo")) = Trim(dg3.Item(GCol3.iPRetNo, j).Value & "") Then
                             isExist = True
                             Exit For
                         End If
