@@ -38,11 +38,12 @@ Partial Public Class frmTrn_PurchInvDetail
 
     ''' <summary>
     ''' Returns False for a blank supplier, a blank GR number, no match, or any exception, which is
-    ''' swallowed without a message. It adds the header to dg1 without checking whether that GR is
+    ''' reported in a message after the rows it added are removed. It adds the header to dg1 without checking whether that GR is
     ''' already listed; only GetGRInfoMultiPle skips duplicates.
     ''' </summary>
     Private Function GetGRInfo()
         Dim clsTrans As New clsTransaction
+        Dim intHdrRow As Integer = -1, intItemRow As Integer = -1
         Try
             Dim ds As DataSet, ds1 As DataSet, dt As DataTable, dt1 As DataTable
             Dim x As Integer, y As Integer
@@ -58,8 +59,10 @@ Partial Public Class frmTrn_PurchInvDetail
                 ' RowCount before the add is the index of the row about to be appended, so x
                 ' addresses the new row.
                 x = dg1.RowCount
+                intItemRow = dsDataItemGR.Tables(0).Rows.Count
 
                 dg1.Rows.Add()
+                intHdrRow = x
                 dg1.Item(1, x).Value = Trim(dt.Rows(0)("GRNo"))
                 strGRNo = Trim(dt.Rows(0)("GRNo"))
                 dg1.Item(2, x).Value = Format(dt.Rows(0)("GRDate"), "dd-MMM-yyyy")
@@ -111,7 +114,7 @@ Partial Public Class frmTrn_PurchInvDetail
                 dt1 = Nothing
 
                 ' Totals are recalculated only after both the header and its items are in place.
-                ' An exception before this point leaves any rows already added in dg1 and the item
+                ' An exception before this point removes any rows already added in dg1 and the item
                 ' table.
                 Call InsertTotal(0, 0, 0)
                 ' The handler is called directly with Nothing as its event args, so it must not
@@ -127,6 +130,13 @@ Partial Public Class frmTrn_PurchInvDetail
             End If
 
         Catch ex As Exception
+            If intItemRow >= 0 Then
+                Do While dsDataItemGR.Tables(0).Rows.Count > intItemRow
+                    dsDataItemGR.Tables(0).Rows.RemoveAt(dsDataItemGR.Tables(0).Rows.Count - 1)
+                Loop
+            End If
+            If intHdrRow >= 0 AndAlso intHdrRow < dg1.RowCount Then dg1.Rows.RemoveAt(intHdrRow)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False
         End Try
     End Function
@@ -137,6 +147,7 @@ Partial Public Class frmTrn_PurchInvDetail
     ''' </summary>
     Private Function GetGRInfoMultiPle(ByVal pi_dsGR As DataSet)
         Dim clsTrans As New clsTransaction
+        Dim intHdrRow As Integer = -1, intItemRow As Integer = -1
         Try
             Dim ds As DataSet, ds1 As DataSet, dt As DataTable, dt1 As DataTable
             Dim x As Integer, y As Integer, z As Integer, blnExist As Boolean
@@ -162,8 +173,10 @@ Partial Public Class frmTrn_PurchInvDetail
                     dt = ds.Tables(0)
                     If dt.Rows.Count > 0 Then
                         x = dg1.RowCount
+                        intItemRow = dsDataItemGR.Tables(0).Rows.Count
 
                         dg1.Rows.Add()
+                        intHdrRow = x
                         dg1.Item(1, x).Value = Trim(dt.Rows(0)("GRNo"))
                         strGRNo = Trim(dt.Rows(0)("GRNo"))
                         dg1.Item(2, x).Value = Format(dt.Rows(0)("GRDate"), "dd-MMM-yyyy")
@@ -209,6 +222,7 @@ Partial Public Class frmTrn_PurchInvDetail
                         ' Totals are refreshed once per added GR, not once at the end.
                         Call InsertTotal(0, 0, 0)
                         Call dg1_CurrentCellChanged(dg1, Nothing)
+                        intHdrRow = -1 : intItemRow = -1
                     End If
                     dt = Nothing
                 End If
@@ -217,6 +231,13 @@ Partial Public Class frmTrn_PurchInvDetail
             Return True
 
         Catch ex As Exception
+            If intItemRow >= 0 Then
+                Do While dsDataItemGR.Tables(0).Rows.Count > intItemRow
+                    dsDataItemGR.Tables(0).Rows.RemoveAt(dsDataItemGR.Tables(0).Rows.Count - 1)
+                Loop
+            End If
+            If intHdrRow >= 0 AndAlso intHdrRow < dg1.RowCount Then dg1.Rows.RemoveAt(intHdrRow)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False
         End Try
     End Function
@@ -257,6 +278,7 @@ Partial Public Class frmTrn_PurchInvDetail
     ''' </summary>
     Private Function GetPRetInfo()
         Dim clsTrans As New clsTransaction
+        Dim intHdrRow As Integer = -1, intItemRow As Integer = -1
         Try
             Dim ds As DataSet, ds1 As DataSet, dt As DataTable, dt1 As DataTable
             Dim x As Integer, y As Integer
@@ -270,8 +292,10 @@ Partial Public Class frmTrn_PurchInvDetail
             dt = ds.Tables(0)
             If dt.Rows.Count > 0 Then
                 x = dg3.RowCount
+                intItemRow = dsDataItemPRet.Tables(0).Rows.Count
 
                 dg3.Rows.Add()
+                intHdrRow = x
                 dg3.Item(1, x).Value = Trim(dt.Rows(0)("PRetNo"))
                 strPRetNo = Trim(dt.Rows(0)("PRetNo"))
                 dg3.Item(2, x).Value = Format(dt.Rows(0)("PRetDate"), "dd-MMM-yyyy")
@@ -332,6 +356,13 @@ Partial Public Class frmTrn_PurchInvDetail
             End If
 
         Catch ex As Exception
+            If intItemRow >= 0 Then
+                Do While dsDataItemPRet.Tables(0).Rows.Count > intItemRow
+                    dsDataItemPRet.Tables(0).Rows.RemoveAt(dsDataItemPRet.Tables(0).Rows.Count - 1)
+                Loop
+            End If
+            If intHdrRow >= 0 AndAlso intHdrRow < dg3.RowCount Then dg3.Rows.RemoveAt(intHdrRow)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False
         End Try
     End Function
