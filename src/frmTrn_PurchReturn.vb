@@ -213,6 +213,7 @@ Public Class frmTrn_PurchReturn
                 clsTrans = New clsTransaction
                 If clsTrans.DELETE_PRET(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Purchase Return can not Delete" & vbCr & "Purchase Return had been posted", MsgBoxStyle.Information)
                 End If
