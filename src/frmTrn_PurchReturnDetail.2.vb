@@ -121,6 +121,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
 
