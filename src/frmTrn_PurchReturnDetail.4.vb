@@ -240,9 +240,9 @@ Partial Public Class frmTrn_PurchReturnDetail
         Try
             Dim dDiscAmt As Double, dsubttl As Double, dprice As Double
             If IsNumeric(txtDiscRateAdd.Text) Then dprice = CDbl(txtDiscRateAdd.Text)
-            ' Unlike the edit box's "0.##", this rate is rounded to a whole number, e.g. 2.75
-            ' becomes 3. That rounded text is what InsertTotalPerItem and the grid receive.
-            txtDiscRateAdd.Text = Format(dprice, "#,##0")
+            ' As in the edit box, up to two decimals are kept, e.g. 12.345 becomes 12.35.
+            ' That text is what InsertTotalPerItem and the grid receive.
+            txtDiscRateAdd.Text = Format(dprice, "0.##")
             InsertTotalPerItem(txtQtyAdd.Text, lblAdd_Price.Text, txtDiscRateAdd.Text, dDiscAmt, dsubttl)
             lblAdd_DiscAmt.Text = Format(dDiscAmt, "#,##0")
             lblAdd_SubTotal.Text = Format(dsubttl, "#,##0")
@@ -292,8 +292,8 @@ Partial Public Class frmTrn_PurchReturnDetail
                 dg1(4, LastRow).Value = Format(CDbl(txtQtyAdd.Text), "#,##0")
                 dg1(5, LastRow).Value = Trim(lblUOMAdd.Text)
                 dg1(6, LastRow).Value = Format(CDbl(lblAdd_Price.Text), "#,##0")
-                ' The rate is stored as a whole number, the same as the panel shows.
-                dg1(7, LastRow).Value = Format(CDbl(txtDiscRateAdd.Text), "#,##0")
+                ' The rate is stored with up to two decimals, the same as the panel shows.
+                dg1(7, LastRow).Value = Format(CDbl(txtDiscRateAdd.Text), "0.##")
 
                 ' Recomputed from the texts rather than the panel labels, so the row matches the
                 ' qty and rate stored above even if a LostFocus did not fire.
