@@ -182,11 +182,11 @@ Public Class frmTrn_Reconcile
             'check Blind system
             If cMst.GET_CONFIG_STR("BLIND_SYSTEM") <> "" Then
                 If cMst.GET_CONFIG_STR("BLIND_SYSTEM") = 1 Then
-                    ds = cTrs.GET_RECONCILE1(dtSO, "", "", "", "")
+                    ds = cTrs.GET_RECONCILE1(dtSO.Date, "", "", "", "")
                     ' In blind mode a new reconciliation is refused when the lookup for the server
-                    ' date returns more than one row. The permission check runs only after this
+                    ' date returns any row. The permission check runs only after this
                     ' test.
-                    If ds.Tables(0).Rows.Count > 1 Then
+                    If ds.Tables(0).Rows.Count > 0 Then
                         MsgBox("Stock Opname is done for today", MsgBoxStyle.OkOnly, "Reconcile")
                         Exit Sub
                     End If
@@ -215,10 +215,10 @@ Public Class frmTrn_Reconcile
             'check Blind system
             If cMst.GET_CONFIG_STR("BLIND_SYSTEM") <> "" Then
                 If cMst.GET_CONFIG_STR("BLIND_SYSTEM") = 1 Then
-                    ds = cTrs.GET_RECONCILE1(dtSO, "", "", "", "")
+                    ds = cTrs.GET_RECONCILE1(dtSO.Date, "", "", "", "")
                     ' This is the same blind-mode limit as in btnAdd_Click, applied before the add
                     ' options panel opens.
-                    If ds.Tables(0).Rows.Count > 1 Then
+                    If ds.Tables(0).Rows.Count > 0 Then
                         MsgBox("Stock Opname is done for today", MsgBoxStyle.OkOnly, "Reconcile")
                         Exit Sub
                     End If
@@ -275,6 +275,7 @@ Public Class frmTrn_Reconcile
                 ' A False result is reported as the reconciliation having been posted.
                 If cTrs.DELETE_RECONCILE(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Reconcile Transaction can not Delete" & Chr(13) & "Reconcile Transaction had been posted", MsgBoxStyle.Information)
                 End If
