@@ -92,6 +92,7 @@ Partial Public Class frmTrn_ReconcileDetail
                 End If
             End If
 
+            cboSloc.Items.Clear()
             dsTemp = objMaster.GET_SLOC("", "")
             dt = dsTemp.Tables(0)
             If dt.Rows.Count > 0 Then
