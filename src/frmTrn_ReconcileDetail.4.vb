@@ -387,10 +387,10 @@ InsertTotal:
     End Sub
 
     Private Sub dg1_SortCompare(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewSortCompareEventArgs) Handles dg1.SortCompare
-        ' Columns 5 to 9 hold text formatted with thousands separators, so they are compared as
+        ' Columns 4 to 9 hold numbers as text, some with thousands separators, so they are compared as
         ' numbers. As plain strings, "1,200" would sort before "900". All other columns compare as
         ' text.
-        If e.Column.Index = 5 Or e.Column.Index = 6 Or e.Column.Index = 7 Or e.Column.Index = 8 Or e.Column.Index = 9 Then
+        If e.Column.Index = 4 Or e.Column.Index = 5 Or e.Column.Index = 6 Or e.Column.Index = 7 Or e.Column.Index = 8 Or e.Column.Index = 9 Then
             If CDbl(e.CellValue1.ToString) > CDbl(e.CellValue2.ToString) Then
                 e.SortResult = 1
             ElseIf CDbl(e.CellValue1.ToString) < CDbl(e.CellValue2.ToString) Then
