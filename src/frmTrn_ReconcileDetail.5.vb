@@ -178,7 +178,8 @@ Partial Public Class frmTrn_ReconcileDetail
         Dim vTotSub, vTotDif As Double, vQtyAft As Double
         Dim vLastRow As Long
         Dim vLastCol As Long
-        Dim sr As StreamReader
+        Dim sr As StreamReader = Nothing
+        Dim dtItemOld As DataTable = Nothing
         Try
             If Trim(txtFileTxt.Text) = "" Then
                 MsgBox("File Location not Found", vbInformation, vTitle)
@@ -206,7 +207,9 @@ Partial Public Class frmTrn_ReconcileDetail
                 o = New clsMaster
                 vLastRow = 1
                 vLastCol = 1
+                dtItemOld = dsItemGrid.Tables(0).Copy()
                 dg1.Rows.Clear()
+                dsItemGrid.Tables(0).Rows.Clear()
                 While vLine Is Nothing = False
                     vSubDiff = 0
                     vSubTotal = 0
@@ -238,7 +241,7 @@ Partial Public Class frmTrn_ReconcileDetail
                         End If
                     End If
                     'Variabel check exist item
-                    If dsD.Tables(0).Rows.Count <= 0 Or dsChk.Tables(0).Rows.Count <= 0 Or dsLastUpdate.Tables(0).Rows.Count <= 0 Then
+                    If dsChk.Tables(0).Rows.Count <= 0 OrElse dsD.Tables(0).Rows.Count <= 0 OrElse dsLastUpdate.Tables(0).Rows.Count <= 0 Then
                         ' An item missing from the item lookup, the supplier price list or stock
                         ' movement is not added. Answering No stops reading, but rows already
                         ' added stay and the totals below are still computed.
@@ -374,7 +377,12 @@ Partial Public Class frmTrn_ReconcileDetail
             dsD = Nothing
             dsLastUpdate = Nothing
             dsChk = Nothing
-            dsItemGrid = Nothing
+            If IsNothing(sr) = False Then sr.Close()
+            If IsNothing(dtItemOld) = False Then
+                dsItemGrid.Tables(0).Clear()
+                dsItemGrid.Tables(0).Merge(dtItemOld)
+                InsertItemGrid(dsItemGrid, Trim(txtSearchItem.Text))
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Exit Sub
         End Try
