@@ -291,7 +291,8 @@ Partial Public Class frmTrn_SODetail
             oDT = Nothing
             Return True
         Catch ex As Exception
-            ' Lookup errors are swallowed here with no message. The caller only gets False.
+            ' Lookup errors are shown to the user. The caller only gets False.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
     End Function
@@ -343,6 +344,7 @@ Partial Public Class frmTrn_SODetail
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
     End Function
