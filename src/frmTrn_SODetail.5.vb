@@ -37,11 +37,15 @@ Partial Public Class frmTrn_SODetail
 
             If isLanjut = True Then
                 ' The IDs of Excel processes already running are recorded before this import
-                ' starts its own Excel, so the sweep after Quit ends only processes that were not
-                ' in this list.
+                ' starts its own Excel; the one that appears next is taken as this import's, and
+                ' the sweep after Quit ends only that one.
                 Dim xlProccess = Diagnostics.Process.GetProcessesByName("Excel")
+                Dim xlPid As Integer = 0
 
                 xlApp = New EXL.Application
+                For Each p As Diagnostics.Process In Diagnostics.Process.GetProcessesByName("Excel")
+                    If Not xlProccess.Any(Function(w) w.Id = p.Id) Then xlPid = p.Id
+                Next
                 xlWBook = xlApp.Workbooks.Open(Trim(txtFileExcel.Text))
                 xlWSht = xlWBook.Sheets(1)
 
@@ -200,7 +204,7 @@ Partial Public Class frmTrn_SODetail
                                 Else
                                     dg1.Item(12, grow).Value = 1
                                 End If
-                                dg1.Item(10, grow).Value = iQty * CDbl(dg1.Item(12, grow).Value)
+                                dg1.Item(10, grow).Value = CDbl(dg1.Item(3, grow).Value) * CDbl(dg1.Item(12, grow).Value)
                                 dg1.Item(11, grow).Value = Trim(.Rows(0)("BaseUOM"))
                             End If
                         End With
@@ -214,8 +218,10 @@ Partial Public Class frmTrn_SODetail
                 xlWBook.Close()
                 xlApp.UserControl = True
                 xlApp.Quit()
-                ' Quit may leave the Excel process alive. Any Excel process whose ID was not
-                ' recorded before the import is ended here.
+                xlWBook = Nothing
+                xlApp = Nothing
+                ' Quit may leave the Excel process alive. The Excel process started by this
+                ' import is ended here if its ID was not recorded before the import.
                 Dim xlProccess2 As Diagnostics.Process() = Diagnostics.Process.GetProcessesByName("Excel")
 
                 If xlProccess2.Length > 0 Then
@@ -228,7 +234,7 @@ Partial Public Class frmTrn_SODetail
                                 Exit For
                             End If
                         Next
-                        If bExist = False Then
+                        If bExist = False AndAlso xlProccess2(i).Id = xlPid Then
                             xlProccess2(i).Kill()
                         End If
                     Next
@@ -247,6 +253,10 @@ Partial Public Class frmTrn_SODetail
                 xlApp.UserControl = True
                 xlApp.Quit()
             End If
+            xlWBook = Nothing
+            xlApp = Nothing
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Exit Sub
         End Try
