@@ -104,6 +104,8 @@ Public Class frmTrn_SODetailItem
         ' leaves the name empty, which IsValid rejects.
         txtItemName.Text = ""
         lblUOM.Text = ""
+        txtBaseUOM.Text = ""
+        txtFactor.Text = "0"
 
         If Trim(txtItemID.Text) = "" Then Return False
         Try
@@ -208,7 +210,7 @@ Public Class frmTrn_SODetailItem
             End Select
             ds = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "ERROR")
             ds = Nothing
