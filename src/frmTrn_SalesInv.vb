@@ -1,8 +1,8 @@
 Public Class frmTrn_SalesInv
 
     ''' <summary>
-    ''' Within this class, the list loads only through Enter in the search or date boxes, or the
-    ''' search button.
+    ''' Within this class, the list loads only through Enter in the search or date boxes, the
+    ''' search button, or a successful delete.
     ''' </summary>
     Private Sub frmTrn_SalesInv_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub
@@ -312,6 +312,7 @@ Public Class frmTrn_SalesInv
                 ' A False result is reported to the user as the invoice having been posted.
                 If obj.DELETE_SINV(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Sales Invoice can not Delete" & Chr(13) & _
                            "Sales Invoice had been posted", MsgBoxStyle.Information)
