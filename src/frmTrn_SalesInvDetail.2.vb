@@ -74,7 +74,7 @@ Partial Public Class frmTrn_SalesInvDetail
         End Try
     End Function
     ''' <summary>
-    ''' Errors are shown and swallowed here, so SetFormDetail still carries on and returns True.
+    ''' Errors are passed on to the caller, so SetFormDetail shows them and returns False.
     ''' </summary>
     Private Sub InsertBlank()
         Try
@@ -133,7 +133,7 @@ Partial Public Class frmTrn_SalesInvDetail
             End With
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            Throw
         End Try
     End Sub
 End Class
