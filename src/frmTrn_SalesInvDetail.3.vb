@@ -243,9 +243,10 @@ Partial Public Class frmTrn_SalesInvDetail
             End With
 
             ' This also returns True when no customer row matched, with the name left blank. False
-            ' means blank input or an exception, and the exception is not shown to the user.
+            ' means blank input or an exception, and the exception message is shown to the user.
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
 
@@ -302,6 +303,7 @@ Partial Public Class frmTrn_SalesInvDetail
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             Return False
         End Try
 
