@@ -2,8 +2,8 @@ Partial Public Class frmTrn_SalesInvDetail
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns False, with no message, when customer, branch or DO number is blank, when no
-    ''' matching DO exists, or on any error. It returns True only after the header row and its items
+    ''' Returns False, with no message, when customer, branch or DO number is blank or when no
+    ''' matching DO exists. On any error it shows the message and returns False. It returns True only after the header row and its items
     ''' are both added.
     ''' </summary>
     Private Function GetDOInfo()
@@ -11,6 +11,7 @@ Partial Public Class frmTrn_SalesInvDetail
         Dim clsTrn As New clsTransaction
         Dim i, j As Integer
         Dim strDONo, strKey1 As String
+        Dim intDGRows As Integer = -1, intItemRows As Integer = -1
 
         Try
             strKey1 = Trim(txtDONo.Text)
@@ -30,6 +31,8 @@ Partial Public Class frmTrn_SalesInvDetail
                     ' The row count is read before Add, so i is the index of the row about to be
                     ' appended.
                     i = dg1.RowCount
+                    intDGRows = i
+                    intItemRows = dsDataItemDO.Tables(0).Rows.Count
                     dg1.Rows.Add()
                     dg1.Item(1, i).Value = Trim(.Rows(0).Item("DONo"))
                     ' The items are tagged with the DONo as returned in the header row, not as
@@ -90,7 +93,18 @@ Partial Public Class frmTrn_SalesInvDetail
             End With
 
         Catch ex As Exception
-            ' Errors are swallowed, so callers cannot tell a failure from a DO that was not found.
+            ' Errors are reported, and the grid row and items added so far are removed.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            If intDGRows >= 0 Then
+                While dg1.RowCount > intDGRows
+                    dg1.Rows.RemoveAt(dg1.RowCount - 1)
+                End While
+            End If
+            If intItemRows >= 0 Then
+                While dsDataItemDO.Tables(0).Rows.Count > intItemRows
+                    dsDataItemDO.Tables(0).Rows.RemoveAt(dsDataItemDO.Tables(0).Rows.Count - 1)
+                End While
+            End If
             Return False
         End Try
 
@@ -128,7 +142,7 @@ Partial Public Class frmTrn_SalesInvDetail
     End Sub
 
     ''' <summary>
-    ''' This mirrors GetDOInfo for sales returns, with the same False cases and the same swallowed
+    ''' This mirrors GetDOInfo for sales returns, with the same False cases and the same reported
     ''' errors.
     ''' </summary>
     Private Function GetSRetInfo()
@@ -136,6 +150,7 @@ Partial Public Class frmTrn_SalesInvDetail
         Dim clsTrn As New clsTransaction
         Dim i, j As Integer
         Dim strSRetNo, strKey1 As String
+        Dim intDGRows As Integer = -1, intItemRows As Integer = -1
 
         Try
             strKey1 = Trim(txtSlsRetNo.Text)
@@ -151,6 +166,8 @@ Partial Public Class frmTrn_SalesInvDetail
                 If .Rows.Count > 0 Then
 
                     i = dg3.RowCount
+                    intDGRows = i
+                    intItemRows = dsDataItemSRet.Tables(0).Rows.Count
                     dg3.Rows.Add()
                     dg3.Item(1, i).Value = Trim(.Rows(0).Item("SRetNo"))
                     strSRetNo = Trim(.Rows(0).Item("SRetNo"))
@@ -202,6 +219,17 @@ Partial Public Class frmTrn_SalesInvDetail
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            If intDGRows >= 0 Then
+                While dg3.RowCount > intDGRows
+                    dg3.Rows.RemoveAt(dg3.RowCount - 1)
+                End While
+            End If
+            If intItemRows >= 0 Then
+                While dsDataItemSRet.Tables(0).Rows.Count > intItemRows
+                    dsDataItemSRet.Tables(0).Rows.RemoveAt(dsDataItemSRet.Tables(0).Rows.Count - 1)
+                End While
+            End If
             Return False
         End Try
 
