@@ -137,6 +137,11 @@ Public Class frmMas_PromoDetPurchase
                 txtQtyPur.Focus()
                 Exit Sub
             End If
+            If Trim(txtItemNamePur.Text) = "" Then
+                MsgBox("Item Purchase not found", MsgBoxStyle.Information, ps_MsgBoxCpt)
+                txtItemIDPur.Focus()
+                Exit Sub
+            End If
 
             If dg1.RowCount > 0 Then
                 For pi_rowIdx = 0 To dg1.RowCount - 1
@@ -208,6 +213,11 @@ Public Class frmMas_PromoDetPurchase
             If txtQtySpecPur.Text <= 0 Then
                 MsgBox("Qty SSpecial Price Itempecial Price must not be lower than 0", MsgBoxStyle.Information, ls_MsgBoxCpt)
                 txtQtySpecPur.Focus()
+                Exit Sub
+            End If
+            If Trim(txtItemNameSpecPur.Text) = "" Then
+                MsgBox("Item Special Price not found", MsgBoxStyle.Information, ls_MsgBoxCpt)
+                txtItemIDSpecPur.Focus()
                 Exit Sub
             End If
 
@@ -333,6 +343,7 @@ Public Class frmMas_PromoDetPurchase
                 Next
             End With
 
+            SaveData = True
             Select Case m_FormMode
                 Case FormModeEnum.Enum_Add
                     ' The built datasets go to frmMas_Promo in the same layout SetFormPurchase
@@ -345,7 +356,7 @@ Public Class frmMas_PromoDetPurchase
             lo_dsDataPur = Nothing
             lo_dsDataSpecPur = Nothing
 
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             lo_dsDataPur = Nothing
