@@ -196,6 +196,7 @@ Public Class frmTrn_PB
                 ' A False result is reported as the request already being posted.
                 If lo_clsTrans.DELETE_PB(Trim(txtID.Text)) Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Request Item Transaction can not Delete" + vbCr + "Request Item Transaction had been posted", MsgBoxStyle.Information)
                 End If
