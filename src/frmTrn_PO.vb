@@ -161,6 +161,7 @@ Public Class frmTrn_PO
                 ' A False result is reported to the user as the order having been posted.
                 If obj.DELETE_PO(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Purchase Order can not Delete" & ControlChars.Cr & "Purchase Order had been posted", MsgBoxStyle.Information)
                 End If
