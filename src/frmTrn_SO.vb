@@ -161,6 +161,7 @@ Public Class frmTrn_SO
                 ' A False result is reported to the user as the order having been posted.
                 If obj.DELETE_SO(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Sales Order can not Delete" & ControlChars.Cr & "Sales Order had been posted", MsgBoxStyle.Information)
                 End If
