@@ -161,6 +161,7 @@ Public Class frmTrn_SalesReturn
                 ' A False result is reported to the user as the order having been posted.
                 If obj.DELETE_SRET(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Sales Return can not Delete" & ControlChars.Cr & "Sales Return had been posted", MsgBoxStyle.Information)
                 End If
