@@ -229,6 +229,7 @@ Public Class frmTrn_TransferSend
                 cls = New clsTransaction
                 If cls.DELETE_TRANSFER(Trim(txtID.Text)) = True Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Transfer Transaction can not Delete" & Chr(13) & "Transfer Transaction had been posted", MsgBoxStyle.Information)
                 End If
