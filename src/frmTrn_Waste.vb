@@ -210,6 +210,7 @@ Public Class frmTrn_Waste
                 ' A False result is reported as a posted transaction.
                 If ObjTrn.DELETE_WASTE(Trim(txtID.Text)) Then
                     MsgBox("Delete Success", MsgBoxStyle.Information)
+                    InsertGrid()
                 Else
                     MsgBox("Waste Transaction can not Delete" & vbCr & "Waste Transaction had been posted", MsgBoxStyle.Information)
                 End If
