@@ -480,7 +480,7 @@ Public Class frmTrn_TransferSendDetailItem
             objclsSystem = Nothing
             dtsTemp = Nothing
             Me.Cursor = Cursors.Default
-            Return True
+            Return SaveData
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             dtsSave = Nothing
