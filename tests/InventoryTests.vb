@@ -240,6 +240,32 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub CanvassingApprovalChainsTheStockOfTwoLinesOfTheSameItem()
+        Dim strFrom As String = G_strBranchID
+        Dim strTo As String = NewBranch("R")
+        Dim strItem As String = NewItem("A", 100, 1000)
+        Dim strLoadNo As String = LoadCanvas(strTo, strItem, 10)
+        G_strBranchID = strTo
+        G_strBranchNm = "BRANCH " & strTo
+        Dim strCanvasNo As String = ReceiveCanvas(strLoadNo, strFrom, strItem, 10)
+        G_strBranchID = strFrom
+        Assert.True(da_ExecSQL("INSERT INTO T_CanvassingDetail (CanvassingNo, ItemID, ItemName, Qty, UOM, COGS, SubTotal) VALUES (" &
+                               pc_StrToSQL(strCanvasNo) & ", " & pc_StrToSQL(strItem) & ", 'ITEM A', 5, 'PCS', 1000, 5000)"))
+
+        ' FrmTrn_CanvasApprovalDtl.ProcessPosted itself (it reads no control), as SaveData calls it.
+        Dim frm As FrmTrn_CanvasApprovalDtl = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(FrmTrn_CanvasApprovalDtl)), FrmTrn_CanvasApprovalDtl)
+        GC.SuppressFinalize(frm)
+        Dim dsData As DataSet = Fill("T_Canvassing", "CanvassingNo,UpdateDate,UpdateUser,StsPosted,PostedUser,PostedDate", {strCanvasNo, m_dtToday, UserID, 1, UserID, Now})
+        Dim dsLoad As DataSet = Fill("T_CanvassingLoad", "CanvassingLoadNo,Remark,PostedUser,PostedDate,UpdateUser,UpdateDate,StsPosted", {strLoadNo, "ok", UserID, Now, UserID, Now, 2})
+        Dim dsPost() As DataSet = {pc_GetDSTemplate("R_Transaction"), pc_GetDSTemplate("R_StockMovement")}
+        Assert.True(frm.ProcessPosted(dsData, dsPost(0), dsPost(1)))
+        Assert.True(trn.UPDATE_CANVASAPPRV(dsData, dsPost(0), dsPost(1), dsLoad))
+
+        ' 10 and then 5 leave the sender: 85 left, the second line starting from the first's 90.
+        AssertStock(strFrom, strItem, 85, 0, 85)
+    End Sub
+
+    <Fact>
     Public Sub PriceTagQueryReturnsTheListedItemsAtTheBranchPrice()
         Dim strA As String = NewItem("A", 0, 0, , , 12500)
         Dim strB As String = NewItem("B", 0, 0, , , 7000)
