@@ -142,7 +142,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                     ' amount.
                     txtQtyAdd.Text = Format(0, "#,##0.##")
                     lblUOMAdd.Text = Trim(.Rows(0).Item("UOM"))
-                    txtFactorAdd.Text = Format(.Rows(0).Item("Factor"), "#,##0.##")
+                    txtFactorAdd.Text = Format(.Rows(0).Item("Factor"), "#,##0.####")
                     txtBaseUOMAdd.Text = Trim(.Rows(0).Item("BaseUOM"))
                     lblAdd_Price.Text = Format(.Rows(0).Item("Price"), "#,##0.##")
                     lblAdd_DiscRate1.Text = Format(.Rows(0).Item("DiscRate1"), "#,##0.##")
