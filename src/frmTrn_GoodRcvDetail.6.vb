@@ -198,7 +198,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                         dblFactor = pc_FixNull(drPO(0)("Factor"), 1)
                         dg1.Item(12, i).Value = Trim(drPO(0)("BaseUOM") & "")
                     End If
-                    dg1.Item(13, i).Value = Format(dblFactor, "#,##0.##")
+                    dg1.Item(13, i).Value = Format(dblFactor, "#,##0.####")
                     dg1.Item(11, i).Value = Format(CDbl(.Rows(i)("Qty")) * dblFactor, "#,##0.##")
                     If IsDBNull(.Rows(i)("ExpireDate")) Then
                         dg1.Item(14, i).Value = Format(pc_GetServerDateTime(), "yyyy-MM-dd")
