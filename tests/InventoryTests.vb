@@ -175,6 +175,18 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub PickingListDeductsEachLineOfTheSameItem()
+        Dim strItem As String = NewItem("A", 40, 1000)
+        Dim objMaster As New clsMaster
+        Assert.True(da_ExecSQL2("exec PostPickingList1 " & pc_StrToSQL(G_strBranchID)))
+        ' checkStock splits one item over several request lines; every line is taken off.
+        Dim dsFix As DataSet = Fill("T_PermintaanBarangDetail", "PBNo,ItemID,ItemName,SOH,SCD,Qty",
+                                    {m_strTag & "-PB", strItem, "ITEM A", 40, 1, 12}, {m_strTag & "-PB", strItem, "ITEM A", 40, 1, 5})
+        Assert.True(objMaster.UPDATE_LISTSOH(dsFix))
+        Assert.Equal(23.0, CDbl(objMaster.GET_LISTSOH(strItem).Tables(0).Rows(0)("QtyAvailable")))
+    End Sub
+
+    <Fact>
     Public Sub ClosingPeriodRecordsTheClosingAndStampsOpenShifts()
         Assert.True(da_ExecSQL("INSERT INTO T_Shift (BranchID, ShiftDate, ShiftID) VALUES (" & pc_StrToSQL(G_strBranchID) & ", '2016-12-30', 'OLD')" & SQL_DELI &
                                "INSERT INTO T_Shift (BranchID, ShiftDate, ShiftID) VALUES (" & pc_StrToSQL(G_strBranchID) & ", " & pc_StrToSQL(m_dtToday) & ", 'NEW')"))
