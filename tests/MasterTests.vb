@@ -418,6 +418,25 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub CustomerEditSavesTheEditedDetails()
+        Dim cust As String = K & "C"
+        Dim CustRow As DataSet = Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
+                                     "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
+                                     "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
+        Try
+            Assert.True(M.INSERT_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
+            CustRow.Tables(0).Rows(0)("CustomerName") = "Renamed " & K
+            CustRow.Tables(0).Rows(0)("Plafond") = 2500000
+            Assert.True(M.UPDATE_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
+            Dim dr As DataRow = M.GET_CUSTOMER(cust).Tables(0).Rows(0)
+            Assert.Equal("Renamed " & K, Trim(dr("CustomerName") & ""))
+            Assert.Equal(2500000.0, CDbl(dr("Plafond")))
+        Finally
+            Purge("M_CustomerBranch.CustomerId", "M_Customer.CustomerId")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CustomerIsSavedWithItsBranchesAndEditReplacesTheBranches()
         Dim cust As String = K & "C"
         Dim CustRow As DataSet = Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
