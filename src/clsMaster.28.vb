@@ -15,7 +15,7 @@ Partial Public Class clsMaster
                 lclsCriteria = lclsCriteria & IIf(lclsCriteria = "", "", " OR ") & "(b." & "AccessGroupID" & " IS NULL OR b." & "AccessGroupID" & "= '')"
             End If
 
-            strSQL = "SELECT a.*, b.AccessGroupID, CASE WHEN b.AccessGroupID <> '' THEN 1 ELSE 0 END AS STS FROM M_AksesGroup a LEFT JOIN M_AksesGroupMember b ON a.AccessGroupID=b.AccessGroupID" & IIf(lclsCriteria = "", "", " WHERE " & lclsCriteria) & " ORDER BY STS DESC, a." & "AccessGroupName"
+            strSQL = "SELECT a.*, b.AccessGroupID, CASE WHEN b.AccessGroupID <> '' THEN 1 ELSE 0 END AS STS FROM M_AksesGroup a LEFT JOIN M_AksesGroupMember b ON a.AccessGroupID=b.AccessGroupID" & IIf(Trim(pi_strUserID) <> "", " AND b." & "GroupMemberID" & "=" & pc_StrToSQL(pi_strUserID), "") & IIf(lclsCriteria = "", "", " WHERE " & lclsCriteria) & " ORDER BY STS DESC, a." & "AccessGroupName"
             lRes = da_GetDS(strSQL)
 
         Catch ex As Exception
