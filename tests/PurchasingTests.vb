@@ -197,6 +197,20 @@ Public Class PurchasingTests
         Dim drRpt As DataRow = New clsReport().GET_RPT_NOTARETUR(strNRID).Tables(0).Rows(0)
         Assert.Equal({"3", "0", "1", "0"}, {CDbl(drRpt("Qty")).ToString, Trim(drRpt("NPWP1")), Trim(drRpt("NPWP2")), Trim(drRpt("NPWP15"))})
     End Sub
+
+    <Fact>
+    Public Sub NotaReturOfTwoReturnsOfAnItemPrintsItsUnitPrice()
+        Dim strItem As String = NewItem("A")
+        Dim strGRNo As String = Receive(SavePO(strItem, 10), strItem, 10, True)
+        Dim strRet1 As String = ReturnGoods(strGRNo, strItem, 2, True), strRet2 As String = ReturnGoods(strGRNo, strItem, 3, True)
+        Dim strDocNo As String = Trim(trn.GET_NRDOCNO().Tables(0).Rows(0)("NRDocNo"))
+        Assert.True(trn.INSERT_NOTARETUR(Fill("T_NotaRetur", "FakturNo,NotaReturNo,NotaReturDate,SupplierId,Amount,PPN,CreateDate,CreateBy",
+                                              {"010.000-26.00000001", strDocNo, m_dtToday, m_strSupp, 60000, 6000, Now, UserID}), strDocNo))
+        Dim strNRID As String = trn.GET_NRID(strDocNo).Tables(0).Rows(0)("NRID").ToString
+        Assert.True(trn.INSERT_NOTARETURDETAIL(PRetList(strRet1, strRet2), strNRID))
+        Dim drRpt As DataRow = New clsReport().GET_RPT_NOTARETUR(strNRID).Tables(0).Rows(0)
+        Assert.Equal({5.0, PRICE_BOX, 5 * PRICE_BOX}, {CDbl(drRpt("Qty")), CDbl(drRpt("Price")), CDbl(drRpt("Total"))})
+    End Sub
 #End Region
 
 #Region "Rules"
