@@ -286,6 +286,15 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub AReceiptInvoicedInTwoPartsIsNoLongerInvoiceable()
+        Dim strItem As String = NewItem("A")
+        Dim strGRNo As String = Receive(SavePO(strItem, 10), strItem, 10, True)
+        Invoice({strGRNo}, {}, False, 6)
+        Invoice({strGRNo}, {}, False, 4)
+        Assert.Empty(Invoiceable())
+    End Sub
+
+    <Fact>
     Public Sub DeletingADraftReturnReleasesItsReceipt()
         Dim strItem As String = NewItem("A")
         Dim strGRNo As String = Receive(SavePO(strItem, 10), strItem, 5, True)
