@@ -187,6 +187,18 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub PickingListSnapshotKeepsAnotherBranchRowOfTheSameItem()
+        Dim strItem As String = NewItem("A", 40, 1000)
+        Dim strOther As String = NewBranch("O")
+        Assert.True(da_ExecSQL("INSERT INTO T_ListSOH (BranchID, ItemId, QtyAvailable) VALUES (" & pc_StrToSQL(strOther) & ", " & pc_StrToSQL(strItem) & ", 5)"))
+        ' frmTrn_PickingList.getSOH: this branch's row of the item.
+        Assert.True(trn.INSERT_PICKINGLIST(Fill("T_ListSOH", "BranchId,BranchName,ItemId,ItemName,QtyAfter,QtyAvailable,QtyLock,COGSAfter,StockDate,StockDateTime",
+                                                {G_strBranchID, G_strBranchNm, strItem, "ITEM A", 40, 40, 0, 1000, Now, Now})))
+        Dim strQty As String = "SELECT QtyAvailable FROM T_ListSOH WHERE ItemId=" & pc_StrToSQL(strItem) & " AND BranchID="
+        Assert.Equal({5.0, 40.0}, {CDbl(Scalar(strQty & pc_StrToSQL(strOther))), CDbl(Scalar(strQty & pc_StrToSQL(G_strBranchID)))})
+    End Sub
+
+    <Fact>
     Public Sub ClosingPeriodRecordsTheClosingAndStampsOpenShifts()
         Assert.True(da_ExecSQL("INSERT INTO T_Shift (BranchID, ShiftDate, ShiftID) VALUES (" & pc_StrToSQL(G_strBranchID) & ", '2016-12-30', 'OLD')" & SQL_DELI &
                                "INSERT INTO T_Shift (BranchID, ShiftDate, ShiftID) VALUES (" & pc_StrToSQL(G_strBranchID) & ", " & pc_StrToSQL(m_dtToday) & ", 'NEW')"))
