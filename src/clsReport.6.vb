@@ -75,14 +75,14 @@ Partial Public Class clsReport
                         " FROM " & "R_StockMovement" & tmpPrevTableYear & " a" & _
                         " LEFT JOIN " & "T_Shift" & tmpPrevTableYear & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" _
                         & " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" _
-                        & " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") AND a." & "BranchID" _
+                        & " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" _
                         & "= x." & "BranchID" _
                         & " AND a." & "ItemID" & "=x." & "ItemID" _
                         & " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
-                        ") AS " & "StockMovementID" & " FROM " & "R_StockMovement" & tmpTableYear & " x" _
-                         & IIf(strPrmRef1 = "", "", " WHERE " & strPrmRef1) & " AND x." & "ItemID" _
-                         & " NOT IN (SELECT x." & "ItemID" & _
-                        " FROM " & "R_StockMovement" & tmpTableYear & "  x)"
+                        ") AS " & "StockMovementID" & " FROM " & "R_StockMovement" & tmpPrevTableYear & " x" _
+                         & " WHERE x." & "ItemID" _
+                         & " NOT IN (SELECT y." & "ItemID" & _
+                        " FROM " & "R_StockMovement" & tmpTableYear & "  y)" & IIf(strPrmRef1 = "", "", " AND " & strPrmRef1)
                     End If
                 End If
             Else
@@ -99,7 +99,7 @@ Partial Public Class clsReport
                 " FROM " & "R_StockMovement" & tmpTableYear & " a" _
                 & " LEFT JOIN " & "T_Shift" & tmpTableYear & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" _
                 & " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" _
-                & " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") AND a." & "BranchID" _
+                & " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" _
                 & "= x." & "BranchID" _
                 & " AND a." & "ItemID" & "=x." & "ItemID" _
                 & " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
@@ -118,9 +118,9 @@ Partial Public Class clsReport
                 & " JOIN " & "I_ItemCategory" & " z ON b." & "CategoryId" & "= z." & "CategoryID" _
                 & " LEFT JOIN " & "(SELECT x." & "BranchID" & ", x." & "ItemID" & ", (SELECT TOP 1 a." & "StockMovementID" & " AS " & "StockMovementID" & _
                         " FROM " & "R_StockMovement" & tmpTableYear & " a" _
-                        & " JOIN " & "T_Shift" & tmpTableYear & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" _
+                        & " LEFT JOIN " & "T_Shift" & tmpTableYear & " f ON f." & "ShiftTimeIn" & " <= a." & "TransactionDateTime" _
                         & " AND f." & "ShiftTimeOut" & " >= a." & "TransactionDateTime" _
-                        & " WHERE " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & " AND a." & "BranchID" _
+                        & " WHERE ((" & "ShiftDate" & " IS NULL AND a." & "TransactionDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") OR " & "ShiftDate" & "<=" & pc_StrToSQL(pi_dtDate) & ") AND a." & "Posted" & "= 1 AND a." & "BranchID" _
                         & "= x." & "BranchID" _
                         & " AND a." & "ItemID" & "=x." & "ItemID" _
                         & " ORDER BY a." & "TransactionDateTime" & " DESC, a." & "StockMovementID" & " DESC" & _
@@ -129,6 +129,7 @@ Partial Public Class clsReport
                          & " GROUP BY x." & "BranchID" & ", x." & "ItemID" & ") c ON a." & "StockMovementID" & "=c." & "StockMovementID" _
                           & " WHERE c." & "StockMovementID" & " IS NOT NULL AND a." & "Posted" & "= 1 AND b." & "StatusItem" & "='STOCK'" _
                            & IIf(strPrm1 = "", "", " AND " & strPrm1) _
+                           & IIf(strPrm4 = "", "", " AND " & strPrm4) _
                             & "GROUP BY a." & "ItemID" & ", a." & "ItemName" & ", b." & "ItemType" & ", b." & "BaseUOM" _
                              & " ORDER BY a." & "ItemID"
             End If
