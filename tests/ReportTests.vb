@@ -90,6 +90,16 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub StockOnHandReportSkipsAnUnpostedLatestMovement()
+        Dim strB As String = NewBranch("S"), strA As String = NewItem("A")
+        Move(strB, strA, D.AddDays(-3), "GR", 100, 100)
+        Move(strB, strA, D.AddDays(-1), "WASTE", -10, 90, 0)             ' not posted, no shift
+
+        AssertRow(rpt.GET_RPT_STOCKONHAND(D, Branches(strB), 0).Tables(0).Rows(0), "QtyAvailable", 100)
+        AssertRow(rpt.GET_RPT_STOCKONHAND(D, Branches(strB), 1).Tables(0).Rows(0), "QtyAvailable", 100)
+    End Sub
+
+    <Fact>
     Public Sub StockCardShowsTheMovementsOfTheRange()
         Dim strB As String = NewBranch("S"), strA As String = NewItem("A")
         Move(strB, strA, D.AddDays(-1), "GR", 100, 100)
