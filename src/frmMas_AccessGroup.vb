@@ -540,8 +540,10 @@ Public Class frmMas_AccessGroup
             If IsValid() = True Then
                 If SaveData() = True Then
                     MsgBox("Save Success", MsgBoxStyle.Information)
-                    ' A successful save returns to browse mode and reloads the selected row.
+                    ' A successful save returns to browse mode first, so that reloading the list
+                    ' does not run the rights grid's edit handlers.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
