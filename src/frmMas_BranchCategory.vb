@@ -328,6 +328,7 @@ Public Class frmMas_BranchCategory
                     MsgBox("Save Success", MsgBoxStyle.Information)
 
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
