@@ -366,6 +366,7 @@ Partial Public Class frmMas_Item
                     ' After a successful save, the form returns to browse mode and reloads the
                     ' selected row.
                     btnCancel_Click(btnCancel, Nothing)
+                    InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
