@@ -79,6 +79,7 @@ Partial Public Class frmMas_Promo
                 ' A successful save goes through Cancel to leave add/edit mode and show the saved
                 ' row again.
                 btnCancel_Click(btnCancel, Nothing)
+                Call InsertGrid()
             Else
                 MsgBox("Save Fail", MsgBoxStyle.Information)
                 Exit Sub
