@@ -64,6 +64,7 @@ Partial Public Class frmMas_Supplier
                     ' Cancel is reused to leave edit mode and reload the saved row from the grid,
                     ' so both paths end in the same state.
                     Call btnCancel_Click(btnCancel, Nothing)
+                    Call InsertGrid()
                 Else
                     MsgBox("Save Fail", MsgBoxStyle.Information)
                 End If
