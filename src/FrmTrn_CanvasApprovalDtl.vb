@@ -257,14 +257,7 @@ Public Class FrmTrn_CanvasApprovalDtl
                                 End If
                                 ' A row already built in this save for the same branch and item
                                 ' carries the newer balance.
-                                For m As Integer = j - 1 To 0 Step -1
-                                    If .Rows(m)("BranchID") = .Rows(j)("BranchID") AndAlso .Rows(m)("ItemID") = .Rows(j)("ItemID") Then
-                                        .Rows(j)("QtyLock") = .Rows(m)("QtyLock")
-                                        .Rows(j)("QtyBefore") = .Rows(m)("QtyAfter")
-                                        .Rows(j)("COGSBefore") = .Rows(m)("COGSAfter")
-                                        Exit For
-                                    End If
-                                Next
+                                pc_CarryStockFromBatch(dsPost2.Tables(0), j)
                                 ' Stock leaves the branch, so Qty is negative and in base units.
                                 ' With Qty 2 and Factor 12 it is -24.
                                 .Rows(j)("Qty") = -dsCanvas.Tables(0).Rows(l)("Qty") * Factor

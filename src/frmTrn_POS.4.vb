@@ -109,16 +109,8 @@ Partial Public Class frmTrn_POS
                             dtD.Rows(j).Item("QtyBefore") = dsST.Tables(0).Rows(0).Item("QtyAfter")
                             dtD.Rows(j).Item("COGSBefore") = dsST.Tables(0).Rows(0).Item("COGSAfter")
                         End If
-                        ' An earlier row of this return for the same item and branch carries on from its result.
-                        For k As Integer = j - 1 To 0 Step -1
-                            If dtD.Rows(k).Item("BranchID").ToString() = dtD.Rows(j).Item("BranchID").ToString() AndAlso _
-                               dtD.Rows(k).Item("ItemID").ToString() = dtD.Rows(j).Item("ItemID").ToString() Then
-                                dtD.Rows(j).Item("QtyLock") = dtD.Rows(k).Item("QtyLock")
-                                dtD.Rows(j).Item("QtyBefore") = dtD.Rows(k).Item("QtyAfter")
-                                dtD.Rows(j).Item("COGSBefore") = dtD.Rows(k).Item("COGSAfter")
-                                Exit For
-                            End If
-                        Next
+                        ' An earlier row of this batch for the same item and branch carries on from its result.
+                        pc_CarryStockFromBatch(dtD, j)
                         ' The return line Qty is already negative, so multiplying by -1 makes
                         ' stock go up. For example, a grid qty of 2 with factor 12 gives line Qty
                         ' -2 and movement Qty 24.
@@ -197,16 +189,8 @@ Partial Public Class frmTrn_POS
                             dtD.Rows(j).Item("QtyBefore") = dsST.Tables(0).Rows(0).Item("QtyAfter")
                             dtD.Rows(j).Item("COGSBefore") = dsST.Tables(0).Rows(0).Item("COGSAfter")
                         End If
-                        ' An earlier row of this return for the same item and branch carries on from its result.
-                        For k As Integer = j - 1 To 0 Step -1
-                            If dtD.Rows(k).Item("BranchID").ToString() = dtD.Rows(j).Item("BranchID").ToString() AndAlso _
-                               dtD.Rows(k).Item("ItemID").ToString() = dtD.Rows(j).Item("ItemID").ToString() Then
-                                dtD.Rows(j).Item("QtyLock") = dtD.Rows(k).Item("QtyLock")
-                                dtD.Rows(j).Item("QtyBefore") = dtD.Rows(k).Item("QtyAfter")
-                                dtD.Rows(j).Item("COGSBefore") = dtD.Rows(k).Item("COGSAfter")
-                                Exit For
-                            End If
-                        Next
+                        ' An earlier row of this batch for the same item and branch carries on from its result.
+                        pc_CarryStockFromBatch(dtD, j)
                         dtD.Rows(j).Item("Qty") = dsData3.Tables(0).Rows(i).Item("Qty") * dblUnitFactor
                         dtD.Rows(j).Item("COGS") = dblCOGSDoc
                         dtD.Rows(j).Item("QtyAfter") = dtD.Rows(j).Item("QtyBefore") + dtD.Rows(j).Item("Qty")

@@ -100,16 +100,8 @@ Partial Public Class frmTrn_POSPayment
                             dtD.Rows(pRow).Item("QtyBefore") = dsTmp2.Tables(0).Rows(0).Item("QtyAfter")
                             dtD.Rows(pRow).Item("COGSBefore") = dsTmp2.Tables(0).Rows(0).Item("COGSAfter")
                         End If
-                        ' An earlier row of this sale for the same item and branch carries on from its result.
-                        For j As Integer = pRow - 1 To 0 Step -1
-                            If dtD.Rows(j).Item("BranchID").ToString() = dtD.Rows(pRow).Item("BranchID").ToString() AndAlso _
-                               dtD.Rows(j).Item("ItemID").ToString() = dtD.Rows(pRow).Item("ItemID").ToString() Then
-                                dtD.Rows(pRow).Item("QtyLock") = dtD.Rows(j).Item("QtyLock")
-                                dtD.Rows(pRow).Item("QtyBefore") = dtD.Rows(j).Item("QtyAfter")
-                                dtD.Rows(pRow).Item("COGSBefore") = dtD.Rows(j).Item("COGSAfter")
-                                Exit For
-                            End If
-                        Next
+                        ' An earlier row of this batch for the same item and branch carries on from its result.
+                        pc_CarryStockFromBatch(dtD, pRow)
                         ' Negative because a sale takes stock out. For example, 2 boxes with
                         ' factor 12 give -24.
                         dtD.Rows(pRow).Item("Qty") = dsData2.Tables(0).Rows(i).Item("Qty") * pQty2Base * -1
@@ -233,16 +225,8 @@ Partial Public Class frmTrn_POSPayment
                             dtDSource.Rows(pRow).Item("QtyBefore") = dsTmp2.Tables(0).Rows(0).Item("QtyAfter")
                             dtDSource.Rows(pRow).Item("COGSBefore") = dsTmp2.Tables(0).Rows(0).Item("COGSAfter")
                         End If
-                        ' An earlier row of this sale for the same item and branch carries on from its result.
-                        For j As Integer = pRow - 1 To 0 Step -1
-                            If dtDSource.Rows(j).Item("BranchID").ToString() = dtDSource.Rows(pRow).Item("BranchID").ToString() AndAlso _
-                               dtDSource.Rows(j).Item("ItemID").ToString() = dtDSource.Rows(pRow).Item("ItemID").ToString() Then
-                                dtDSource.Rows(pRow).Item("QtyLock") = dtDSource.Rows(j).Item("QtyLock")
-                                dtDSource.Rows(pRow).Item("QtyBefore") = dtDSource.Rows(j).Item("QtyAfter")
-                                dtDSource.Rows(pRow).Item("COGSBefore") = dtDSource.Rows(j).Item("COGSAfter")
-                                Exit For
-                            End If
-                        Next
+                        ' An earlier row of this batch for the same item and branch carries on from its result.
+                        pc_CarryStockFromBatch(dtDSource, pRow)
                         ' Qty on a component row is taken as given on that row, in its own unit.
                         dtDSource.Rows(pRow).Item("Qty") = dsData3.Tables(0).Rows(i).Item("Qty") * pQty2Base * -1
                         dtDSource.Rows(pRow).Item("COGS") = U_dblCOGS

@@ -18,7 +18,6 @@ Partial Public Class frmTrn_POSTodaySales
         Dim blnHaveBOM As Boolean
         Dim blnMain As Boolean
         Dim dblUnitCost As Double
-        Dim intPrev As Integer
 
         ProcessPosted = False
 
@@ -121,12 +120,7 @@ Partial Public Class frmTrn_POSTodaySales
                                 .Rows(intRow).Item("QtyBefore") = ds2.Tables(0).Rows(0).Item("QtyAfter")
                                 .Rows(intRow).Item("COGSBefore") = ds2.Tables(0).Rows(0).Item("COGSAfter")
                             End If
-                            intPrev = FindLastBatchRow(dsPost2.Tables(0), intRow, .Rows(intRow).Item("BranchID"), .Rows(intRow).Item("ItemID"))
-                            If intPrev >= 0 Then
-                                .Rows(intRow).Item("QtyLock") = .Rows(intPrev).Item("QtyLock")
-                                .Rows(intRow).Item("QtyBefore") = .Rows(intPrev).Item("QtyAfter")
-                                .Rows(intRow).Item("COGSBefore") = .Rows(intPrev).Item("COGSAfter")
-                            End If
+                            pc_CarryStockFromBatch(dsPost2.Tables(0), intRow)
                             '***************************************************************************************
 
                             .Rows(intRow).Item("Qty") = dsData2.Tables(0).Rows(i).Item("Qty") * dblFactor * (-1)
@@ -302,12 +296,7 @@ Partial Public Class frmTrn_POSTodaySales
                                 .Rows(intRow).Item("QtyBefore") = ds2.Tables(0).Rows(0).Item("QtyAfter")
                                 .Rows(intRow).Item("COGSBefore") = ds2.Tables(0).Rows(0).Item("COGSAfter")
                             End If
-                            intPrev = FindLastBatchRow(dsPost2.Tables(0), intRow, .Rows(intRow).Item("BranchID"), .Rows(intRow).Item("ItemID"))
-                            If intPrev >= 0 Then
-                                .Rows(intRow).Item("QtyLock") = .Rows(intPrev).Item("QtyLock")
-                                .Rows(intRow).Item("QtyBefore") = .Rows(intPrev).Item("QtyAfter")
-                                .Rows(intRow).Item("COGSBefore") = .Rows(intPrev).Item("COGSAfter")
-                            End If
+                            pc_CarryStockFromBatch(dsPost2.Tables(0), intRow)
                             '***************************************************************************************
 
                             .Rows(intRow).Item("Qty") = dsData3.Tables(0).Rows(i).Item("Qty") * dblFactor * (-1)
@@ -352,16 +341,6 @@ Partial Public Class frmTrn_POSTodaySales
         ds = Nothing
         ds2 = Nothing
 
-    End Function
-
-    Private Function FindLastBatchRow(ByVal dt As DataTable, ByVal intBefore As Integer, ByVal objBranchID As Object, ByVal objItemID As Object) As Integer
-        Dim j As Integer
-        For j = intBefore - 1 To 0 Step -1
-            If Object.Equals(dt.Rows(j).Item("BranchID"), objBranchID) AndAlso Object.Equals(dt.Rows(j).Item("ItemID"), objItemID) Then
-                Return j
-            End If
-        Next
-        Return -1
     End Function
 
 End Class

@@ -123,6 +123,22 @@ Module modProcess
             End If
         End If
     End Function
+    ''' <summary>
+    ''' A stock movement row built earlier in the same batch for the same branch and item carries
+    ''' the newer balance, so row pi_intRow of pi_dt starts from its QtyLock, QtyAfter and COGSAfter.
+    ''' </summary>
+    Public Sub pc_CarryStockFromBatch(ByVal pi_dt As DataTable, ByVal pi_intRow As Integer)
+        For j As Integer = pi_intRow - 1 To 0 Step -1
+            If Object.Equals(pi_dt.Rows(j).Item("BranchID"), pi_dt.Rows(pi_intRow).Item("BranchID")) AndAlso _
+               Object.Equals(pi_dt.Rows(j).Item("ItemID"), pi_dt.Rows(pi_intRow).Item("ItemID")) Then
+                pi_dt.Rows(pi_intRow).Item("QtyLock") = pi_dt.Rows(j).Item("QtyLock")
+                pi_dt.Rows(pi_intRow).Item("QtyBefore") = pi_dt.Rows(j).Item("QtyAfter")
+                pi_dt.Rows(pi_intRow).Item("COGSBefore") = pi_dt.Rows(j).Item("COGSAfter")
+                Exit Sub
+            End If
+        Next
+    End Sub
+
 #End Region
 
 #Region "Populate DataSet"
