@@ -130,11 +130,7 @@ Partial Public Class frmTrn_PurchInvDetail
             End If
 
         Catch ex As Exception
-            If intItemRow >= 0 Then
-                Do While dsDataItemGR.Tables(0).Rows.Count > intItemRow
-                    dsDataItemGR.Tables(0).Rows.RemoveAt(dsDataItemGR.Tables(0).Rows.Count - 1)
-                Loop
-            End If
+            pc_RemoveRowsFrom(dsDataItemGR.Tables(0), intItemRow)
             If intHdrRow >= 0 AndAlso intHdrRow < dg1.RowCount Then dg1.Rows.RemoveAt(intHdrRow)
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False
@@ -231,11 +227,7 @@ Partial Public Class frmTrn_PurchInvDetail
             Return True
 
         Catch ex As Exception
-            If intItemRow >= 0 Then
-                Do While dsDataItemGR.Tables(0).Rows.Count > intItemRow
-                    dsDataItemGR.Tables(0).Rows.RemoveAt(dsDataItemGR.Tables(0).Rows.Count - 1)
-                Loop
-            End If
+            pc_RemoveRowsFrom(dsDataItemGR.Tables(0), intItemRow)
             If intHdrRow >= 0 AndAlso intHdrRow < dg1.RowCount Then dg1.Rows.RemoveAt(intHdrRow)
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False
@@ -356,11 +348,7 @@ Partial Public Class frmTrn_PurchInvDetail
             End If
 
         Catch ex As Exception
-            If intItemRow >= 0 Then
-                Do While dsDataItemPRet.Tables(0).Rows.Count > intItemRow
-                    dsDataItemPRet.Tables(0).Rows.RemoveAt(dsDataItemPRet.Tables(0).Rows.Count - 1)
-                Loop
-            End If
+            pc_RemoveRowsFrom(dsDataItemPRet.Tables(0), intItemRow)
             If intHdrRow >= 0 AndAlso intHdrRow < dg3.RowCount Then dg3.Rows.RemoveAt(intHdrRow)
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
             Return False

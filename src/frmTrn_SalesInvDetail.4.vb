@@ -100,11 +100,7 @@ Partial Public Class frmTrn_SalesInvDetail
                     dg1.Rows.RemoveAt(dg1.RowCount - 1)
                 End While
             End If
-            If intItemRows >= 0 Then
-                While dsDataItemDO.Tables(0).Rows.Count > intItemRows
-                    dsDataItemDO.Tables(0).Rows.RemoveAt(dsDataItemDO.Tables(0).Rows.Count - 1)
-                End While
-            End If
+            pc_RemoveRowsFrom(dsDataItemDO.Tables(0), intItemRows)
             Return False
         End Try
 
@@ -225,11 +221,7 @@ Partial Public Class frmTrn_SalesInvDetail
                     dg3.Rows.RemoveAt(dg3.RowCount - 1)
                 End While
             End If
-            If intItemRows >= 0 Then
-                While dsDataItemSRet.Tables(0).Rows.Count > intItemRows
-                    dsDataItemSRet.Tables(0).Rows.RemoveAt(dsDataItemSRet.Tables(0).Rows.Count - 1)
-                End While
-            End If
+            pc_RemoveRowsFrom(dsDataItemSRet.Tables(0), intItemRows)
             Return False
         End Try
 

@@ -123,6 +123,13 @@ Module modProcess
             End If
         End If
     End Function
+    ''' <summary>Removes the rows added to pi_dt after it held pi_intCount rows; -1 removes none.</summary>
+    Public Sub pc_RemoveRowsFrom(ByVal pi_dt As DataTable, ByVal pi_intCount As Integer)
+        Do While pi_intCount >= 0 AndAlso pi_dt.Rows.Count > pi_intCount
+            pi_dt.Rows.RemoveAt(pi_dt.Rows.Count - 1)
+        Loop
+    End Sub
+
     ''' <summary>
     ''' A stock movement row built earlier in the same batch for the same branch and item carries
     ''' the newer balance, so row pi_intRow of pi_dt starts from its QtyLock, QtyAfter and COGSAfter.
