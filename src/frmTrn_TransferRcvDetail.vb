@@ -175,7 +175,7 @@ Public Class frmTrn_TransferRcvDetail
                     ' When no row matches, SlocID is left as the template gave it.
                     dsSloc = oSloc.GET_SLOC("", cboSloc.Text)
                     If dsSloc.Tables(0).Rows.Count > 0 Then
-                        dTable.Rows(0)("SlocID") = dsSloc.Tables(0).Rows(0)("SlocID")
+                        dTable.Rows(count - 1)("SlocID") = dsSloc.Tables(0).Rows(0)("SlocID")
                     End If
                     '-------------------------------------------- generate SlocID based on selected SlocName
                     '----------------------------------------------------------------------------- modified 2010-03-16
