@@ -371,16 +371,21 @@ Public Class frmTrn_TransferView
 
                 ds = clsT.GET_TRANSFER1(dtpDate1.Value, dtpDate2.Value, "", "", "", "", "", "", Trim(txtSearch.Text), zStatus, False, False, "", False, True)
 
-                Dim pck As New OfficeOpenXml.ExcelPackage()
+                Using pck As New OfficeOpenXml.ExcelPackage()
                 Dim pck_wb As OfficeOpenXml.ExcelWorkbook = pck.Workbook
                 Dim ws As OfficeOpenXml.ExcelWorksheet
 
                 ' A new package has no worksheets, so the Add branch runs. The sheet name is the
-                ' search text twice joined by "-", which is just "-" when the search is empty.
+                ' search text twice joined by "-", which is just "-" when the search is empty, with
+                ' characters Excel rejects replaced by "_" and cut to 31 characters.
                 If pck_wb.Worksheets.Count > 0 Then
                     ws = pck_wb.Worksheets.Item(1)
                 Else
-                    ws = pck_wb.Worksheets.Add(Trim(txtSearch.Text) & "-" & Trim(txtSearch.Text))
+                    Dim zSheet As String = Trim(txtSearch.Text) & "-" & Trim(txtSearch.Text)
+                    For Each zCh As Char In ":\/?*[]"
+                        zSheet = zSheet.Replace(zCh, "_"c)
+                    Next
+                    ws = pck_wb.Worksheets.Add(Microsoft.VisualBasic.Left(zSheet, 31))
                 End If
 
 
@@ -409,6 +414,7 @@ Public Class frmTrn_TransferView
                     Next
                 Next
                 pck.SaveAs(New System.IO.FileInfo(SFD.FileName))
+                End Using
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
                 ' Opening the saved file is best effort; a failure here is ignored because the
                 ' file was already written.
