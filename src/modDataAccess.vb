@@ -77,6 +77,7 @@ Module modDataAccess
                 Return False
             End If
         Catch ex As Exception
+            If Not IsNothing(sr) Then sr.Close()
             Return False
         End Try
     End Function
@@ -181,6 +182,7 @@ Module modDataAccess
                 Return True
             End If
         Catch ex As Exception
+            If Not IsNothing(sr) Then sr.Close()
             Return False
         End Try
     End Function
