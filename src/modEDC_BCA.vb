@@ -289,11 +289,13 @@ Module modEDC_BCA
                     bca_ReadBuffer(ptrBuffer)
                 End While
                 comPort.Write(reqstr2)
-                ' Polls every 100 ms, with no overall limit, until at least one byte arrives.
-                While ptrBuffer < 1
+                ' Polls every 100 ms until at least one byte arrives or the read timeout has passed.
+                Dim deadline As Date = Date.Now.AddMilliseconds(comPort.ReadTimeout)
+                While ptrBuffer < 1 And Date.Now < deadline
                     bca_ReadPort()
                     If ptrBuffer < 1 Then Threading.Thread.Sleep(100)
                 End While
+                If ptrBuffer < 1 Then Return False
                 If dataBuffer(0) = 6 Then 'Chr(6) ACK Positif
                     bca_ReadBuffer(1) 'baca ACK nya n taruh buffer
                     Return True
@@ -329,9 +331,9 @@ Module modEDC_BCA
                 ' The two BCD length bytes read as hex give the decimal length: 01 50 gives
                 ' "0150", so 150.
                 Length = ToHex(Mid(resstr, 2, 2))
-                While ptrBuffer < Length
+                While ptrBuffer < Length + 2
                     bca_ReadPort()
-                    If ptrBuffer < Length Then Threading.Thread.Sleep(100)
+                    If ptrBuffer < Length + 2 Then Threading.Thread.Sleep(100)
                 End While
                 ' Body plus the ETX and LRC bytes.
                 resstr = bca_ReadBuffer(Length + 2)
@@ -343,7 +345,7 @@ Module modEDC_BCA
 
                     ' Fields are cut from fixed 1-based positions in the body; Trim drops the
                     ' padding.
-                    res_BCA.Version = ToHex(Val(Mid(resstr, 1, 2)))
+                    res_BCA.Version = ToHex(Mid(resstr, 1, 1))
                     res_BCA.TransType = Trim(Mid(resstr, 2, 2))
                     res_BCA.TransAmount = Trim(Mid(resstr, 4, 12))
                     res_BCA.OtherAmount = Trim(Mid(resstr, 16, 12))
@@ -351,7 +353,7 @@ Module modEDC_BCA
                     res_BCA.ExpDate = Trim(Mid(resstr, 47, 4))
                     res_BCA.RespCode = Trim(Mid(resstr, 51, 2))
                     ' RespText is set here, not read from the frame.
-                    If res_BCA.RespCode <> "00" Then res_BCA.RespText = "Connecting to EDC failed, please reconnect!"
+                    If res_BCA.RespCode <> "00" Then res_BCA.RespText = "Transaction declined by EDC."
                     res_BCA.RRN = Trim(Mid(resstr, 53, 12))
                     res_BCA.ApprovalCode = Trim(Mid(resstr, 65, 6))
                     res_BCA.TransDate = Trim(Mid(resstr, 71, 8))
@@ -384,7 +386,7 @@ Module modEDC_BCA
         req_BCA.Version = "1"
         req_BCA.TransType = TRX_SALE
         ' Amount is sent in hundredths, so 125.75 becomes 12575.
-        req_BCA.TransAmount = CDbl(Amount * 100)
+        req_BCA.TransAmount = CDbl(Math.Round(Amount * 100))
         req_BCA.InvoiceNo = InvNo
         If bca_Connect() = False Then Return False
         If bca_SendRequest(req_BCA) Then Return True

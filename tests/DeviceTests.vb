@@ -54,6 +54,7 @@ Public Class DeviceTests
         Assert.Equal("", Trim(res(1)))
         Assert.Equal("", res(0))
         Assert.StartsWith("[51]", res(2))
+        Assert.Contains("declined", res(2))
     End Sub
 
     <Fact>
