@@ -128,9 +128,11 @@ Module modEDC_Mandiri
                 End While
                 comPort.Write(s)
 
-                ' Polls every 100 ms until at least one byte has arrived.
+                ' Polls every 100 ms until at least one byte has arrived or the read timeout has passed.
+                Dim waitTimer As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
                 While ptrBuffer < 1
                     Mandiri_ReadPort()
+                    If ptrBuffer < 1 And waitTimer.ElapsedMilliseconds >= comPort.ReadTimeout Then Return False
                     If ptrBuffer < 1 Then Threading.Thread.Sleep(100)
                 End While
 
@@ -159,21 +161,22 @@ Module modEDC_Mandiri
             ' The six header bytes are dropped. The body runs up to the first byte 3, which is
             ' left in the buffer.
             If ptrBuffer >= 6 And dataBuffer(0) = 2 Then
-                Mandiri_ReadBuffer(6)
-
-                dataLen = 0
-                For i = 0 To dataBuffer.Length - 1
+                dataLen = -1
+                For i = 6 To ptrBuffer - 1
                     If dataBuffer(i) = &H3 Then
-                        dataLen = i
+                        dataLen = i - 6
                         Exit For
                     End If
                 Next
+                If dataLen < 0 Then Return False
+
+                Mandiri_ReadBuffer(6)
 
                 dataStr = Mandiri_ReadBuffer(dataLen)
                 Dim strList As String() = dataStr.Split("|"c)
 
-                ' Fewer than 13 pipe-separated fields is answered with byte 21. This includes an
-                ' empty body when no byte 3 was found.
+                ' Fewer than 13 pipe-separated fields is answered with byte 21. A reply whose byte 3
+                ' has not arrived yet is left unread until a later call.
                 If strList.Length >= 13 Then
                     comPort.Write(Chr(6))
 
