@@ -136,10 +136,12 @@ Module modEDC_PTM
                 End While
 
                 comPort.Write(sf)
-                While ptrBuffer < 1
+                Dim ackWait As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                While ptrBuffer < 1 AndAlso ackWait.ElapsedMilliseconds < comPort.ReadTimeout
                     ptm_ReadPort()
                     If ptrBuffer < 1 Then Threading.Thread.Sleep(100)
                 End While
+                If ptrBuffer < 1 Then Exit For
 
                 If dataBuffer(0) = 6 Then
                     ptm_ReadBuffer(1)
@@ -172,8 +174,9 @@ Module modEDC_PTM
                     ' back empty and its bytes stay buffered.
                     res_ptm.refCode = ptm_ReadBuffer(20)
                     res_ptm.binNumber = ptm_ReadBuffer(16)
+                    Dim rawBin As String = res_ptm.binNumber
                     ' Blank or non-numeric card fields become sixteen zeros, and the checksum
-                    ' below is built from the replaced value.
+                    ' below is built from the card field as received.
                     If res_ptm.binNumber.Trim.Length = 0 Then
                         res_ptm.binNumber = "0000000000000000"
                     End If
@@ -187,7 +190,7 @@ Module modEDC_PTM
                     Dim tmp As String = res_ptm.transactionType &
                         res_ptm.status &
                         res_ptm.refCode &
-                        res_ptm.binNumber
+                        rawBin
                     lrcStr = lrc2(tmp)
 
                 Else
