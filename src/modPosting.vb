@@ -68,10 +68,10 @@ Module modPosting
                                     dtStockMovement.Rows(j)("COGSBefore") = 0
                                     dsLastStockMovement = objSystem.GET_LASTSTOCKMOVEMENT(dtStockMovement.Rows(j)("BranchID"), dtStockMovement.Rows(j)("ItemID"), False)
                                     If dsLastStockMovement.Tables(0).Rows.Count > 0 Then
-                                        ' Subtracts the document quantity from the last running
+                                        ' Subtracts the base-unit quantity from the last running
                                         ' lock, releasing what this transfer held locked at the
                                         ' sending branch.
-                                        dtStockMovement.Rows(j)("QtyLock") = dsLastStockMovement.Tables(0).Rows(0)("QtyLock") - dsTransfer2.Tables(0).Rows(j)("Qty")
+                                        dtStockMovement.Rows(j)("QtyLock") = dsLastStockMovement.Tables(0).Rows(0)("QtyLock") - dsTransfer2.Tables(0).Rows(j)("Qty") * decFactorDoc
                                         dtStockMovement.Rows(j)("QtyBefore") = dsLastStockMovement.Tables(0).Rows(0)("QtyAfter")
                                         dtStockMovement.Rows(j)("COGSBefore") = dsLastStockMovement.Tables(0).Rows(0)("COGSAfter")
                                     End If
@@ -128,8 +128,8 @@ Module modPosting
             dsLastStockMovement = Nothing
             dsTransactionTemplate = Nothing
             dsStockMovementTemplate = Nothing
-            ' On any error the message is shown, and the function returns whatever value was last
-            ' assigned.
+            ' On any error the message is shown, and the function returns False.
+            CheckAndProcessPostedUnLockTransfer = False
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ERROR")
         End Try
     End Function
@@ -183,11 +183,12 @@ Module modPosting
             i += 1
         Next
         sql2 = imex_InsertCheckJoin(tableName, arr(0), sql1, pkField, pkField2)
-        ' Errors in the final batch are ignored and True is always returned. Errors in earlier
+        ' Errors in the final batch return False. Errors in earlier
         ' batches are not caught here.
         Try
             da_ExecSQL(sql2)
         Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function

@@ -81,6 +81,18 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub TransferReceivedAtAnotherStoreReleasesTheSendersLockInBaseUnits()
+        Dim strItem As String = NewItem("A", 100, 1000)
+        Assert.True(da_ExecSQL("INSERT INTO I_ItemUnit (ItemId, UOM, Factor) VALUES (" & pc_StrToSQL(strItem) & ", 'BOX', 12)"))
+        Dim strNo As String = SendTransfer(NewBranch("R"), strItem, 2, "", True, "BOX")
+        AssertStock(G_strBranchID, strItem, 100, 24, 76)
+        ' The receipt comes back from the other store by synchronization, without the release.
+        Assert.True(da_ExecSQL("UPDATE T_Transfer SET TransTerimaDate=" & pc_StrToSQL(m_dtToday) & " WHERE TransNo=" & pc_StrToSQL(strNo)))
+        Assert.True(CheckAndProcessPostedUnLockTransfer(True))
+        AssertStock(G_strBranchID, strItem, 76, 0, 76)
+    End Sub
+
+    <Fact>
     Public Sub RequestItemIsOfferedToTheSupplyingBranchUntilATransferTakesIt()
         ' The request is made at the requesting branch, addressed to the supplying one.
         Dim strSupplier As String = NewBranch("P")
@@ -397,11 +409,11 @@ Public Class InventoryTests
 #Region "Documents as the detail forms save them"
     ''' <summary>frmTrn_TransferSendDetail: saved, then (with pi_blnPost) posted in Edit, which locks the quantity.</summary>
     Private Function SendTransfer(ByVal pi_strTo As String, ByVal pi_strItem As String, ByVal pi_dblQty As Double,
-                                  ByVal pi_strPBNo As String, Optional ByVal pi_blnPost As Boolean = True) As String
+                                  ByVal pi_strPBNo As String, Optional ByVal pi_blnPost As Boolean = True, Optional ByVal pi_strUOM As String = "PCS") As String
         Dim strNo As String = DocNo("T_Transfer", "TransNo", "-TS-")
         Dim dsHead As DataSet = Fill("T_Transfer", "TransNo,TransDate,BranchIDKirim,BranchNameKirim,BranchIDTerima,BranchNameTerima,PBNo,DeliveryBy,VehicleNo,Amount,Remark,StsPosted,EntryUser,EntryDate,UpdateUser,UpdateDate",
                                      {strNo, m_dtToday, G_strBranchID, G_strBranchNm, pi_strTo, "BRANCH " & pi_strTo, pi_strPBNo, "DRIVER", "B 1234", pi_dblQty * 1000, "", 0, UserID, Now, UserID, Now})
-        Dim dsLine As DataSet = Fill("T_TransferDetail", "TransNo,ItemID,ItemName,Qty,UOM,COGS,SubTotal,ExpireDate", {strNo, pi_strItem, "ITEM A", pi_dblQty, "PCS", 1000, pi_dblQty * 1000, m_dtToday.AddYears(1)})
+        Dim dsLine As DataSet = Fill("T_TransferDetail", "TransNo,ItemID,ItemName,Qty,UOM,COGS,SubTotal,ExpireDate", {strNo, pi_strItem, "ITEM A", pi_dblQty, pi_strUOM, 1000, pi_dblQty * 1000, m_dtToday.AddYears(1)})
         Assert.True(trn.INSERT_TRANSFER(dsHead, dsLine))
         If pi_blnPost Then
             MarkPosted(dsHead)
