@@ -511,6 +511,7 @@ Partial Module modPrintStruk
                     For i = 0 To .Rows.Count - 1
                         If .Rows(i).Item("PaymentMethod") = "EDC" Then
                             If l_blnisSearch = False Then
+                                l_blnisSearch = True
                                 l_Row += 25
                                 e.Graphics.DrawString("Bank Receive", l_SmallFont, System.Drawing.Brushes.Black, l_Int, l_Row)
 
@@ -697,6 +698,7 @@ Partial Module modPrintStruk
                     l_strItemNm = ""
                     l_strQty = ""
                 End If
+                l_objFormat.Dispose()
             End If
 
             ' Adds ReceiptRowAfter rows of 15, so 3 gives 45, and then prints "-" at x 0 to end
@@ -739,6 +741,12 @@ Partial Module modPrintStruk
             ' Missing columns, null values, a missing logo file or a failed lookup all end here as
             ' False, with no further detail.
             Return False
+        Finally
+            If l_objImage IsNot Nothing Then l_objImage.Dispose()
+            If l_imgLogoCom IsNot Nothing Then l_imgLogoCom.Dispose()
+            l_VarFont.Dispose()
+            l_VarBoldFont.Dispose()
+            l_SmallFont.Dispose()
         End Try
 
     End Function
