@@ -287,6 +287,7 @@ Partial Module modPrintStruk
                             If Not (objExit) Then
                                 rowTotalY = rowTotalY + 25
                                 e.Graphics.DrawString("Bank Receive", drawFontItem, Brushes.Black, rowTotalX, rowTotalY)
+                                objExit = True
                             End If
                             rowTotalY = rowTotalY + 15
                             strLine = Trim(.Rows(i).Item("CardType")) + " - " + Trim(.Rows(i).Item("CardNo"))
@@ -393,6 +394,13 @@ Partial Module modPrintStruk
             ' Any exception, such as a missing column or a failed query, returns False. Anything
             ' already drawn on the page stays there.
             PS_PrintReceiptBPP = False
+        Finally
+            drawFont.Dispose()
+            drawFontDesc.Dispose()
+            drawFontItem.Dispose()
+            If strFont IsNot Nothing Then
+                strFont.Dispose()
+            End If
         End Try
     End Function
 
