@@ -111,6 +111,7 @@ Partial Module modPrintStruk
                     100 * img.Height / img.VerticalResolution)
                     ptPic = New PointF((dblPageWidth - szPic.Width - 30) / 2, (dblRow))
                     e.Graphics.DrawImage(img, ptPic)
+                    img.Dispose()
 
                     intCell = 0
                     dblRow = dblRow + szPic.Height + 20
@@ -133,6 +134,7 @@ Partial Module modPrintStruk
                 strStruk2R = G_strCompanyAddr
                 dblRow = dblRow + 25
                 e.Graphics.DrawString(strStruk2R, m_fntBy8, Brushes.Black, 125, dblRow, StringFormatJam)
+                StringFormatJam.Dispose()
 
                 '4. Print POSDATE
                 dblRow = dblRow + 30
@@ -464,6 +466,7 @@ Partial Module modPrintStruk
                             If Not blnWTrans Then
                                 dblRow = dblRow + 25
                                 e.Graphics.DrawString("Bank Receive", m_fntBy8, Brushes.Black, intCell, dblRow)
+                                blnWTrans = True
                             End If
 
                             dblRow = dblRow + 15
@@ -592,6 +595,10 @@ Partial Module modPrintStruk
             ' Any exception, such as a missing column, a DBNull conversion or an unreadable logo
             ' file, ends printing with False. Whatever was already drawn stays on the page.
             Return False
+        Finally
+            m_strFontBy15.Dispose()
+            m_fntBy15.Dispose()
+            m_fntBy8.Dispose()
         End Try
     End Function
 #End Region
