@@ -50,8 +50,8 @@ Partial Module modPrintStruk
                 ' If the user is not found, the name part stays empty, but EntryUser from the
                 ' header is still printed in brackets.
                 If lr1_dstUser.Tables(0).Rows.Count > 0 Then
-                    ls_strCashierName = lr1_dstUser.Tables(0).Rows(0).Item("UserId")
-                    ls_strCashierID = lr1_dstUser.Tables(0).Rows(0).Item("Username")
+                    ls_strCashierName = lr1_dstUser.Tables(0).Rows(0).Item("Username")
+                    ls_strCashierID = lr1_dstUser.Tables(0).Rows(0).Item("UserId")
                 End If
 
                 ls_strEntryUser = lr1_dstHeader.Tables(0).Rows(0).Item("EntryUser")
@@ -332,6 +332,11 @@ Partial Module modPrintStruk
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            lr1_fntString.Dispose()
+            ls_fntString2.Dispose()
+            ls_fntSmallString.Dispose()
+            If f IsNot Nothing Then f.Dispose()
         End Try
 
     End Function
