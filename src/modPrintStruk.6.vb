@@ -66,6 +66,7 @@ Partial Module modPrintStruk
                 ' This centres the logo within pw and then shifts it 15 units to the left.
                 Dim ulCorner As New PointF((pw - adjustedSize.Width - 30) / 2, h)
                 e.Graphics.DrawImage(image1, ulCorner)
+                image1.Dispose()
                 h += 110
 
                 ' Removes the "REG 1 - " to "REG 7 - " prefixes wherever they occur in the branch
@@ -192,6 +193,10 @@ Partial Module modPrintStruk
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            drawFont.Dispose()
+            drawFontReceipt.Dispose()
+            drawFontSmall.Dispose()
         End Try
     End Function
 
