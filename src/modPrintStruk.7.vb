@@ -774,6 +774,12 @@ Partial Module modPrintStruk
             ' Any exception, such as a failed query or a missing column, returns False. Lines
             ' drawn before the failure stay on the page.
             PS_PrintClosing = False
+        Finally
+            PNormal.Dispose()
+            PHead02.Dispose()
+            PTitle10.Dispose()
+            PTitle10B.Dispose()
+            PTitle09.Dispose()
         End Try
     End Function
 End Module
