@@ -161,6 +161,8 @@ Partial Module modPrintStruk
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            PS_DisposeAll(m_Header, m_Value, m_ValueTitleSub, m_ValueSummary, m_ValueFooter)
         End Try
     End Function
 
@@ -293,6 +295,8 @@ Partial Module modPrintStruk
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            PS_DisposeAll(m_Header, m_Value, m_ValueTitleSub, m_ValueSummary, m_ValueFooter)
         End Try
     End Function
 
@@ -382,9 +386,18 @@ Partial Module modPrintStruk
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            PS_DisposeAll(m_ValuePrice, m_ValuePriceBold, m_Value, m_ValueBarCode128, m_ValueSmall, m_ValueFooter)
         End Try
     End Function
 
 #End Region
+
+    ''' <summary>Disposes the fonts that one page print created.</summary>
+    Private Sub PS_DisposeAll(ByVal ParamArray pi_objFonts() As Font)
+        For Each objFont As Font In pi_objFonts
+            objFont.Dispose()
+        Next
+    End Sub
 
 End Module
