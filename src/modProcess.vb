@@ -349,8 +349,8 @@ Module modProcess
         Dim lngTotalX As Integer
         Dim GetString As String
         If pi_intX > 26 Then
-            lngTotalX = pi_intX - 26
-            GetString = "A" & Chr(lngTotalX + 65 - 1)
+            lngTotalX = (pi_intX - 1) \ 26
+            GetString = pc_GetExcelX(lngTotalX) & Chr((pi_intX - 1) Mod 26 + 65)
         Else
             GetString = Chr(pi_intX + 65 - 1)
         End If
