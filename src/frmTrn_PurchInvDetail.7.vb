@@ -36,12 +36,12 @@ Partial Public Class frmTrn_PurchInvDetail
                 'update price in dataset
                 For k = 0 To dsDataItemGR.Tables(0).Rows.Count - 1
                     If chkTaxInclude.Checked = True Then
-                        ' Checking strips a fixed 10 percent, e.g. 110 * 100 / 110 = 100.
+                        ' Checking strips the supplier's rate, e.g. at 10 percent 110 * 100 / 110 = 100.
                         ' Unchecking adds it back, 100 + 10 = 110, so the two branches undo each
                         ' other on repeated clicks.
-                        dsDataItemGR.Tables(0).Rows(k)("Price") = CDbl(dsDataItemGR.Tables(0).Rows(k)("Price")) * 100 / 110
+                        dsDataItemGR.Tables(0).Rows(k)("Price") = CDbl(dsDataItemGR.Tables(0).Rows(k)("Price")) * 100 / (100 + m_dblSupplierTaxRate)
                     Else
-                        dsDataItemGR.Tables(0).Rows(k)("Price") = CDbl(dsDataItemGR.Tables(0).Rows(k)("Price") + ((dsDataItemGR.Tables(0).Rows(k)("Price") * 10) / 100))
+                        dsDataItemGR.Tables(0).Rows(k)("Price") = CDbl(dsDataItemGR.Tables(0).Rows(k)("Price") + ((dsDataItemGR.Tables(0).Rows(k)("Price") * m_dblSupplierTaxRate) / 100))
                     End If
 
                     ' Discount and total must be recomputed from the new price before being
@@ -54,9 +54,9 @@ Partial Public Class frmTrn_PurchInvDetail
 
                 For l = 0 To dsDataItemPRet.Tables(0).Rows.Count - 1
                     If chkTaxInclude.Checked = True Then
-                        dsDataItemPRet.Tables(0).Rows(l)("Price") = CDbl(dsDataItemPRet.Tables(0).Rows(l)("Price")) * 100 / 110
+                        dsDataItemPRet.Tables(0).Rows(l)("Price") = CDbl(dsDataItemPRet.Tables(0).Rows(l)("Price")) * 100 / (100 + m_dblSupplierTaxRate)
                     Else
-                        dsDataItemPRet.Tables(0).Rows(l)("Price") = CDbl(dsDataItemPRet.Tables(0).Rows(l)("Price") + ((dsDataItemPRet.Tables(0).Rows(l)("Price") * 10) / 100))
+                        dsDataItemPRet.Tables(0).Rows(l)("Price") = CDbl(dsDataItemPRet.Tables(0).Rows(l)("Price") + ((dsDataItemPRet.Tables(0).Rows(l)("Price") * m_dblSupplierTaxRate) / 100))
                     End If
 
                     ' Return lines carry a single discount rate, so the second rate is passed as
