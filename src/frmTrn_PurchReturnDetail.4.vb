@@ -314,6 +314,7 @@ Partial Public Class frmTrn_PurchReturnDetail
                 lblUOMAdd.Text = ""
                 lblAdd_QtySisa.Text = Format(0, "#,##0")
                 lblAdd_Price.Text = Format(0, "#,##0")
+                lblAdd_DiscAmt.Text = Format(0, "#,##0")
                 lblAdd_SubTotal.Text = Format(0, "#,##0")
 
                 txtItemIDAdd.Focus()
