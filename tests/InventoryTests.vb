@@ -238,13 +238,10 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub CanvassingReceivePostedAddsTheLoadAtTheReceiver()
-        Dim strFrom As String = G_strBranchID
         Dim strTo As String = NewBranch("R")
         Dim strItem As String = NewItem("A", 100, 1000)
-        Dim strLoadNo As String = LoadCanvas(strTo, strItem, 10)
-        G_strBranchID = strTo
-        G_strBranchNm = "BRANCH " & strTo
-        ReceiveCanvas(strLoadNo, strFrom, strItem, 10)
+        Dim strLoadNo As String = ""
+        LoadAndReceiveCanvas(strTo, strItem, strLoadNo)
         AssertStock(strTo, strItem, 10, 0, 10)
         Assert.Equal(1000.0, CDbl(Stock(strTo, strItem)("COGSAfter")))
     End Sub
@@ -254,11 +251,8 @@ Public Class InventoryTests
         Dim strFrom As String = G_strBranchID
         Dim strTo As String = NewBranch("R")
         Dim strItem As String = NewItem("A", 100, 1000)
-        Dim strLoadNo As String = LoadCanvas(strTo, strItem, 10)
-        G_strBranchID = strTo
-        G_strBranchNm = "BRANCH " & strTo
-        Dim strCanvasNo As String = ReceiveCanvas(strLoadNo, strFrom, strItem, 10)
-        G_strBranchID = strFrom
+        Dim strLoadNo As String = ""
+        Dim strCanvasNo As String = LoadAndReceiveCanvas(strTo, strItem, strLoadNo)
 
         ' FrmTrn_CanvasApprovalDtl: the receipts of the load, approved with one movement per line
         ' out of the sending branch (ProcessPosted), and the load closed (StsPosted 2).
@@ -280,11 +274,8 @@ Public Class InventoryTests
         Dim strFrom As String = G_strBranchID
         Dim strTo As String = NewBranch("R")
         Dim strItem As String = NewItem("A", 100, 1000)
-        Dim strLoadNo As String = LoadCanvas(strTo, strItem, 10)
-        G_strBranchID = strTo
-        G_strBranchNm = "BRANCH " & strTo
-        Dim strCanvasNo As String = ReceiveCanvas(strLoadNo, strFrom, strItem, 10)
-        G_strBranchID = strFrom
+        Dim strLoadNo As String = ""
+        Dim strCanvasNo As String = LoadAndReceiveCanvas(strTo, strItem, strLoadNo)
         Assert.True(da_ExecSQL("INSERT INTO T_CanvassingDetail (CanvassingNo, ItemID, ItemName, Qty, UOM, COGS, SubTotal) VALUES (" &
                                pc_StrToSQL(strCanvasNo) & ", " & pc_StrToSQL(strItem) & ", 'ITEM A', 5, 'PCS', 1000, 5000)"))
 
@@ -466,6 +457,17 @@ Public Class InventoryTests
         MarkPosted(dsHead)
         Assert.True(trn.UPDATE_CANVASLOAD(dsHead, dsLine, dsPost(0), dsPost(1), dsBranch))
         Return strNo
+    End Function
+
+    ''' <summary>A load of 10 to pi_strTo, received there; the sender stays the current branch.</summary>
+    Private Function LoadAndReceiveCanvas(ByVal pi_strTo As String, ByVal pi_strItem As String, ByRef po_strLoadNo As String) As String
+        Dim strFrom As String = G_strBranchID
+        po_strLoadNo = LoadCanvas(pi_strTo, pi_strItem, 10)
+        G_strBranchID = pi_strTo
+        G_strBranchNm = "BRANCH " & pi_strTo
+        LoadAndReceiveCanvas = ReceiveCanvas(po_strLoadNo, strFrom, pi_strItem, 10)
+        G_strBranchID = strFrom
+        G_strBranchNm = "BRANCH " & strFrom
     End Function
 
     ''' <summary>FrmTrn_CanvasSendDetail at the receiving branch: Add from the load, then Edit with Posted ticked.</summary>

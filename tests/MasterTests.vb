@@ -42,6 +42,13 @@ Public Class MasterTests
                    "StsSO", 1, "StatusItem", status)
     End Function
 
+    ''' <summary>A customer as frmMas_Customer.SaveData fills it, with a credit limit of 1,000,000.</summary>
+    Private Function CustomerRow(ByVal cust As String) As DataSet
+        Return Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
+                   "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
+                   "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
+    End Function
+
     Private Shared Function UnitRow(ByVal ds As DataSet, ByVal item As String, ByVal uom As String, ByVal factor As Double) As DataSet
         Return Add(ds, "ItemId", item, "UOM", uom, "Factor", factor, "Length", 0, "Width", 0, "Height", 0, "SizeUnit", "",
                    "Netto", 0, "Bruto", 0, "WeightUnit", "")
@@ -420,9 +427,7 @@ Public Class MasterTests
     <Fact>
     Public Sub CustomerEditSavesTheEditedDetails()
         Dim cust As String = K & "C"
-        Dim CustRow As DataSet = Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
-                                     "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
-                                     "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
+        Dim CustRow As DataSet = CustomerRow(cust)
         Try
             Assert.True(M.INSERT_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
             CustRow.Tables(0).Rows(0)("CustomerName") = "Renamed " & K
@@ -439,9 +444,7 @@ Public Class MasterTests
     <Fact>
     Public Sub CustomerIsSavedWithItsBranchesAndEditReplacesTheBranches()
         Dim cust As String = K & "C"
-        Dim CustRow As DataSet = Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
-                                     "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
-                                     "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
+        Dim CustRow As DataSet = CustomerRow(cust)
         Try
             Assert.True(M.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
             Assert.Equal(1, N(M.GET_CUSTOMER(cust)))
