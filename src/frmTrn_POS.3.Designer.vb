@@ -1,4 +1,0 @@
-Partial Class frmTrn_POS
-    Inherits System.Windows.Forms.Form
-
-End Class
