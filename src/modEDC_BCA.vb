@@ -386,7 +386,7 @@ Module modEDC_BCA
         req_BCA.Version = "1"
         req_BCA.TransType = TRX_SALE
         ' Amount is sent in hundredths, so 125.75 becomes 12575.
-        req_BCA.TransAmount = CDbl(Math.Round(Amount * 100))
+        req_BCA.TransAmount = Math.Round(Amount * 100)
         req_BCA.InvoiceNo = InvNo
         If bca_Connect() = False Then Return False
         If bca_SendRequest(req_BCA) Then Return True
