@@ -1,7 +1,7 @@
 Partial Public Class clsReport
 
     ''' <summary>Days of sales and outbound movement that the stock cover figures average over.</summary>
-    Private Const RPT_AVG_DAYS As Integer = 30
+    Friend Const RPT_AVG_DAYS As Integer = 30
 
     ''' <summary>
     ''' Stock on hand per branch and item at pi_dtDate (the last posted movement on or before that

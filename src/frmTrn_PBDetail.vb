@@ -174,7 +174,7 @@ Public Class frmTrn_PBDetail
                 Dim dblSOH As Double = 0, dblAvg As Double = 0, dblLead As Double = 0
                 dsTemp = objSystem.GET_LASTSTOCKMOVEMENT(G_strBranchID, Trim(txtItemID.Text))
                 If dsTemp.Tables(0).Rows.Count > 0 Then dblSOH = pc_FixNull(dsTemp.Tables(0).Rows(0).Item("QtyAvailable"), 0)
-                dblAvg = (New clsTransaction).GET_ITEMAVGDAY(G_strBranchID, Trim(txtItemID.Text), 30)
+                dblAvg = (New clsTransaction).GET_ITEMAVGDAY(G_strBranchID, Trim(txtItemID.Text), clsReport.RPT_AVG_DAYS)
                 dsTemp = objMaster.GET_BRANCH1(Trim(txtToBranchID.Text))
                 If Trim(txtToBranchID.Text) <> "" AndAlso dsTemp.Tables(0).Rows.Count > 0 Then dblLead = pc_FixNull(dsTemp.Tables(0).Rows(0).Item("LeadTime"), 0)
                 lblCapSOH.Text = Format(dblSOH, "#,##0")
