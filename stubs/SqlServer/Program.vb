@@ -115,8 +115,8 @@ Module Program
         ch.EnvChangeBytes(7, TdsChannel.Collation, New Byte() {})
         ch.EnvChange(2, "us_english", "")
         ch.LoginAck(If(ver > &H74000004UI, &H74000004UI, ver))
-        If pkt < 512 OrElse pkt > 32767 Then pkt = 4096
-        ch.EnvChange(4, pkt.ToString(), "4096")
+        If pkt < 512 OrElse pkt > 32767 Then pkt = ch.PacketSize
+        ch.EnvChange(4, pkt.ToString(), ch.PacketSize.ToString())
         ch.Done(&HFD, 0, 0, 0)
         ch.Flush()
         ch.PacketSize = pkt

@@ -122,8 +122,7 @@ Public Class Session
 
     Public Sub SqlBatch(text As String)
         Dim ctx As New Ctx
-        Dim ok = RunBatch(text, ctx)
-        Chan.Done(&HFD, If(ok, 0, TdsChannel.DONE_ERROR), 0, 0)
+        Chan.Done(&HFD, If(RunBatch(text, ctx), 0, TdsChannel.DONE_ERROR), 0, 0)
     End Sub
 
     ''' <summary>Parses and runs a batch; errors are sent as ERROR tokens. Returns False on error.</summary>
@@ -134,8 +133,7 @@ Public Class Session
                 If tk.IsName AndAlso Not ctx.Names.ContainsKey(tk.L) Then ctx.Names(tk.L) = tk.Text
             Next
             Dim i = 0
-            Dim stmts = ParseList(toks, i, toks.Count, False, text)
-            RunList(stmts, ctx)
+            RunList(ParseList(toks, i, toks.Count, False, text), ctx)
             Return True
         Catch ex As Exception
             SendError(ex)
@@ -207,8 +205,7 @@ Public Class Session
                     For Each p In pars
                         args.Add((If(p.Item1 = "", Nothing, p.Item1), p.Item2))
                     Next
-                    Dim rv = CallProc(proc, args, Nothing, ctx)
-                    Chan.ReturnStatus(rv)
+                    Chan.ReturnStatus(CallProc(proc, args, Nothing, ctx))
                 End If
             Catch ex As Exception
                 SendError(ex) : ok = False
@@ -634,14 +631,12 @@ Public Class Session
         End If
         Dim s = Subst(t, ctx)
         s.Insert(0, New Tok(TK.Word, "SELECT"))
-        Dim v = Scalar(Tr(s, 0, s.Count))
-        Return If(v, DBNull.Value)
+        Return If(Scalar(Tr(s, 0, s.Count)), DBNull.Value)
     End Function
 
     Private Function EvalCond(t As List(Of Tok), ctx As Ctx) As Boolean
         Dim s = Subst(t, ctx)
-        Dim v = Scalar("SELECT CASE WHEN " & Tr(s, 0, s.Count) & " THEN 1 ELSE 0 END")
-        Return Convert.ToInt32(v) = 1
+        Return Convert.ToInt32(Scalar("SELECT CASE WHEN " & Tr(s, 0, s.Count) & " THEN 1 ELSE 0 END")) = 1
     End Function
 
     ' ---- DECLARE / SET ----------------------------------------------------------------------

@@ -239,8 +239,7 @@ Public Class TdsChannel
             Case "time"
                 If isNull Then U8(0) : Return
                 Dim ts As TimeSpan = If(TypeOf v Is TimeSpan, CType(v, TimeSpan), TimeSpan.Parse(v.ToString()))
-                Dim tb = BitConverter.GetBytes(ts.Ticks)
-                U8(5) : Out.Write(tb, 0, 5)
+                U8(5) : Out.Write(BitConverter.GetBytes(ts.Ticks), 0, 5)
             Case "varbinary"
                 If isNull Then U64(-1) : Return
                 Plp(CType(v, Byte()))
