@@ -568,8 +568,7 @@ Partial Public Class frmRpt_NewReport
         Try
             Dim d1 As Date = dtp0_Date1.Value.Date
             Dim d2 As Date = dtp0_Date2.Value.Date
-            Dim strUserID As String = cbo0_User.SelectedValue & ""
-            ds = clsR.GET_RPT_SLSPOSDETAIL(m_dsBranchSelected, d1, d2, strUserID, strInIdItemCats1, strInIdItemCats2)
+            ds = clsR.GET_RPT_SLSPOSDETAIL(m_dsBranchSelected, d1, d2, cbo0_User.SelectedValue & "", strInIdItemCats1, strInIdItemCats2)
             If ds IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
                 Dim rptDoc As New rptSls_POSDet
                 rptDoc.SetDataSource(ds.Tables(0))
