@@ -453,7 +453,7 @@ Public Class FrmTrn_CanvasApprovalDtl
         End Try
     End Sub
 
-    Private Sub btnSearchItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanvasLoadNo.TextChanged
+    Private Sub txtCanvasLoadNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanvasLoadNo.TextChanged
         InsertGrid()
         InsertGridLoad()
     End Sub
