@@ -177,7 +177,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustID.KeyDown
+    Private Sub txtCustID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCustID.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 Call BrowseCustomer()
@@ -193,7 +193,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCustID.KeyPress
+    Private Sub txtCustID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCustID.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtCustID.Text) <> "" Then
@@ -212,7 +212,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtSuppID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustID.LostFocus
+    Private Sub txtCustID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustID.LostFocus
         Try
             ' Leaving the field looks the customer up again, so a typed ID is checked even without
             ' pressing Enter.
@@ -223,7 +223,7 @@ Partial Public Class frmTrn_SalesReturnDetail
 
     End Sub
 
-    Private Sub txtGRNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDONo.KeyDown
+    Private Sub txtDONo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDONo.KeyDown
         Try
             If e.KeyCode = Keys.F1 Then
                 Call BrowseDO()
@@ -238,7 +238,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDONo.KeyPress
+    Private Sub txtDONo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDONo.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then
                 If Trim(txtDONo.Text) <> "" Then
@@ -255,7 +255,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub txtGRNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDONo.LostFocus
+    Private Sub txtDONo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDONo.LostFocus
         Try
             ' Leaving the field reloads the delivery order for whatever number was typed.
             Call GetDOInfo()
@@ -264,7 +264,7 @@ Partial Public Class frmTrn_SalesReturnDetail
         End Try
     End Sub
 
-    Private Sub dtpPRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpSRetDate.KeyPress
+    Private Sub dtpSRetDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpSRetDate.KeyPress
         Try
             If Asc(e.KeyChar) = Keys.Enter Then txtCustID.Focus()
         Catch ex As Exception
