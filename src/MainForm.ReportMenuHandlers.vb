@@ -409,7 +409,7 @@ Partial Public Class MainForm
             End If
         End With
     End Sub
-    Private Sub PoSalesToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles SalesByItemCategoryToolStripMenuItem.Click
+    Private Sub SalesByItemCategoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalesByItemCategoryToolStripMenuItem.Click
         With frmRpt_NewReport
             If pc_IsUserValid(G_strUserID, "PoSales", ProcessEnum.Enum_Read, True) = True Then
                 If .SetFormReport("PoSales", "", 0) Then
