@@ -418,11 +418,7 @@ Partial Public Class MainForm
             End If
         End With
     End Sub
-    ''' <summary>
-    ''' The method name ends in 1, but it is bound to RptReconcileToolStripMenuItem. The Reconcile
-    ''' transaction screen is handled separately above.
-    ''' </summary>
-    Private Sub ReconcileToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RptReconcileToolStripMenuItem.Click
+    Private Sub RptReconcileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RptReconcileToolStripMenuItem.Click
         With frmRpt_NewReport
             If pc_IsUserValid(G_strUserID, "Reconcile", ProcessEnum.Enum_Read, True) = True Then
                 If .SetFormReport("Reconcile", "", 0) Then
