@@ -99,7 +99,7 @@ Public Class frmTrn_POSChangeQtyAndPrice
         End Try
     End Sub
 
-    Private Sub txtCommAmt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInput.LostFocus
+    Private Sub txtInput_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInput.LostFocus
         Dim dblAmt As Double
 
         Try
