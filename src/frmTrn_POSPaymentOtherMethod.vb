@@ -606,7 +606,7 @@ Public Class frmTrn_POSPaymentOtherMethod
     ''' Enter starts the terminal payment when the probe succeeded, and otherwise moves to manual
     ''' card entry.
     ''' </summary>
-    Private Sub CboBank_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CboEDC.KeyPress
+    Private Sub CboEDC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CboEDC.KeyPress
         If Asc(e.KeyChar) = 13 Then
             If btnConnect.Enabled Then
                 btnConnect_Click(btnConnect, Nothing)
