@@ -1334,7 +1334,7 @@ Public Class frmTrn_PODetail
         End Try
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClosePO.Click
+    Private Sub btnClosePO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClosePO.Click
         Dim clsTrn As New clsTransaction
 
         If MsgBox("Close this purchase order?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Close Purchase Order") = MsgBoxResult.Yes Then
