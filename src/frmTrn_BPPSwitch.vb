@@ -106,10 +106,10 @@ Public Class frmTrn_BPPSwitch
                 Dim frmPOS As frmTrn_POS
 
                 frmPOS = frmTrn_POS
-                ' m_strReqID takes CDbl of the service ID, so a non-numeric ID raises here and the
+                ' m_dblReqID takes CDbl of the service ID, so a non-numeric ID raises here and the
                 ' Catch shows it. frmTrn_POS is the default form instance, and setting the local
                 ' to Nothing only drops this reference.
-                frmPOS.m_strReqID = CDbl(p_strReqID)
+                frmPOS.m_dblReqID = CDbl(p_strReqID)
                 frmPOS = Nothing
             End If
 

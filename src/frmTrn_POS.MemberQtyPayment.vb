@@ -389,12 +389,12 @@ Partial Public Class frmTrn_POS
             End If
             If strItemIDTopUp <> "" Then
                 ' This path ignores the return value of SetFormPaymentPOS and passes no coupon. It
-                ' passes m_strReqID and the top-up subtotal instead.
+                ' passes m_dblReqID and the top-up subtotal instead.
                 With frmTrn_POSPayment
                     .SetFormPaymentPOS(G_strUserID, dsD, m_strPOSNoH, CStr(m_dtPOSDate), _
                         m_strShiftID, m_strGroupMemberID, m_strGroupMemberName, m_strMemberID, m_strMemberName, _
                         "VOUCHER MIVEBEX", "", "", _
-                        CType(m_strReqID, String), _
+                        CType(m_dblReqID, String), _
                         dblTopUpTotal, "", "", "")
                     .ShowDialog()
                 End With

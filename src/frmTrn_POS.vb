@@ -64,7 +64,7 @@ Partial Public Class frmTrn_POS
     ''' <summary>
     ''' These two fields are Public, so code outside this form can read and change them directly.
     ''' </summary>
-    Public m_strReqID As Double
+    Public m_dblReqID As Double
     Public m_strSelectedBPP As String
 
 #End Region
