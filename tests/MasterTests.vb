@@ -5,7 +5,7 @@
 ''' records under a key of its own and removes them again.
 ''' </summary>
 Public Class MasterTests
-    Private ReadOnly K As String = "MT" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+    Private ReadOnly m_strTag As String = "MT" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
     Private ReadOnly M As New clsMaster
 
     Public Sub New()
@@ -44,7 +44,7 @@ Public Class MasterTests
 
     ''' <summary>A customer as frmMas_Customer.SaveData fills it, with a credit limit of 1,000,000.</summary>
     Private Function CustomerRow(ByVal cust As String) As DataSet
-        Return Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & K, "RegisterDate", Today, "ContractDate", Today,
+        Return Row("M_Customer", "CustomerId", cust, "CustomerName", "Customer " & m_strTag, "RegisterDate", Today, "ContractDate", Today,
                    "PICName", "P", "Address", "A", "Phone1", "", "Phone2", "", "Fax1", "", "Fax2", "", "Email1", "", "Email2", "",
                    "Email3", "", "Plafond", 1000000, "Active", 1, "Remark", "")
     End Function
@@ -56,7 +56,7 @@ Public Class MasterTests
 
     Private Function NewItem(ByVal id As String, ByVal name As String, Optional ByVal barcode As String = "",
                              Optional ByVal status As String = "STOCK") As Boolean
-        Return M.INSERT_ITEM(ItemRow(id, name, K & "C", "PCS", barcode, status), UnitRow(pc_GetDSTemplate("I_ItemUnit"), id, "PCS", 1),
+        Return M.INSERT_ITEM(ItemRow(id, name, m_strTag & "C", "PCS", barcode, status), UnitRow(pc_GetDSTemplate("I_ItemUnit"), id, "PCS", 1),
                              pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion"))
     End Function
 
@@ -74,10 +74,10 @@ Public Class MasterTests
         Next
     End Sub
 
-    ''' <summary>Removes this test's rows (keys starting with K) from each "Table.Column".</summary>
+    ''' <summary>Removes this test's rows (keys starting with m_strTag) from each "Table.Column".</summary>
     Private Sub Purge(ByVal ParamArray tableCols() As String)
         For Each tc As String In tableCols
-            da_ExecSQL("DELETE FROM " & Split(tc, ".")(0) & " WHERE " & Split(tc, ".")(1) & " LIKE " & Q(K & "%"))
+            da_ExecSQL("DELETE FROM " & Split(tc, ".")(0) & " WHERE " & Split(tc, ".")(1) & " LIKE " & Q(m_strTag & "%"))
         Next
     End Sub
 
@@ -85,7 +85,7 @@ Public Class MasterTests
     Public Sub CodeAndNameMastersAreAddedEditedFoundAndDeleted()
         ' Region, SubRegion, Bank, Branch Category, Item Category, Card Type, EDC, Salesman, Coupon
         ' Group, Member: INSERT_x(template row) / GET_x(id) / UPDATE_x / DELETE_x(id), as their forms call them.
-        Dim id As String = K & "X"
+        Dim id As String = m_strTag & "X"
         Dim deletes As New List(Of Action)
         Dim Job = Sub(table As String, idCol As String, nameCol As String, extra As Object(), ins As Func(Of DataSet, Boolean),
                       upd As Func(Of DataSet, Boolean), find As Func(Of String, DataSet), del As Func(Of String, Boolean))
@@ -130,21 +130,21 @@ Public Class MasterTests
     Public Sub UnitsOfMeasureAndIsmartItemsAreAddedAndDeleted()
         ' frmMas_UOM only adds and deletes; frmMas_IsmartItem keys a row by product, voucher type and amount.
         Try
-            Assert.True(M.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", K)))
-            Assert.Equal(1, N(M.GET_UOM(K)))
-            Assert.True(M.DELETE_UOM(K))
-            Assert.Equal(0, N(M.GET_UOM(K)))
-            Dim kv() As Object = {"Product", K, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
+            Assert.True(M.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", m_strTag)))
+            Assert.Equal(1, N(M.GET_UOM(m_strTag)))
+            Assert.True(M.DELETE_UOM(m_strTag))
+            Assert.Equal(0, N(M.GET_UOM(m_strTag)))
+            Dim kv() As Object = {"Product", m_strTag, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
                                   "ItemID", "", "StsActive", 1}
             Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
-            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", K, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
+            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", m_strTag, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
                                                  "Amount", 20000, "ItemID", "", "StsActive", 1)))
             kv(7) = "Ten thousand"
             Assert.True(M.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
-            Assert.Equal("Ten thousand", Trim(M.GET_ISMARTITEM(K, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
-            Assert.True(M.DELETE_ISMARTITEM(K, "V10", 10000))
-            Assert.Equal(1, N(M.GET_ISMARTITEM(K)))   ' only the V10 row is gone
-            Assert.True(M.DELETE_ISMARTITEM(K, "V20", 20000))
+            Assert.Equal("Ten thousand", Trim(M.GET_ISMARTITEM(m_strTag, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
+            Assert.True(M.DELETE_ISMARTITEM(m_strTag, "V10", 10000))
+            Assert.Equal(1, N(M.GET_ISMARTITEM(m_strTag)))   ' only the V10 row is gone
+            Assert.True(M.DELETE_ISMARTITEM(m_strTag, "V20", 20000))
         Finally
             Purge("M_IsmartItem.Product", "I_UnitOfMeasure.UOM")
         End Try
@@ -152,17 +152,17 @@ Public Class MasterTests
 
     <Fact>
     Public Sub DeleteIsRefusedWhileTheCodeIsStillInUse()
-        Dim reg As String = K & "R", sr As String = K & "S", br As String = K & "B", cat As String = K & "C", grp As String = K & "G"
+        Dim reg As String = m_strTag & "R", sr As String = m_strTag & "S", br As String = m_strTag & "B", cat As String = m_strTag & "C", grp As String = m_strTag & "G"
         Try
             Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
             Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", reg)))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & K, "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(M.INSERT_ITEMCATEGORY(Row("I_ItemCategory", "CategoryID", cat, "CategoryName", "C", "CategoryType", "",
                                                   "KomisiSalesmanRate", 0, "KomisiSalesmanAmount", 0)))
-            Assert.True(NewItem(K & "I", "Item " & K))
+            Assert.True(NewItem(m_strTag & "I", "Item " & m_strTag))
             Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", grp, "GroupMemberName", "G", "StsDefault", 0),
                                              pc_GetDSTemplate("M_AksesGroupMember")))
-            Assert.True(M.INSERT_MEMBER(Row("M_Member", "MemberID", K & "M", "MemberName", "M", "BarcodeNo", "", "GroupMemberID", grp,
+            Assert.True(M.INSERT_MEMBER(Row("M_Member", "MemberID", m_strTag & "M", "MemberName", "M", "BarcodeNo", "", "GroupMemberID", grp,
                                             "RegisterDate", Today, "ExpDate", Today, "BirthDate", Today, "KTPNo", "", "Address", "",
                                             "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 0, "Plafond", 0, "CountPoint", 0,
                                             "Deposit", 0, "Credit", 0, "Active", 1)))
@@ -173,8 +173,8 @@ Public Class MasterTests
             Assert.False(M.DELETE_MEMBERGROUP(grp))     ' a member is in it
             Assert.Equal(4, N(M.GET_REGION(reg)) + N(M.GET_SUBREGION(sr)) + N(M.GET_ITEMCATEGORY(cat)) + N(M.GET_MEMBERGROUP(grp)))
 
-            Assert.True(M.DELETE_MEMBER(K & "M") And M.DELETE_MEMBERGROUP(grp))
-            Assert.True(M.DELETE_ITEM(K & "I") And M.DELETE_ITEMCATEGORY(cat))
+            Assert.True(M.DELETE_MEMBER(m_strTag & "M") And M.DELETE_MEMBERGROUP(grp))
+            Assert.True(M.DELETE_ITEM(m_strTag & "I") And M.DELETE_ITEMCATEGORY(cat))
             Assert.True(M.DELETE_BRANCH(br) And M.DELETE_SUBREGION(sr) And M.DELETE_REGION(reg))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_Region WHERE RegionID=" & Q(reg)))
         Finally
@@ -185,29 +185,29 @@ Public Class MasterTests
 
     <Fact>
     Public Sub ItemIsSavedWithUnitsZonePricesAndRegionsAndCannotBeDeletedOnceItHasBranchPrices()
-        Dim item As String = K & "I", zone As String = K & "Z", br As String = K & "B", reg As String = K & "R"
+        Dim item As String = m_strTag & "I", zone As String = m_strTag & "Z", br As String = m_strTag & "B", reg As String = m_strTag & "R"
         Try
             Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & K, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z", "Active", 1), Row("M_Branch", "BranchId", br, "ZoneID", zone),
                                       pc_GetDSTemplate("I_ItemZone")))
             ' frmMas_Item: units from dg2, ticked zones with their price, ticked regions; then MappingZoneItem.
             Dim units As DataSet = UnitRow(UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1), item, "BOX", 12)
             Dim zones As DataSet = Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2500, "StsPO", 1, "StsSO", 1)
-            Assert.True(M.INSERT_ITEM(ItemRow(item, "Item " & K, "", "PCS"), units, zones, Row("I_ItemRegion", "ItemId", item, "RegionID", reg)))
+            Assert.True(M.INSERT_ITEM(ItemRow(item, "Item " & m_strTag, "", "PCS"), units, zones, Row("I_ItemRegion", "ItemId", item, "RegionID", reg)))
             da_ExecSQL2("exec MappingZoneItem " & Q(item))
 
-            Assert.Equal("Item " & K, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal("Item " & m_strTag, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
             Assert.Equal(12.0, CDbl(M.GET_ITEMUNIT(item, "BOX").Tables(0).Rows(0)("Factor")))
             Assert.Equal(1, N(M.GET_ITEMREGION(item, True)))
             Assert.Equal(2500.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
 
             ' Edit replaces units, zones and regions; the new zone price reaches the branch.
             zones.Tables(0).Rows(0)("SellingPrice") = 2750
-            Assert.True(M.UPDATE_ITEM(ItemRow(item, "Item B " & K, "", "PCS"), UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1),
+            Assert.True(M.UPDATE_ITEM(ItemRow(item, "Item B " & m_strTag, "", "PCS"), UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1),
                                       zones, pc_GetDSTemplate("I_ItemRegion")))
             da_ExecSQL2("exec MappingZoneItem " & Q(item))
-            Assert.Equal("Item B " & K, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal("Item B " & m_strTag, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
             Assert.Equal(1, N(M.GET_ITEMUNIT(item)))
             Assert.Equal(0, N(M.GET_ITEMREGION(item, True)))
             Assert.Equal(2750.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
@@ -226,27 +226,27 @@ Public Class MasterTests
 
     <Fact>
     Public Sub ZoneLinksBranchesAndItemPricesAndMapsThePricesToItsBranches()
-        Dim item As String = K & "I", zone As String = K & "Z", b1 As String = K & "B1", b2 As String = K & "B2"
+        Dim item As String = m_strTag & "I", zone As String = m_strTag & "Z", b1 As String = m_strTag & "B1", b2 As String = m_strTag & "B2"
         Try
-            Assert.True(NewItem(item, "Item " & K))
+            Assert.True(NewItem(item, "Item " & m_strTag))
             For Each b As String In {b1, b2}
                 Assert.True(M.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
             Next
             ' frmMas_Zone: zone row, ticked branches as M_Branch rows, ticked items with price; then MappingZone.
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & K, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2000, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
             Assert.Equal(1, N(M.GET_ZONE(zone)))
             Assert.Equal(2000.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b1))))
 
             ' Edit: b1 unticked, b2 ticked, new price.
-            Assert.True(M.UPDATE_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone 2 " & K, "Active", 1), Row("M_Branch", "BranchId", b2, "ZoneID", zone),
+            Assert.True(M.UPDATE_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone 2 " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b2, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2600, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
             Dim dsBranch As DataSet = M.GET_ZONE_BRANCH(zone, True)
             Assert.Equal(1, N(dsBranch))
             Assert.Equal(b2, Trim(dsBranch.Tables(0).Rows(0)("BranchId") & ""))
-            Assert.Equal("Zone 2 " & K, Trim(M.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
+            Assert.Equal("Zone 2 " & m_strTag, Trim(M.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)))
             Assert.Equal(2600.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b2))))
 
@@ -261,13 +261,13 @@ Public Class MasterTests
 
     <Fact>
     Public Sub StoresWarehousesAndBranchGroupsAreSavedAndTheBranchSearchesFilterThem()
-        Dim sr As String = K & "S", s1 As String = K & "S1", s2 As String = K & "S2", s3 As String = K & "S3", wh As String = K & "W",
-            ho As String = K & "O", grp As String = K & "G"
+        Dim sr As String = m_strTag & "S", s1 As String = m_strTag & "S1", s2 As String = m_strTag & "S2", s3 As String = m_strTag & "S3", wh As String = m_strTag & "W",
+            ho As String = m_strTag & "O", grp As String = m_strTag & "G"
         Dim strOldBranch As String = Global.QuadeTo.My.MySettings.Default.BranchID
         Dim Detail = Function(store As String) Row("M_BranchDetail", "BranchWarehouseID", wh, "BranchStoreID", store, "Monday", 1, "Tuesday", 0,
                                                     "Wednesday", 1, "Thurday", 0, "Friday", 1, "Saturday", 0, "Sunday", 0)
         Try
-            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "Sub " & K, "RegionID", "")))
+            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "Sub " & m_strTag, "RegionID", "")))
             Assert.True(M.INSERT_BRANCH1(BranchRow(s1, "Store 1", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(M.INSERT_BRANCH1(BranchRow(s2, "Store 2", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(M.INSERT_BRANCH1(BranchRow(s3, "Store 3", "STORE", sr, 0), pc_GetDSTemplate("M_BranchDetail")))
@@ -277,8 +277,8 @@ Public Class MasterTests
 
             ' Store list of frmMas_BranchST (type filter, active only) and the warehouse edit that
             ' replaces the stores it serves.
-            Assert.Equal(3, N(M.GET_BRANCH1("", "", "STORE", "", "", K)))
-            Assert.Equal(2, N(M.GET_BRANCH1("", "1", "STORE", "", "", K)))
+            Assert.Equal(3, N(M.GET_BRANCH1("", "", "STORE", "", "", m_strTag)))
+            Assert.Equal(2, N(M.GET_BRANCH1("", "1", "STORE", "", "", m_strTag)))
             Dim dsWh As DataSet = BranchRow(wh, "Warehouse 2", "WAREHOUSE", sr)
             Assert.True(M.UPDATE_BRANCH1(dsWh, Detail(s2), pc_GetDSTemplate("I_ItemDetail")))
             Assert.Equal("Warehouse 2", Trim(M.GET_BRANCH1(wh).Tables(0).Rows(0)("BranchName") & ""))
@@ -286,29 +286,29 @@ Public Class MasterTests
             Assert.Equal(s2, Trim(Scalar("SELECT BranchStoreID FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh)) & ""))
 
             ' Branch group: s1 first, the edit makes it s1 and s2.
-            Dim hdr As DataSet = Row("M_BranchGroup", "BranchGroupID", grp, "BranchGroupName", "Group " & K, "ServiceCharge", 0, "PPN", 10,
+            Dim hdr As DataSet = Row("M_BranchGroup", "BranchGroupID", grp, "BranchGroupName", "Group " & m_strTag, "ServiceCharge", 0, "PPN", 10,
                                      "PB1", 0, "StsQueue", 0, "StsIsmart", 0)
             Assert.True(M.INSERT_BRANCHGROUP(hdr, Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1)))
             Assert.True(M.UPDATE_BRANCHGROUP(hdr, Add(Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1), "BranchGroupID", grp, "BranchID", s2)))
             Assert.Equal(2, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
-            Assert.True(M.INSERT_BRANCHGROUP(Row("M_BranchGroup", "BranchGroupID", grp & "2", "BranchGroupName", "Group 2 " & K, "ServiceCharge", 0,
+            Assert.True(M.INSERT_BRANCHGROUP(Row("M_BranchGroup", "BranchGroupID", grp & "2", "BranchGroupName", "Group 2 " & m_strTag, "ServiceCharge", 0,
                                                  "PPN", 10, "PB1", 0, "StsQueue", 0, "StsIsmart", 0), Row("M_BranchGrouping", "BranchGroupID", grp & "2", "BranchID", wh)))
 
             ' frmSearch_Branch: active only, by type, by the reference branch's groups and warehouses, warehouses only.
-            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", K)))
-            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", "Sub " & K)))   ' matched by sub-region name
-            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("STORE", K)))
-            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("", K, s1, True, False)))
-            Assert.Equal(3, N(M.GET_BRANCH_SEARCH("", K, s2, True, False)))   ' plus the warehouse serving s2
-            Dim dsLock As DataSet = M.GET_BRANCH_SEARCH("", K, "", False, True)
+            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", m_strTag)))
+            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", "Sub " & m_strTag)))   ' matched by sub-region name
+            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("STORE", m_strTag)))
+            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("", m_strTag, s1, True, False)))
+            Assert.Equal(3, N(M.GET_BRANCH_SEARCH("", m_strTag, s2, True, False)))   ' plus the warehouse serving s2
+            Dim dsLock As DataSet = M.GET_BRANCH_SEARCH("", m_strTag, "", False, True)
             Assert.Equal(1, N(dsLock))
             Assert.Equal(wh, Trim(dsLock.Tables(0).Rows(0)("BranchId") & ""))
 
             ' GET_BRANCH1 forced local: a store or warehouse program sees only itself.
             Global.QuadeTo.My.MySettings.Default.BranchID = s1
-            Assert.Equal(1, N(M.GET_BRANCH1("", "", "", "", "", K, "", "", True)))
+            Assert.Equal(1, N(M.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
             Global.QuadeTo.My.MySettings.Default.BranchID = ho
-            Assert.Equal(5, N(M.GET_BRANCH1("", "", "", "", "", K, "", "", True)))
+            Assert.Equal(5, N(M.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
 
             Assert.True(M.DELETE_BRANCHGROUP(grp))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
@@ -323,7 +323,7 @@ Public Class MasterTests
 
     <Fact>
     Public Sub UserTakesItsRightsFromItsAccessGroupWhichCannotBeDeletedWhileHeld()
-        Dim ag As String = K & "A", usr As String = K & "U"
+        Dim ag As String = m_strTag & "A", usr As String = m_strTag & "U"
         Dim Rights = Function(del As Integer) Add(Add(pc_GetDSTemplate("M_AksesGroupDetail"), "AccessGroupID", ag, "FormName", "frmMas_Region",
                                                       "AccessView", 1, "AccessInsert", 1, "AccessUpdate", 1, "AccessDelete", del, "AccessPrint", 0,
                                                       "AccessApprove", 0, "AccessSpecial", 0),
@@ -332,9 +332,9 @@ Public Class MasterTests
         Dim UserRow = Function(name As String) Row("M_User", "UserId", usr, "Username", name, "Password", pc_Encryption("pw"), "JoinDate", Today,
                                                    "NoKTP", "", "Address", "", "Phone1", "", "Phone2", "", "Active", 1)
         Try
-            Dim hdr As DataSet = Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & K)
+            Dim hdr As DataSet = Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag)
             Assert.True(M.INSERT_ACCESSGRP(hdr, Rights(0)))
-            Assert.True(M.INSERT_USER(UserRow("User " & K), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
+            Assert.True(M.INSERT_USER(UserRow("User " & m_strTag), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
                                       Row("M_UserAccessGroup", "UserId", usr, "AksesGroupCode", ag)))
             Assert.Equal(1, N(M.GET_USER("", usr)))
             Assert.Equal(1, N(M.GET_USERBRANCH(usr, True)))
@@ -352,8 +352,8 @@ Public Class MasterTests
             Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
 
             ' The user edited without the group (and without branches) no longer holds it.
-            Assert.True(M.UPDATE_USER(UserRow("User B " & K), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
-            Assert.Equal("User B " & K, Trim(M.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
+            Assert.True(M.UPDATE_USER(UserRow("User B " & m_strTag), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
+            Assert.Equal("User B " & m_strTag, Trim(M.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
             Assert.Equal(0, N(M.GET_USERBRANCH(usr, True)))
             Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Read, False))
             Assert.True(M.DELETE_ACCESSGRP(ag))
@@ -368,7 +368,7 @@ Public Class MasterTests
 
     <Fact>
     Public Sub SupplierIsSavedWithPriceListAndAreasAndThePriceListIsReplacedOnEdit()
-        Dim sup As String = K & "P", i1 As String = K & "I1", i2 As String = K & "I2", sr As String = K & "S"
+        Dim sup As String = m_strTag & "P", i1 As String = m_strTag & "I1", i2 As String = m_strTag & "I2", sr As String = m_strTag & "S"
         Dim Price = Function(ds As DataSet, item As String, p As Double) Add(ds, "SupplierID", sup, "ItemId", item, "StartDate", Today.AddDays(-1),
                                                                             "EndDate", Today.AddDays(30), "DiscountRate", 0, "Price", p,
                                                                             "QtyMultiplyOrder", 1, "UOMOrder", "PCS")
@@ -381,8 +381,8 @@ Public Class MasterTests
         Try
             Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", sr, "RegionName", "R")))
             Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", sr)))
-            Assert.True(NewItem(i1, "Item 1 " & K) And NewItem(i2, "Item 2 " & K))
-            Assert.True(M.INSERT_SUPPLIER(SupRow("Supplier " & K), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
+            Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag))
+            Assert.True(M.INSERT_SUPPLIER(SupRow("Supplier " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
             Assert.Equal(1, N(M.GET_SUPPLIER(sup)))
             Assert.Equal(1500.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
             Assert.Equal(1, N(M.GET_SUPPLIERAREA(sup, True)))
@@ -394,8 +394,8 @@ Public Class MasterTests
             Assert.Equal(i1, Trim(dsFound.Tables(0).Rows(0)("ItemId") & ""))
 
             ' Edit replaces the price list and the areas.
-            Assert.True(M.UPDATE_SUPPLIER(SupRow("Supplier B " & K), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
-            Assert.Equal("Supplier B " & K, Trim(M.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
+            Assert.True(M.UPDATE_SUPPLIER(SupRow("Supplier B " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
+            Assert.Equal("Supplier B " & m_strTag, Trim(M.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
             Assert.Equal(1, N(M.GET_SUPPLIER_PRICELIST(sup)))
             Assert.Equal(1700.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
@@ -426,15 +426,15 @@ Public Class MasterTests
 
     <Fact>
     Public Sub CustomerEditSavesTheEditedDetails()
-        Dim cust As String = K & "C"
+        Dim cust As String = m_strTag & "C"
         Dim CustRow As DataSet = CustomerRow(cust)
         Try
             Assert.True(M.INSERT_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
-            CustRow.Tables(0).Rows(0)("CustomerName") = "Renamed " & K
+            CustRow.Tables(0).Rows(0)("CustomerName") = "Renamed " & m_strTag
             CustRow.Tables(0).Rows(0)("Plafond") = 2500000
             Assert.True(M.UPDATE_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
             Dim dr As DataRow = M.GET_CUSTOMER(cust).Tables(0).Rows(0)
-            Assert.Equal("Renamed " & K, Trim(dr("CustomerName") & ""))
+            Assert.Equal("Renamed " & m_strTag, Trim(dr("CustomerName") & ""))
             Assert.Equal(2500000.0, CDbl(dr("Plafond")))
         Finally
             Purge("M_CustomerBranch.CustomerId", "M_Customer.CustomerId")
@@ -443,14 +443,14 @@ Public Class MasterTests
 
     <Fact>
     Public Sub CustomerIsSavedWithItsBranchesAndEditReplacesTheBranches()
-        Dim cust As String = K & "C"
+        Dim cust As String = m_strTag & "C"
         Dim CustRow As DataSet = CustomerRow(cust)
         Try
             Assert.True(M.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
             Assert.Equal(1, N(M.GET_CUSTOMER(cust)))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
-            Assert.True(M.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", K & "B")))
-            Assert.Equal(K & "B", Trim(Scalar("SELECT MAX(BranchId) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)) & ""))
+            Assert.True(M.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", m_strTag & "B")))
+            Assert.Equal(m_strTag & "B", Trim(Scalar("SELECT MAX(BranchId) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)) & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
             Assert.True(M.DELETE_CUSTOMER(cust))
             Assert.Equal(0, N(M.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
@@ -461,7 +461,7 @@ Public Class MasterTests
 
     <Fact>
     Public Sub MemberGroupsItemGroupsAndBillsOfMaterialReplaceTheirLinesOnEdit()
-        Dim g1 As String = K & "G1", g2 As String = K & "G2", ig As String = K & "IG", i1 As String = K & "I1", i2 As String = K & "I2", bom As String = K & "BM"
+        Dim g1 As String = m_strTag & "G1", g2 As String = m_strTag & "G2", ig As String = m_strTag & "IG", i1 As String = m_strTag & "I1", i2 As String = m_strTag & "I2", bom As String = m_strTag & "BM"
         Dim oldDefaults As DataSet = da_GetDS("SELECT GroupMemberID FROM M_GroupMember WHERE StsDefault=1")
         Dim Grp = Function(id As String, def As Integer) Row("M_GroupMember", "GroupMemberID", id, "GroupMemberName", "Group " & id, "StsDefault", def)
         Try
@@ -478,10 +478,10 @@ Public Class MasterTests
             Assert.Equal(0, N(M.GET_MEMBERGROUP(g2)))
 
             ' Item group, found by frmSearch_ItemGroup's search; its items replaced on edit.
-            Assert.True(NewItem(i1, "Item 1 " & K) And NewItem(i2, "Item 2 " & K) And NewItem(bom, "Bom " & K))
-            Dim hdr As DataSet = Row("I_ItemGroup", "ItemGroupID", ig, "ItemGroupName", "Item group " & K)
+            Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag) And NewItem(bom, "Bom " & m_strTag))
+            Dim hdr As DataSet = Row("I_ItemGroup", "ItemGroupID", ig, "ItemGroupName", "Item group " & m_strTag)
             Assert.True(M.INSERT_ITEMGROUP(hdr, Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1)))
-            Assert.Equal(1, N(M.GET_ITEMGROUP("", "", "", "Item group " & K)))
+            Assert.Equal(1, N(M.GET_ITEMGROUP("", "", "", "Item group " & m_strTag)))
             Assert.True(M.UPDATE_ITEMGROUP(hdr, Add(Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1), "ItemGroupID", ig, "ItemId", i2)))
             Assert.Equal(2, N(M.GET_ITEMGRPING(ig, True)))
             Assert.True(M.DELETE_ITEMGROUP(ig))
@@ -500,7 +500,7 @@ Public Class MasterTests
             Assert.True(M.UPDATE_BOM(Lines({i2})))
             Dim dsBom As DataSet = M.GET_BOM(bom)
             Assert.Equal(1, N(dsBom))
-            Assert.Equal("Item 2 " & K, Trim(dsBom.Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal("Item 2 " & m_strTag, Trim(dsBom.Tables(0).Rows(0)("ItemName") & ""))
             Assert.True(M.DELETE_BOM(bom))
             Assert.Equal(0, N(M.GET_BOM(bom)))
         Finally
@@ -514,12 +514,12 @@ Public Class MasterTests
 
     <Fact>
     Public Sub CouponMovesToAnotherGroupAndIsDeletedUnderItsGroup()
-        Dim ga As String = K & "A", gb As String = K & "B", cpn As String = K & "N"
+        Dim ga As String = m_strTag & "A", gb As String = m_strTag & "B", cpn As String = m_strTag & "N"
         Dim Coupon = Function(grp As String) Row("M_Coupon", "CouponNo", cpn, "CouponGroupID", grp, "CreateDate", Today,
                                                  "ExpireDate", Today.AddDays(30), "BranchID", BranchID)
         Try
             Assert.True(M.INSERT_COUPON(Coupon(ga)))
-            Assert.Equal(1, N(M.GET_COUPON("", K)))
+            Assert.Equal(1, N(M.GET_COUPON("", m_strTag)))
             Assert.Equal(1, N(M.GET_COUPON("", "", ga)))
             ' frmMas_Coupon edits with the group the coupon was loaded under.
             Assert.True(M.UPDATE_COUPON(Coupon(gb), ga))
@@ -538,12 +538,12 @@ Public Class MasterTests
         ' frmMas_Price numbers a new price change "PC" + yyMM + the next 4-digit number.
         Dim strPrefix As String = "PC" & Format(pc_GetServerDateTime(), "yyMM")
         Dim strNo As String = strPrefix & pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)
-        Dim Lines = Function(p As Double) Add(Row("T_PriceChangeDetail", "PriceChangeNo", strNo, "ItemId", K & "I1", "ZoneId", K & "Z", "SellingPrice", p),
-                                             "PriceChangeNo", strNo, "ItemId", K & "I2", "ZoneId", K & "Z", "SellingPrice", p + 100)
+        Dim Lines = Function(p As Double) Add(Row("T_PriceChangeDetail", "PriceChangeNo", strNo, "ItemId", m_strTag & "I1", "ZoneId", m_strTag & "Z", "SellingPrice", p),
+                                             "PriceChangeNo", strNo, "ItemId", m_strTag & "I2", "ZoneId", m_strTag & "Z", "SellingPrice", p + 100)
         Dim hdr As DataSet = Row("T_PriceChange", "PriceChangeNo", strNo, "PriceChangeDate", Today, "EffectiveDate", Today.AddDays(1), "StsPosted", 0)
         Try
-            Assert.True(NewItem(K & "I1", "Item 1") And NewItem(K & "I2", "Item 2"))
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", K & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
+            Assert.True(NewItem(m_strTag & "I1", "Item 1") And NewItem(m_strTag & "I2", "Item 2"))
+            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", m_strTag & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
             Assert.True(M.INSERT_PRICECHANGE_1(hdr, Lines(1000)))
             Assert.Equal(CLng(Right(strNo, 4)) + 1, CLng(pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)))
             Assert.Equal(1, N(M.GET_PRICECHANGE_1(strNo)))
@@ -561,7 +561,7 @@ Public Class MasterTests
             Assert.True(M.DELETE_PRICECHANGE(strNo))
             Assert.Equal(0, N(M.GET_PRICECHANGE_1(strNo)) + N(M.GET_PRICE(strNo)))
         Finally
-            M.DELETE_ZONE(K & "Z")
+            M.DELETE_ZONE(m_strTag & "Z")
             Exec("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo))
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
@@ -619,10 +619,10 @@ Public Class MasterTests
         Dim itemCols() As String = {"ItemID", "ItemName", "UOM", "Qty"}
         Tab("T_PromoBranch", 1, {"BranchID"}, {BranchID})
         Tab("T_PromoLimit", 0, {"PromoLimit", "PromoCount"}, {10, 0})
-        Tab("T_PromoDiscount", 2, itemCols.Concat({"DiscountRate"}).ToArray(), {K & "I1", "Item 1", "PCS", 1, 10})
-        Tab("T_PromoDiscountAmount", 2, itemCols.Concat({"DiscountAmount"}).ToArray(), {K & "I2", "Item 2", "PCS", 1, 500})
-        Tab("T_PromoItemBuy", 2, itemCols, {K & "I1", "Item 1", "PCS", 2})
-        Tab("T_PromoItemGet", 2, itemCols, {K & "I2", "Item 2", "PCS", 1})
+        Tab("T_PromoDiscount", 2, itemCols.Concat({"DiscountRate"}).ToArray(), {m_strTag & "I1", "Item 1", "PCS", 1, 10})
+        Tab("T_PromoDiscountAmount", 2, itemCols.Concat({"DiscountAmount"}).ToArray(), {m_strTag & "I2", "Item 2", "PCS", 1, 500})
+        Tab("T_PromoItemBuy", 2, itemCols, {m_strTag & "I1", "Item 1", "PCS", 2})
+        Tab("T_PromoItemGet", 2, itemCols, {m_strTag & "I2", "Item 2", "PCS", 1})
         Return ds
     End Function
 
@@ -634,7 +634,7 @@ Public Class MasterTests
         Dim T As New clsTransaction
         Dim lineTables() As String = {"T_PromoBranch", "T_PromoLimit", "T_PromoDiscount", "T_PromoDiscountAmount", "T_PromoItemBuy", "T_PromoItemGet"}
         Try
-            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & K)
+            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & m_strTag)
             Assert.True(T.SAVE_PROMO(True, ds))
             Assert.Equal(1, N(T.GET_PROMO(strNo)))
             Assert.Equal(10.0, CDbl(T.GET_PROMODISC(strNo).Tables(0).Rows(0)("DiscountRate")))
@@ -643,16 +643,16 @@ Public Class MasterTests
             Assert.Equal(1, N(T.GET_PROMOBUY(strNo)) * N(T.GET_PROMOGET(strNo)))
 
             ' Edit: every tab's lines are replaced, not added to.
-            Assert.Equal(1, N(T.GET_PROMO("", "", "", "Promo " & K, True)))     ' frmMas_Promo's search, active only
-            ds.Tables("T_Promo").Rows(0)("PromoName") = "Promo B " & K
+            Assert.Equal(1, N(T.GET_PROMO("", "", "", "Promo " & m_strTag, True)))     ' frmMas_Promo's search, active only
+            ds.Tables("T_Promo").Rows(0)("PromoName") = "Promo B " & m_strTag
             ds.Tables("T_Promo").Rows(0)("EffectiveDateTo") = Today.AddDays(-1)
             ds.Tables("T_PromoDiscount").Rows(0)("DiscountRate") = 15
-            PromoLine(ds, "T_PromoDiscount", K & "I3", "Item 3", "PCS", 1, 5)
+            PromoLine(ds, "T_PromoDiscount", m_strTag & "I3", "Item 3", "PCS", 1, 5)
             Assert.True(T.SAVE_PROMO(False, ds))
-            Assert.Equal("Promo B " & K, Trim(T.GET_PROMO(strNo).Tables(0).Rows(0)("PromoName") & ""))
-            Assert.Equal(0, N(T.GET_PROMO("", "", "", "Promo B " & K, True)))   ' ended yesterday
+            Assert.Equal("Promo B " & m_strTag, Trim(T.GET_PROMO(strNo).Tables(0).Rows(0)("PromoName") & ""))
+            Assert.Equal(0, N(T.GET_PROMO("", "", "", "Promo B " & m_strTag, True)))   ' ended yesterday
             Assert.Equal(2, N(T.GET_PROMODISC(strNo)))
-            Assert.Equal(15.0, CDbl(T.GET_PROMODISC(strNo, K & "I1").Tables(0).Rows(0)("DiscountRate")))
+            Assert.Equal(15.0, CDbl(T.GET_PROMODISC(strNo, m_strTag & "I1").Tables(0).Rows(0)("DiscountRate")))
             For Each tb As String In lineTables
                 Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = If(tb = "T_PromoDiscount", 2, 1), tb)
             Next
@@ -664,7 +664,7 @@ Public Class MasterTests
                 Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = 0, tb & " keeps lines of a deleted promo")
             Next
             Assert.Equal(strNo, strPrefix & pc_GetTableAutoNo("T_Promo", "PromoNo", 4, strPrefix))
-            Assert.True(T.SAVE_PROMO(True, PromoDataSet(strNo, "Promo C " & K)))
+            Assert.True(T.SAVE_PROMO(True, PromoDataSet(strNo, "Promo C " & m_strTag)))
             Assert.Equal(1, N(T.GET_PROMODISC(strNo)))
         Finally
             T.DELETE_PROMO(strNo)
@@ -678,39 +678,39 @@ Public Class MasterTests
     Public Sub PromoBranchMemberAndCouponListsFollowTheFilterTextAndTickThePromosOwnRows()
         ' frmMas_Promo's & buttons refill the Branch, Member and Coupon grids through these calls with
         ' the filter text; a row the promo holds comes with STS 1 and is the one Save keeps ticked.
-        Dim T As New clsTransaction, strNo As String = K & "P"
+        Dim T As New clsTransaction, strNo As String = m_strTag & "P"
         Dim STS = Function(d As DataSet, col As String, id As String) CInt(d.Tables(0).Select(col & "=" & Q(id))(0)("STS"))
         Try
             For Each b As String In {"1", "2"}
-                Assert.True(M.INSERT_BRANCH1(BranchRow(K & "B" & b, If(b = "1", "North ", "South ") & K, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
-                Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", K & "G" & b, "GroupMemberName", If(b = "1", "Gold ", "Silver ") & K,
+                Assert.True(M.INSERT_BRANCH1(BranchRow(m_strTag & "B" & b, If(b = "1", "North ", "South ") & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+                Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", m_strTag & "G" & b, "GroupMemberName", If(b = "1", "Gold ", "Silver ") & m_strTag,
                                                      "StsDefault", 0), pc_GetDSTemplate("M_AksesGroupMember")))
-                Assert.True(M.INSERT_COUPONGROUP(Row("M_CouponGroup", "CouponGroupID", K & "C" & b, "CouponGroupName", If(b = "1", "Year end ", "Birthday ") & K, "Multiple", 0)))
+                Assert.True(M.INSERT_COUPONGROUP(Row("M_CouponGroup", "CouponGroupID", m_strTag & "C" & b, "CouponGroupName", If(b = "1", "Year end ", "Birthday ") & m_strTag, "Multiple", 0)))
             Next
-            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & K)
-            ds.Tables("T_PromoBranch").Rows(0)("BranchID") = K & "B1"
+            Dim ds As DataSet = PromoDataSet(strNo, "Promo " & m_strTag)
+            ds.Tables("T_PromoBranch").Rows(0)("BranchID") = m_strTag & "B1"
             ds.Tables.Add(PromoTable("T_PromoGroupMemberLimit", 0, "GroupMemberID", "PromoGroupMemberLimit", "PromoGroupMemberCount"))
-            PromoLine(ds, "T_PromoGroupMemberLimit", K & "G1", 50, 0)
+            PromoLine(ds, "T_PromoGroupMemberLimit", m_strTag & "G1", 50, 0)
             ds.Tables.Add(PromoTable("T_PromoCouponGroup", 0, "CouponGroupID"))
-            PromoLine(ds, "T_PromoCouponGroup", K & "C1")
+            PromoLine(ds, "T_PromoCouponGroup", m_strTag & "C1")
             Assert.True(T.SAVE_PROMO(True, ds))
 
-            Dim dsB As DataSet = T.GET_PROMOBRANCHANDNEW(strNo, "", K)
+            Dim dsB As DataSet = T.GET_PROMOBRANCHANDNEW(strNo, "", m_strTag)
             Assert.Equal(2, N(dsB))
-            Assert.Equal(1, STS(dsB, "BranchId", K & "B1"))
-            Assert.Equal(0, STS(dsB, "BranchId", K & "B2"))
-            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", "South " & K)))     ' by name
-            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", K & "B2")))          ' by code
-            Dim dsG As DataSet = T.GET_PROMOGRPMBRANDNEW(strNo, K)
+            Assert.Equal(1, STS(dsB, "BranchId", m_strTag & "B1"))
+            Assert.Equal(0, STS(dsB, "BranchId", m_strTag & "B2"))
+            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", "South " & m_strTag)))     ' by name
+            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", m_strTag & "B2")))          ' by code
+            Dim dsG As DataSet = T.GET_PROMOGRPMBRANDNEW(strNo, m_strTag)
             Assert.Equal(2, N(dsG))
-            Assert.Equal(1, STS(dsG, "GroupMemberID", K & "G1"))
-            Assert.Equal(50, CInt(dsG.Tables(0).Select("GroupMemberID=" & Q(K & "G1"))(0)("PromoGroupMemberLimit")))
-            Assert.Equal(1, N(T.GET_PROMOGRPMBRANDNEW(strNo, "Silver " & K)))
-            Dim dsC As DataSet = T.GET_PROMOCOUPONGRPANDNEW(strNo, K)
+            Assert.Equal(1, STS(dsG, "GroupMemberID", m_strTag & "G1"))
+            Assert.Equal(50, CInt(dsG.Tables(0).Select("GroupMemberID=" & Q(m_strTag & "G1"))(0)("PromoGroupMemberLimit")))
+            Assert.Equal(1, N(T.GET_PROMOGRPMBRANDNEW(strNo, "Silver " & m_strTag)))
+            Dim dsC As DataSet = T.GET_PROMOCOUPONGRPANDNEW(strNo, m_strTag)
             Assert.Equal(2, N(dsC))
-            Assert.Equal(1, STS(dsC, "CouponGroupID", K & "C1"))
-            Assert.Equal(0, STS(dsC, "CouponGroupID", K & "C2"))
-            Assert.Equal(1, N(T.GET_PROMOCOUPONGRPANDNEW(strNo, "Birthday " & K)))
+            Assert.Equal(1, STS(dsC, "CouponGroupID", m_strTag & "C1"))
+            Assert.Equal(0, STS(dsC, "CouponGroupID", m_strTag & "C2"))
+            Assert.Equal(1, N(T.GET_PROMOCOUPONGRPANDNEW(strNo, "Birthday " & m_strTag)))
         Finally
             T.DELETE_PROMO(strNo)
             Purge("M_Branch.BranchId", "M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "M_CouponGroup.CouponGroupID")
@@ -723,17 +723,17 @@ Public Class MasterTests
         ' column A, active items only; a row not found is refused, a found one takes name and unit.
         Dim Look = Function(id As String) M.GET_ITEM_SEARCH(id, 1, "", "", "", "", "", "", "", "", "", "", "", False, "", "", False, "")
         Try
-            Assert.True(NewItem(K & "I1", "Soap " & K))
-            Dim dsOff As DataSet = ItemRow(K & "I2", "Brush " & K, K & "C", "BOX")
+            Assert.True(NewItem(m_strTag & "I1", "Soap " & m_strTag))
+            Dim dsOff As DataSet = ItemRow(m_strTag & "I2", "Brush " & m_strTag, m_strTag & "C", "BOX")
             dsOff.Tables(0).Rows(0)("Active") = 0
             Assert.True(M.INSERT_ITEM(dsOff, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
-            Dim ds As DataSet = Look(K & "I1")
+            Dim ds As DataSet = Look(m_strTag & "I1")
             Assert.Equal(1, N(ds))
-            Assert.Equal("Soap " & K, Trim(ds.Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal("Soap " & m_strTag, Trim(ds.Tables(0).Rows(0)("ItemName") & ""))
             Assert.Equal("PCS", Trim(ds.Tables(0).Rows(0)("BaseUOM") & ""))
-            Assert.Equal(0, N(Look(K & "I2")))       ' inactive
-            Assert.Equal(0, N(Look(K & "I")))        ' the code is matched whole
+            Assert.Equal(0, N(Look(m_strTag & "I2")))       ' inactive
+            Assert.Equal(0, N(Look(m_strTag & "I")))        ' the code is matched whole
         Finally
             Purge("I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
@@ -743,9 +743,9 @@ Public Class MasterTests
     Public Sub AccessGroupAddIsRefusedWhenTheGroupIdExists()
         ' frmMas_AccessGroup's IsValid refuses a new group whose ID GET_ACCESSGRP finds; the item master
         ' it looked in before never holds access group IDs, so the insert ran into the key error.
-        Dim ag As String = K & "A"
+        Dim ag As String = m_strTag & "A"
         Try
-            Assert.True(M.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & K), pc_GetDSTemplate("M_AksesGroupDetail")))
+            Assert.True(M.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag), pc_GetDSTemplate("M_AksesGroupDetail")))
             Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
             Assert.Equal(0, N(M.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
         Finally
@@ -756,22 +756,22 @@ Public Class MasterTests
     <Fact>
     Public Sub ItemSearchFiltersByTextBarcodeStatusAndTheTargetBranchesItems()
         ' frmSearch_Item's query (GET_ITEM_SEARCH) as frmMas_Promo, frmMas_BOM and the transfer screens set it.
-        Dim i1 As String = K & "I1", i2 As String = K & "I2", i3 As String = K & "I3", zone As String = K & "Z", rb As String = K & "R", tb As String = K & "T"
+        Dim i1 As String = m_strTag & "I1", i2 As String = m_strTag & "I2", i3 As String = m_strTag & "I3", zone As String = m_strTag & "Z", rb As String = m_strTag & "R", tb As String = m_strTag & "T"
         Try
-            Assert.True(NewItem(i1, "Alpha " & K, K & "B1"))
-            Assert.True(NewItem(i2, "Beta " & K, "", "NONSTOCK"))
-            Dim ds3 As DataSet = ItemRow(i3, "Gamma " & K, K & "C", "PCS")
+            Assert.True(NewItem(i1, "Alpha " & m_strTag, m_strTag & "B1"))
+            Assert.True(NewItem(i2, "Beta " & m_strTag, "", "NONSTOCK"))
+            Dim ds3 As DataSet = ItemRow(i3, "Gamma " & m_strTag, m_strTag & "C", "PCS")
             ds3.Tables(0).Rows(0)("Active") = 0
             Assert.True(M.INSERT_ITEM(ds3, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K)))
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=K)))
-            Assert.Equal(1, N(M.GET_ITEM_SEARCH(pi_strCari:="Alpha " & K)))
-            Assert.Equal(0, N(M.GET_ITEM_SEARCH(pi_strCari:="lpha " & K)))             ' prefix, not contains
-            Assert.Equal(i1, Trim(M.GET_ITEM_SEARCH(pi_strBarcodeNo:=K & "B1").Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=K & "B1")))   ' code or barcode
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strStsItem1:="STOCK")))
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag)))
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=m_strTag)))
+            Assert.Equal(1, N(M.GET_ITEM_SEARCH(pi_strCari:="Alpha " & m_strTag)))
+            Assert.Equal(0, N(M.GET_ITEM_SEARCH(pi_strCari:="lpha " & m_strTag)))             ' prefix, not contains
+            Assert.Equal(i1, Trim(M.GET_ITEM_SEARCH(pi_strBarcodeNo:=m_strTag & "B1").Tables(0).Rows(0)("ItemId") & ""))
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=m_strTag & "B1")))   ' code or barcode
+            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK")))
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
 
             ' Locked to the target branch: items the reference branch carries and the target's zones list.
             For Each b As String In {rb, tb}
@@ -783,10 +783,10 @@ Public Class MasterTests
                                       Row("I_ItemZone", "ItemId", i2, "ZoneID", zone & "2", "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
                   "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
-            Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
+            Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
             Assert.Equal(1, N(dsLock))
             Assert.Equal(i1, Trim(dsLock.Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=K, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
+            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
         Finally
             M.DELETE_ZONE(zone) : M.DELETE_ZONE(zone & "2")
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId")
