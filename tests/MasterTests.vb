@@ -6,7 +6,7 @@
 ''' </summary>
 Public Class MasterTests
     Private ReadOnly m_strTag As String = "MT" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
-    Private ReadOnly M As New clsMaster
+    Private ReadOnly objMaster As New clsMaster
 
     Public Sub New()
         Database.Connect()
@@ -56,7 +56,7 @@ Public Class MasterTests
 
     Private Function NewItem(ByVal id As String, ByVal name As String, Optional ByVal barcode As String = "",
                              Optional ByVal status As String = "STOCK") As Boolean
-        Return M.INSERT_ITEM(ItemRow(id, name, m_strTag & "C", "PCS", barcode, status), UnitRow(pc_GetDSTemplate("I_ItemUnit"), id, "PCS", 1),
+        Return objMaster.INSERT_ITEM(ItemRow(id, name, m_strTag & "C", "PCS", barcode, status), UnitRow(pc_GetDSTemplate("I_ItemUnit"), id, "PCS", 1),
                              pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion"))
     End Function
 
@@ -100,25 +100,25 @@ Public Class MasterTests
                       deletes.Insert(0, Sub() Assert.True(del(id) AndAlso N(find(id)) = 0, table & " delete"))   ' sub-region before region
                   End Sub
         Try
-            Job("M_Region", "RegionID", "RegionName", {}, AddressOf M.INSERT_REGION, AddressOf M.UPDATE_REGION, Function(x) M.GET_REGION(x), AddressOf M.DELETE_REGION)
-            Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf M.INSERT_SUBREGION, AddressOf M.UPDATE_SUBREGION,
-                Function(x) M.GET_SUBREGION(x), AddressOf M.DELETE_SUBREGION)
-            Job("M_Bank", "BankID", "BankName", {}, AddressOf M.INSERT_BANK, AddressOf M.UPDATE_BANK, Function(x) M.GET_BANK(x), AddressOf M.DELETE_BANK)
-            Job("M_BranchCategory", "CategoryId", "CategoryName", {}, AddressOf M.INSERT_BRANCHCATEGORY, AddressOf M.UPDATE_BRANCHCATEGORY,
-                Function(x) M.GET_BRANCHCATEGORY(x), AddressOf M.DELETE_BRANCHCATEGORY)
+            Job("M_Region", "RegionID", "RegionName", {}, AddressOf objMaster.INSERT_REGION, AddressOf objMaster.UPDATE_REGION, Function(x) objMaster.GET_REGION(x), AddressOf objMaster.DELETE_REGION)
+            Job("M_SubRegion", "SubRegionID", "SubRegionName", {"RegionID", id}, AddressOf objMaster.INSERT_SUBREGION, AddressOf objMaster.UPDATE_SUBREGION,
+                Function(x) objMaster.GET_SUBREGION(x), AddressOf objMaster.DELETE_SUBREGION)
+            Job("M_Bank", "BankID", "BankName", {}, AddressOf objMaster.INSERT_BANK, AddressOf objMaster.UPDATE_BANK, Function(x) objMaster.GET_BANK(x), AddressOf objMaster.DELETE_BANK)
+            Job("M_BranchCategory", "CategoryId", "CategoryName", {}, AddressOf objMaster.INSERT_BRANCHCATEGORY, AddressOf objMaster.UPDATE_BRANCHCATEGORY,
+                Function(x) objMaster.GET_BRANCHCATEGORY(x), AddressOf objMaster.DELETE_BRANCHCATEGORY)
             Job("I_ItemCategory", "CategoryID", "CategoryName", {"CategoryType", "", "KomisiSalesmanRate", 1, "KomisiSalesmanAmount", 0},
-                AddressOf M.INSERT_ITEMCATEGORY, AddressOf M.UPDATE_ITEMCATEGORY, Function(x) M.GET_ITEMCATEGORY(x), AddressOf M.DELETE_ITEMCATEGORY)
-            Job("M_CardType", "CardType", "SpecialCode", {"Remark", ""}, AddressOf M.INSERT_CARDTYPE, AddressOf M.UPDATE_CARDTYPE,
-                Function(x) M.GET_CARDTYPE(x), AddressOf M.DELETE_CARDTYPE)
-            Job("M_EDC", "EDCId", "EDCName", {"Active", 1}, AddressOf M.INSERT_EDC, AddressOf M.UPDATE_EDC, Function(x) M.GET_EDC(x), AddressOf M.DELETE_EDC)
+                AddressOf objMaster.INSERT_ITEMCATEGORY, AddressOf objMaster.UPDATE_ITEMCATEGORY, Function(x) objMaster.GET_ITEMCATEGORY(x), AddressOf objMaster.DELETE_ITEMCATEGORY)
+            Job("M_CardType", "CardType", "SpecialCode", {"Remark", ""}, AddressOf objMaster.INSERT_CARDTYPE, AddressOf objMaster.UPDATE_CARDTYPE,
+                Function(x) objMaster.GET_CARDTYPE(x), AddressOf objMaster.DELETE_CARDTYPE)
+            Job("M_EDC", "EDCId", "EDCName", {"Active", 1}, AddressOf objMaster.INSERT_EDC, AddressOf objMaster.UPDATE_EDC, Function(x) objMaster.GET_EDC(x), AddressOf objMaster.DELETE_EDC)
             Job("M_Salesman", "SalesmanId", "SalesmanName", {"NoKTP", "1", "Address", "A", "Email", "", "Phone1", "", "Phone2", ""},
-                AddressOf M.INSERT_SALESMAN, AddressOf M.UPDATE_SALESMAN, Function(x) M.GET_SALESMAN(x), AddressOf M.DELETE_SALESMAN)
-            Job("M_CouponGroup", "CouponGroupID", "CouponGroupName", {"Multiple", 0}, AddressOf M.INSERT_COUPONGROUP, AddressOf M.UPDATE_COUPONGROUP,
-                Function(x) M.GET_COUPONGROUP(x), AddressOf M.DELETE_COUPONGROUP)
+                AddressOf objMaster.INSERT_SALESMAN, AddressOf objMaster.UPDATE_SALESMAN, Function(x) objMaster.GET_SALESMAN(x), AddressOf objMaster.DELETE_SALESMAN)
+            Job("M_CouponGroup", "CouponGroupID", "CouponGroupName", {"Multiple", 0}, AddressOf objMaster.INSERT_COUPONGROUP, AddressOf objMaster.UPDATE_COUPONGROUP,
+                Function(x) objMaster.GET_COUPONGROUP(x), AddressOf objMaster.DELETE_COUPONGROUP)
             Job("M_Member", "MemberID", "MemberName", {"BarcodeNo", id, "GroupMemberID", "", "RegisterDate", Today, "ExpDate", Today.AddYears(1),
                 "BirthDate", #1/1/1990#, "KTPNo", "", "Address", "", "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 5, "Plafond", 0,
-                "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf M.INSERT_MEMBER, AddressOf M.UPDATE_MEMBER,
-                Function(x) M.GET_MEMBER(x), AddressOf M.DELETE_MEMBER)
+                "CountPoint", 0, "Deposit", 0, "Credit", 0, "Active", 1}, AddressOf objMaster.INSERT_MEMBER, AddressOf objMaster.UPDATE_MEMBER,
+                Function(x) objMaster.GET_MEMBER(x), AddressOf objMaster.DELETE_MEMBER)
             deletes.ForEach(Sub(d) d())
         Finally
             Purge("M_Member.MemberID", "M_CouponGroup.CouponGroupID", "M_Salesman.SalesmanId", "M_EDC.EDCId", "M_CardType.CardType",
@@ -130,21 +130,21 @@ Public Class MasterTests
     Public Sub UnitsOfMeasureAndIsmartItemsAreAddedAndDeleted()
         ' frmMas_UOM only adds and deletes; frmMas_IsmartItem keys a row by product, voucher type and amount.
         Try
-            Assert.True(M.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", m_strTag)))
-            Assert.Equal(1, N(M.GET_UOM(m_strTag)))
-            Assert.True(M.DELETE_UOM(m_strTag))
-            Assert.Equal(0, N(M.GET_UOM(m_strTag)))
+            Assert.True(objMaster.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", m_strTag)))
+            Assert.Equal(1, N(objMaster.GET_UOM(m_strTag)))
+            Assert.True(objMaster.DELETE_UOM(m_strTag))
+            Assert.Equal(0, N(objMaster.GET_UOM(m_strTag)))
             Dim kv() As Object = {"Product", m_strTag, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
                                   "ItemID", "", "StsActive", 1}
-            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
-            Assert.True(M.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", m_strTag, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
+            Assert.True(objMaster.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
+            Assert.True(objMaster.INSERT_ISMARTITEM(Row("M_IsmartItem", "Product", m_strTag, "Type", "PULSA", "VoucherType", "V20", "VoucherTypeDesc", "Twenty",
                                                  "Amount", 20000, "ItemID", "", "StsActive", 1)))
             kv(7) = "Ten thousand"
-            Assert.True(M.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
-            Assert.Equal("Ten thousand", Trim(M.GET_ISMARTITEM(m_strTag, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
-            Assert.True(M.DELETE_ISMARTITEM(m_strTag, "V10", 10000))
-            Assert.Equal(1, N(M.GET_ISMARTITEM(m_strTag)))   ' only the V10 row is gone
-            Assert.True(M.DELETE_ISMARTITEM(m_strTag, "V20", 20000))
+            Assert.True(objMaster.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
+            Assert.Equal("Ten thousand", Trim(objMaster.GET_ISMARTITEM(m_strTag, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
+            Assert.True(objMaster.DELETE_ISMARTITEM(m_strTag, "V10", 10000))
+            Assert.Equal(1, N(objMaster.GET_ISMARTITEM(m_strTag)))   ' only the V10 row is gone
+            Assert.True(objMaster.DELETE_ISMARTITEM(m_strTag, "V20", 20000))
         Finally
             Purge("M_IsmartItem.Product", "I_UnitOfMeasure.UOM")
         End Try
@@ -154,28 +154,28 @@ Public Class MasterTests
     Public Sub DeleteIsRefusedWhileTheCodeIsStillInUse()
         Dim reg As String = m_strTag & "R", sr As String = m_strTag & "S", br As String = m_strTag & "B", cat As String = m_strTag & "C", grp As String = m_strTag & "G"
         Try
-            Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
-            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", reg)))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_ITEMCATEGORY(Row("I_ItemCategory", "CategoryID", cat, "CategoryName", "C", "CategoryType", "",
+            Assert.True(objMaster.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
+            Assert.True(objMaster.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", reg)))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_ITEMCATEGORY(Row("I_ItemCategory", "CategoryID", cat, "CategoryName", "C", "CategoryType", "",
                                                   "KomisiSalesmanRate", 0, "KomisiSalesmanAmount", 0)))
             Assert.True(NewItem(m_strTag & "I", "Item " & m_strTag))
-            Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", grp, "GroupMemberName", "G", "StsDefault", 0),
+            Assert.True(objMaster.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", grp, "GroupMemberName", "G", "StsDefault", 0),
                                              pc_GetDSTemplate("M_AksesGroupMember")))
-            Assert.True(M.INSERT_MEMBER(Row("M_Member", "MemberID", m_strTag & "M", "MemberName", "M", "BarcodeNo", "", "GroupMemberID", grp,
+            Assert.True(objMaster.INSERT_MEMBER(Row("M_Member", "MemberID", m_strTag & "M", "MemberName", "M", "BarcodeNo", "", "GroupMemberID", grp,
                                             "RegisterDate", Today, "ExpDate", Today, "BirthDate", Today, "KTPNo", "", "Address", "",
                                             "Phone", "", "Mobile", "", "Email", "", "DiscountRate", 0, "Plafond", 0, "CountPoint", 0,
                                             "Deposit", 0, "Credit", 0, "Active", 1)))
 
-            Assert.False(M.DELETE_REGION(reg))          ' a sub-region lies in it
-            Assert.False(M.DELETE_SUBREGION(sr))        ' a branch lies in it
-            Assert.False(M.DELETE_ITEMCATEGORY(cat))    ' an item has it
-            Assert.False(M.DELETE_MEMBERGROUP(grp))     ' a member is in it
-            Assert.Equal(4, N(M.GET_REGION(reg)) + N(M.GET_SUBREGION(sr)) + N(M.GET_ITEMCATEGORY(cat)) + N(M.GET_MEMBERGROUP(grp)))
+            Assert.False(objMaster.DELETE_REGION(reg))          ' a sub-region lies in it
+            Assert.False(objMaster.DELETE_SUBREGION(sr))        ' a branch lies in it
+            Assert.False(objMaster.DELETE_ITEMCATEGORY(cat))    ' an item has it
+            Assert.False(objMaster.DELETE_MEMBERGROUP(grp))     ' a member is in it
+            Assert.Equal(4, N(objMaster.GET_REGION(reg)) + N(objMaster.GET_SUBREGION(sr)) + N(objMaster.GET_ITEMCATEGORY(cat)) + N(objMaster.GET_MEMBERGROUP(grp)))
 
-            Assert.True(M.DELETE_MEMBER(m_strTag & "M") And M.DELETE_MEMBERGROUP(grp))
-            Assert.True(M.DELETE_ITEM(m_strTag & "I") And M.DELETE_ITEMCATEGORY(cat))
-            Assert.True(M.DELETE_BRANCH(br) And M.DELETE_SUBREGION(sr) And M.DELETE_REGION(reg))
+            Assert.True(objMaster.DELETE_MEMBER(m_strTag & "M") And objMaster.DELETE_MEMBERGROUP(grp))
+            Assert.True(objMaster.DELETE_ITEM(m_strTag & "I") And objMaster.DELETE_ITEMCATEGORY(cat))
+            Assert.True(objMaster.DELETE_BRANCH(br) And objMaster.DELETE_SUBREGION(sr) And objMaster.DELETE_REGION(reg))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_Region WHERE RegionID=" & Q(reg)))
         Finally
             Purge("M_Member.MemberID", "M_GroupMember.GroupMemberID", "I_ItemUnit.ItemId", "I_Item.ItemId", "I_ItemCategory.CategoryID",
@@ -187,39 +187,39 @@ Public Class MasterTests
     Public Sub ItemIsSavedWithUnitsZonePricesAndRegionsAndCannotBeDeletedOnceItHasBranchPrices()
         Dim item As String = m_strTag & "I", zone As String = m_strTag & "Z", br As String = m_strTag & "B", reg As String = m_strTag & "R"
         Try
-            Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z", "Active", 1), Row("M_Branch", "BranchId", br, "ZoneID", zone),
+            Assert.True(objMaster.INSERT_REGION(Row("M_Region", "RegionID", reg, "RegionName", "R")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(br, "Store " & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z", "Active", 1), Row("M_Branch", "BranchId", br, "ZoneID", zone),
                                       pc_GetDSTemplate("I_ItemZone")))
             ' frmMas_Item: units from dg2, ticked zones with their price, ticked regions; then MappingZoneItem.
             Dim units As DataSet = UnitRow(UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1), item, "BOX", 12)
             Dim zones As DataSet = Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2500, "StsPO", 1, "StsSO", 1)
-            Assert.True(M.INSERT_ITEM(ItemRow(item, "Item " & m_strTag, "", "PCS"), units, zones, Row("I_ItemRegion", "ItemId", item, "RegionID", reg)))
+            Assert.True(objMaster.INSERT_ITEM(ItemRow(item, "Item " & m_strTag, "", "PCS"), units, zones, Row("I_ItemRegion", "ItemId", item, "RegionID", reg)))
             da_ExecSQL2("exec MappingZoneItem " & Q(item))
 
-            Assert.Equal("Item " & m_strTag, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
-            Assert.Equal(12.0, CDbl(M.GET_ITEMUNIT(item, "BOX").Tables(0).Rows(0)("Factor")))
-            Assert.Equal(1, N(M.GET_ITEMREGION(item, True)))
+            Assert.Equal("Item " & m_strTag, Trim(objMaster.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal(12.0, CDbl(objMaster.GET_ITEMUNIT(item, "BOX").Tables(0).Rows(0)("Factor")))
+            Assert.Equal(1, N(objMaster.GET_ITEMREGION(item, True)))
             Assert.Equal(2500.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
 
             ' Edit replaces units, zones and regions; the new zone price reaches the branch.
             zones.Tables(0).Rows(0)("SellingPrice") = 2750
-            Assert.True(M.UPDATE_ITEM(ItemRow(item, "Item B " & m_strTag, "", "PCS"), UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1),
+            Assert.True(objMaster.UPDATE_ITEM(ItemRow(item, "Item B " & m_strTag, "", "PCS"), UnitRow(pc_GetDSTemplate("I_ItemUnit"), item, "PCS", 1),
                                       zones, pc_GetDSTemplate("I_ItemRegion")))
             da_ExecSQL2("exec MappingZoneItem " & Q(item))
-            Assert.Equal("Item B " & m_strTag, Trim(M.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
-            Assert.Equal(1, N(M.GET_ITEMUNIT(item)))
-            Assert.Equal(0, N(M.GET_ITEMREGION(item, True)))
+            Assert.Equal("Item B " & m_strTag, Trim(objMaster.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
+            Assert.Equal(1, N(objMaster.GET_ITEMUNIT(item)))
+            Assert.Equal(0, N(objMaster.GET_ITEMREGION(item, True)))
             Assert.Equal(2750.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
 
-            Assert.False(M.DELETE_ITEM(item))           ' a branch carries it
-            Assert.Equal(1, N(M.GET_ITEM(item)))
+            Assert.False(objMaster.DELETE_ITEM(item))           ' a branch carries it
+            Assert.Equal(1, N(objMaster.GET_ITEM(item)))
             Exec("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item))
-            Assert.True(M.DELETE_ITEM(item))
-            Assert.Equal(0, N(M.GET_ITEM(item)))
-            Assert.Equal(0, N(M.GET_ITEMUNIT(item)))
+            Assert.True(objMaster.DELETE_ITEM(item))
+            Assert.Equal(0, N(objMaster.GET_ITEM(item)))
+            Assert.Equal(0, N(objMaster.GET_ITEMUNIT(item)))
         Finally
-            M.DELETE_ZONE(zone)
+            objMaster.DELETE_ZONE(zone)
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId", "M_Region.RegionID")
         End Try
     End Sub
@@ -230,31 +230,31 @@ Public Class MasterTests
         Try
             Assert.True(NewItem(item, "Item " & m_strTag))
             For Each b As String In {b1, b2}
-                Assert.True(M.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+                Assert.True(objMaster.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
             Next
             ' frmMas_Zone: zone row, ticked branches as M_Branch rows, ticked items with price; then MappingZone.
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
+            Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2000, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
-            Assert.Equal(1, N(M.GET_ZONE(zone)))
+            Assert.Equal(1, N(objMaster.GET_ZONE(zone)))
             Assert.Equal(2000.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b1))))
 
             ' Edit: b1 unticked, b2 ticked, new price.
-            Assert.True(M.UPDATE_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone 2 " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b2, "ZoneID", zone),
+            Assert.True(objMaster.UPDATE_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone 2 " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b2, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2600, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
-            Dim dsBranch As DataSet = M.GET_ZONE_BRANCH(zone, True)
+            Dim dsBranch As DataSet = objMaster.GET_ZONE_BRANCH(zone, True)
             Assert.Equal(1, N(dsBranch))
             Assert.Equal(b2, Trim(dsBranch.Tables(0).Rows(0)("BranchId") & ""))
-            Assert.Equal("Zone 2 " & m_strTag, Trim(M.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
+            Assert.Equal("Zone 2 " & m_strTag, Trim(objMaster.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)))
             Assert.Equal(2600.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b2))))
 
-            Assert.True(M.DELETE_ZONE(zone))
-            Assert.Equal(0, N(M.GET_ZONE(zone)))
+            Assert.True(objMaster.DELETE_ZONE(zone))
+            Assert.Equal(0, N(objMaster.GET_ZONE(zone)))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)) + Count("SELECT COUNT(*) FROM M_BranchZone WHERE ZoneID=" & Q(zone)))
         Finally
-            M.DELETE_ZONE(zone)
+            objMaster.DELETE_ZONE(zone)
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId", "M_Region.RegionID")
         End Try
     End Sub
@@ -267,56 +267,56 @@ Public Class MasterTests
         Dim Detail = Function(store As String) Row("M_BranchDetail", "BranchWarehouseID", wh, "BranchStoreID", store, "Monday", 1, "Tuesday", 0,
                                                     "Wednesday", 1, "Thurday", 0, "Friday", 1, "Saturday", 0, "Sunday", 0)
         Try
-            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "Sub " & m_strTag, "RegionID", "")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(s1, "Store 1", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(s2, "Store 2", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(s3, "Store 3", "STORE", sr, 0), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(ho, "Office", "OFFICE", sr), pc_GetDSTemplate("M_BranchDetail")))
-            Assert.True(M.INSERT_BRANCH1(BranchRow(wh, "Warehouse", "WAREHOUSE", sr), Detail(s1)))
-            Assert.Equal(1, N(M.GET_BRANCHDET(wh, True)))
+            Assert.True(objMaster.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "Sub " & m_strTag, "RegionID", "")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(s1, "Store 1", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(s2, "Store 2", "STORE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(s3, "Store 3", "STORE", sr, 0), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(ho, "Office", "OFFICE", sr), pc_GetDSTemplate("M_BranchDetail")))
+            Assert.True(objMaster.INSERT_BRANCH1(BranchRow(wh, "Warehouse", "WAREHOUSE", sr), Detail(s1)))
+            Assert.Equal(1, N(objMaster.GET_BRANCHDET(wh, True)))
 
             ' Store list of frmMas_BranchST (type filter, active only) and the warehouse edit that
             ' replaces the stores it serves.
-            Assert.Equal(3, N(M.GET_BRANCH1("", "", "STORE", "", "", m_strTag)))
-            Assert.Equal(2, N(M.GET_BRANCH1("", "1", "STORE", "", "", m_strTag)))
+            Assert.Equal(3, N(objMaster.GET_BRANCH1("", "", "STORE", "", "", m_strTag)))
+            Assert.Equal(2, N(objMaster.GET_BRANCH1("", "1", "STORE", "", "", m_strTag)))
             Dim dsWh As DataSet = BranchRow(wh, "Warehouse 2", "WAREHOUSE", sr)
-            Assert.True(M.UPDATE_BRANCH1(dsWh, Detail(s2), pc_GetDSTemplate("I_ItemDetail")))
-            Assert.Equal("Warehouse 2", Trim(M.GET_BRANCH1(wh).Tables(0).Rows(0)("BranchName") & ""))
+            Assert.True(objMaster.UPDATE_BRANCH1(dsWh, Detail(s2), pc_GetDSTemplate("I_ItemDetail")))
+            Assert.Equal("Warehouse 2", Trim(objMaster.GET_BRANCH1(wh).Tables(0).Rows(0)("BranchName") & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh)))
             Assert.Equal(s2, Trim(Scalar("SELECT BranchStoreID FROM M_BranchDetail WHERE BranchWarehouseID=" & Q(wh)) & ""))
 
             ' Branch group: s1 first, the edit makes it s1 and s2.
             Dim hdr As DataSet = Row("M_BranchGroup", "BranchGroupID", grp, "BranchGroupName", "Group " & m_strTag, "ServiceCharge", 0, "PPN", 10,
                                      "PB1", 0, "StsQueue", 0, "StsIsmart", 0)
-            Assert.True(M.INSERT_BRANCHGROUP(hdr, Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1)))
-            Assert.True(M.UPDATE_BRANCHGROUP(hdr, Add(Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1), "BranchGroupID", grp, "BranchID", s2)))
+            Assert.True(objMaster.INSERT_BRANCHGROUP(hdr, Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1)))
+            Assert.True(objMaster.UPDATE_BRANCHGROUP(hdr, Add(Row("M_BranchGrouping", "BranchGroupID", grp, "BranchID", s1), "BranchGroupID", grp, "BranchID", s2)))
             Assert.Equal(2, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
-            Assert.True(M.INSERT_BRANCHGROUP(Row("M_BranchGroup", "BranchGroupID", grp & "2", "BranchGroupName", "Group 2 " & m_strTag, "ServiceCharge", 0,
+            Assert.True(objMaster.INSERT_BRANCHGROUP(Row("M_BranchGroup", "BranchGroupID", grp & "2", "BranchGroupName", "Group 2 " & m_strTag, "ServiceCharge", 0,
                                                  "PPN", 10, "PB1", 0, "StsQueue", 0, "StsIsmart", 0), Row("M_BranchGrouping", "BranchGroupID", grp & "2", "BranchID", wh)))
 
             ' frmSearch_Branch: active only, by type, by the reference branch's groups and warehouses, warehouses only.
-            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", m_strTag)))
-            Assert.Equal(4, N(M.GET_BRANCH_SEARCH("", "Sub " & m_strTag)))   ' matched by sub-region name
-            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("STORE", m_strTag)))
-            Assert.Equal(2, N(M.GET_BRANCH_SEARCH("", m_strTag, s1, True, False)))
-            Assert.Equal(3, N(M.GET_BRANCH_SEARCH("", m_strTag, s2, True, False)))   ' plus the warehouse serving s2
-            Dim dsLock As DataSet = M.GET_BRANCH_SEARCH("", m_strTag, "", False, True)
+            Assert.Equal(4, N(objMaster.GET_BRANCH_SEARCH("", m_strTag)))
+            Assert.Equal(4, N(objMaster.GET_BRANCH_SEARCH("", "Sub " & m_strTag)))   ' matched by sub-region name
+            Assert.Equal(2, N(objMaster.GET_BRANCH_SEARCH("STORE", m_strTag)))
+            Assert.Equal(2, N(objMaster.GET_BRANCH_SEARCH("", m_strTag, s1, True, False)))
+            Assert.Equal(3, N(objMaster.GET_BRANCH_SEARCH("", m_strTag, s2, True, False)))   ' plus the warehouse serving s2
+            Dim dsLock As DataSet = objMaster.GET_BRANCH_SEARCH("", m_strTag, "", False, True)
             Assert.Equal(1, N(dsLock))
             Assert.Equal(wh, Trim(dsLock.Tables(0).Rows(0)("BranchId") & ""))
 
             ' GET_BRANCH1 forced local: a store or warehouse program sees only itself.
             Global.QuadeTo.My.MySettings.Default.BranchID = s1
-            Assert.Equal(1, N(M.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
+            Assert.Equal(1, N(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
             Global.QuadeTo.My.MySettings.Default.BranchID = ho
-            Assert.Equal(5, N(M.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
+            Assert.Equal(5, N(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
 
-            Assert.True(M.DELETE_BRANCHGROUP(grp))
+            Assert.True(objMaster.DELETE_BRANCHGROUP(grp))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
-            Assert.True(M.DELETE_BRANCH(s3))
-            Assert.Equal(0, N(M.GET_BRANCH1(s3)))
+            Assert.True(objMaster.DELETE_BRANCH(s3))
+            Assert.Equal(0, N(objMaster.GET_BRANCH1(s3)))
         Finally
             Global.QuadeTo.My.MySettings.Default.BranchID = strOldBranch
-            M.DELETE_BRANCHGROUP(grp) : M.DELETE_BRANCHGROUP(grp & "2")
+            objMaster.DELETE_BRANCHGROUP(grp) : objMaster.DELETE_BRANCHGROUP(grp & "2")
             Purge("M_BranchDetail.BranchWarehouseID", "M_Branch.BranchId", "M_SubRegion.SubRegionID")
         End Try
     End Sub
@@ -333,34 +333,34 @@ Public Class MasterTests
                                                    "NoKTP", "", "Address", "", "Phone1", "", "Phone2", "", "Active", 1)
         Try
             Dim hdr As DataSet = Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag)
-            Assert.True(M.INSERT_ACCESSGRP(hdr, Rights(0)))
-            Assert.True(M.INSERT_USER(UserRow("User " & m_strTag), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
+            Assert.True(objMaster.INSERT_ACCESSGRP(hdr, Rights(0)))
+            Assert.True(objMaster.INSERT_USER(UserRow("User " & m_strTag), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
                                       Row("M_UserAccessGroup", "UserId", usr, "AksesGroupCode", ag)))
-            Assert.Equal(1, N(M.GET_USER("", usr)))
-            Assert.Equal(1, N(M.GET_USERBRANCH(usr, True)))
+            Assert.Equal(1, N(objMaster.GET_USER("", usr)))
+            Assert.Equal(1, N(objMaster.GET_USERBRANCH(usr, True)))
             Assert.Equal(1, N(New clsSystem().GET_USERLOGIN(BranchID, usr, pc_Encryption("pw"))))
             Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Insert, False))
             Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
             Assert.False(pc_IsUserValid(usr, "frmMas_Item", ProcessEnum.Enum_Read, False))
 
             ' Editing the group's rights reaches the user.
-            Assert.True(M.UPDATE_ACCESSGRP(hdr, Rights(1)))
+            Assert.True(objMaster.UPDATE_ACCESSGRP(hdr, Rights(1)))
             Assert.Equal(2, Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
             Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
 
-            Assert.False(M.DELETE_ACCESSGRP(ag))        ' the user holds it
-            Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
+            Assert.False(objMaster.DELETE_ACCESSGRP(ag))        ' the user holds it
+            Assert.Equal(1, N(objMaster.GET_ACCESSGRP(ag)))
 
             ' The user edited without the group (and without branches) no longer holds it.
-            Assert.True(M.UPDATE_USER(UserRow("User B " & m_strTag), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
-            Assert.Equal("User B " & m_strTag, Trim(M.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
-            Assert.Equal(0, N(M.GET_USERBRANCH(usr, True)))
+            Assert.True(objMaster.UPDATE_USER(UserRow("User B " & m_strTag), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
+            Assert.Equal("User B " & m_strTag, Trim(objMaster.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
+            Assert.Equal(0, N(objMaster.GET_USERBRANCH(usr, True)))
             Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Read, False))
-            Assert.True(M.DELETE_ACCESSGRP(ag))
-            Assert.Equal(0, N(M.GET_ACCESSGRP(ag)) + Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
+            Assert.True(objMaster.DELETE_ACCESSGRP(ag))
+            Assert.Equal(0, N(objMaster.GET_ACCESSGRP(ag)) + Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
 
-            Assert.True(M.DELETE_USER(usr))
-            Assert.Equal(0, N(M.GET_USER("", usr)))
+            Assert.True(objMaster.DELETE_USER(usr))
+            Assert.Equal(0, N(objMaster.GET_USER("", usr)))
         Finally
             Purge("M_UserBranch.UserId", "M_UserAccessGroup.UserId", "M_User.UserId", "M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
         End Try
@@ -379,45 +379,45 @@ Public Class MasterTests
                                                   "Active", 1, "Remark", "")
         Dim Area = Row("M_SupplierArea", "SupplierId", sup, "SubRegionID", sr, "RegionID", sr, "Active", 1)
         Try
-            Assert.True(M.INSERT_REGION(Row("M_Region", "RegionID", sr, "RegionName", "R")))
-            Assert.True(M.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", sr)))
+            Assert.True(objMaster.INSERT_REGION(Row("M_Region", "RegionID", sr, "RegionName", "R")))
+            Assert.True(objMaster.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", sr)))
             Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag))
-            Assert.True(M.INSERT_SUPPLIER(SupRow("Supplier " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
-            Assert.Equal(1, N(M.GET_SUPPLIER(sup)))
-            Assert.Equal(1500.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
-            Assert.Equal(1, N(M.GET_SUPPLIERAREA(sup, True)))
+            Assert.True(objMaster.INSERT_SUPPLIER(SupRow("Supplier " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
+            Assert.Equal(1, N(objMaster.GET_SUPPLIER(sup)))
+            Assert.Equal(1500.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, N(objMaster.GET_SUPPLIERAREA(sup, True)))
 
             ' frmSearch_Item for a supplier: its price-listed items that the branch carries.
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(BranchID) & ", 0, 2000)")
-            Dim dsFound As DataSet = M.GET_ITEM_SEARCH("", "1", "", "", "", "", "", "", "", sup, Today, BranchID)
+            Dim dsFound As DataSet = objMaster.GET_ITEM_SEARCH("", "1", "", "", "", "", "", "", "", sup, Today, BranchID)
             Assert.Equal(1, N(dsFound))
             Assert.Equal(i1, Trim(dsFound.Tables(0).Rows(0)("ItemId") & ""))
 
             ' Edit replaces the price list and the areas.
-            Assert.True(M.UPDATE_SUPPLIER(SupRow("Supplier B " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
-            Assert.Equal("Supplier B " & m_strTag, Trim(M.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
-            Assert.Equal(1, N(M.GET_SUPPLIER_PRICELIST(sup)))
-            Assert.Equal(1700.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.True(objMaster.UPDATE_SUPPLIER(SupRow("Supplier B " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
+            Assert.Equal("Supplier B " & m_strTag, Trim(objMaster.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
+            Assert.Equal(1, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(1700.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
 
             ' Price List job: deleted, added anew, replaced on edit; then the pending automatic list swapped in.
-            Assert.True(M.DELETE_PRICELIST(sup))
-            Assert.Equal(0, N(M.GET_SUPPLIER_PRICELIST(sup)))
-            Assert.True(M.INSERT_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
-            Assert.Equal(2, N(M.GET_SUPPLIER_PRICELIST(sup)))
-            Assert.True(M.UPDATE_PRICELIST(Price(pc_GetDSTemplate("M_PriceList"), i1, 1850)))
-            Assert.Equal(1850.0, CDbl(M.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
-            Assert.Equal(1, N(M.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.True(objMaster.DELETE_PRICELIST(sup))
+            Assert.Equal(0, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.True(objMaster.INSERT_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
+            Assert.Equal(2, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.True(objMaster.UPDATE_PRICELIST(Price(pc_GetDSTemplate("M_PriceList"), i1, 1850)))
+            Assert.Equal(1850.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
+            Assert.Equal(1, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
             Exec("INSERT INTO M_PriceListAuto (SupplierID, ItemId, StartDate, EndDate, DiscountRate, Price, QtyMultiplyOrder, Active, UOMOrder) VALUES (" &
                   Q(sup) & ", " & Q(i2) & ", " & pc_StrToSQL(Today) & ", " & pc_StrToSQL(Today.AddDays(10)) & ", 0, 950, 1, 0, 'PCS')")
-            Assert.True(M.UPDATE_PRICELIST_AUTO(sup))
-            Dim dsList As DataSet = M.GET_SUPPLIER_PRICELIST(sup)
+            Assert.True(objMaster.UPDATE_PRICELIST_AUTO(sup))
+            Dim dsList As DataSet = objMaster.GET_SUPPLIER_PRICELIST(sup)
             Assert.Equal(1, N(dsList))
             Assert.Equal(950.0, CDbl(dsList.Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_PriceListAuto WHERE Active=1 AND SupplierID=" & Q(sup)))
 
-            Assert.True(M.DELETE_SUPPLIER(sup))
-            Assert.Equal(0, N(M.GET_SUPPLIER(sup)) + N(M.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
+            Assert.True(objMaster.DELETE_SUPPLIER(sup))
+            Assert.Equal(0, N(objMaster.GET_SUPPLIER(sup)) + N(objMaster.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
         Finally
             Purge("M_PriceListAuto.SupplierID", "M_PriceList.SupplierID", "M_SupplierArea.SupplierID", "M_Supplier.SupplierId", "M_SubRegion.SubRegionID",
                   "M_Region.RegionID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
@@ -429,11 +429,11 @@ Public Class MasterTests
         Dim cust As String = m_strTag & "C"
         Dim CustRow As DataSet = CustomerRow(cust)
         Try
-            Assert.True(M.INSERT_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
+            Assert.True(objMaster.INSERT_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
             CustRow.Tables(0).Rows(0)("CustomerName") = "Renamed " & m_strTag
             CustRow.Tables(0).Rows(0)("Plafond") = 2500000
-            Assert.True(M.UPDATE_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
-            Dim dr As DataRow = M.GET_CUSTOMER(cust).Tables(0).Rows(0)
+            Assert.True(objMaster.UPDATE_CUSTOMER(CustRow, pc_GetDSTemplate("M_CustomerBranch")))
+            Dim dr As DataRow = objMaster.GET_CUSTOMER(cust).Tables(0).Rows(0)
             Assert.Equal("Renamed " & m_strTag, Trim(dr("CustomerName") & ""))
             Assert.Equal(2500000.0, CDbl(dr("Plafond")))
         Finally
@@ -446,14 +446,14 @@ Public Class MasterTests
         Dim cust As String = m_strTag & "C"
         Dim CustRow As DataSet = CustomerRow(cust)
         Try
-            Assert.True(M.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
-            Assert.Equal(1, N(M.GET_CUSTOMER(cust)))
+            Assert.True(objMaster.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
+            Assert.Equal(1, N(objMaster.GET_CUSTOMER(cust)))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
-            Assert.True(M.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", m_strTag & "B")))
+            Assert.True(objMaster.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", m_strTag & "B")))
             Assert.Equal(m_strTag & "B", Trim(Scalar("SELECT MAX(BranchId) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)) & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
-            Assert.True(M.DELETE_CUSTOMER(cust))
-            Assert.Equal(0, N(M.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+            Assert.True(objMaster.DELETE_CUSTOMER(cust))
+            Assert.Equal(0, N(objMaster.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
         Finally
             Purge("M_CustomerBranch.CustomerId", "M_Customer.CustomerId")
         End Try
@@ -466,26 +466,26 @@ Public Class MasterTests
         Dim Grp = Function(id As String, def As Integer) Row("M_GroupMember", "GroupMemberID", id, "GroupMemberName", "Group " & id, "StsDefault", def)
         Try
             ' Member group: access groups replaced; only one group is the default.
-            Assert.True(M.INSERT_MEMBERGROUP(Grp(g1, 1), Row("M_AksesGroupMember", "GroupMemberID", g1, "AccessGroupID", "AG1")))
-            Assert.True(M.INSERT_MEMBERGROUP(Grp(g2, 0), pc_GetDSTemplate("M_AksesGroupMember")))
-            Assert.True(M.UPDATE_MEMBERGROUP(Grp(g2, 1), Add(Row("M_AksesGroupMember", "GroupMemberID", g2, "AccessGroupID", "AG1"), "GroupMemberID", g2, "AccessGroupID", "AG2")))
+            Assert.True(objMaster.INSERT_MEMBERGROUP(Grp(g1, 1), Row("M_AksesGroupMember", "GroupMemberID", g1, "AccessGroupID", "AG1")))
+            Assert.True(objMaster.INSERT_MEMBERGROUP(Grp(g2, 0), pc_GetDSTemplate("M_AksesGroupMember")))
+            Assert.True(objMaster.UPDATE_MEMBERGROUP(Grp(g2, 1), Add(Row("M_AksesGroupMember", "GroupMemberID", g2, "AccessGroupID", "AG1"), "GroupMemberID", g2, "AccessGroupID", "AG2")))
             Assert.Equal(2, Count("SELECT COUNT(*) FROM M_AksesGroupMember WHERE GroupMemberID=" & Q(g2)))
-            Assert.Equal(0, CInt(M.GET_MEMBERGROUP(g1).Tables(0).Rows(0)("StsDefault")))
-            Assert.Equal(1, CInt(M.GET_MEMBERGROUP(g2).Tables(0).Rows(0)("StsDefault")))
-            Assert.True(M.UPDATE_MEMBERGROUP(Grp(g1, 0), pc_GetDSTemplate("M_AksesGroupMember")))
+            Assert.Equal(0, CInt(objMaster.GET_MEMBERGROUP(g1).Tables(0).Rows(0)("StsDefault")))
+            Assert.Equal(1, CInt(objMaster.GET_MEMBERGROUP(g2).Tables(0).Rows(0)("StsDefault")))
+            Assert.True(objMaster.UPDATE_MEMBERGROUP(Grp(g1, 0), pc_GetDSTemplate("M_AksesGroupMember")))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_AksesGroupMember WHERE GroupMemberID=" & Q(g1)))
-            Assert.True(M.DELETE_MEMBERGROUP(g1) And M.DELETE_MEMBERGROUP(g2))
-            Assert.Equal(0, N(M.GET_MEMBERGROUP(g2)))
+            Assert.True(objMaster.DELETE_MEMBERGROUP(g1) And objMaster.DELETE_MEMBERGROUP(g2))
+            Assert.Equal(0, N(objMaster.GET_MEMBERGROUP(g2)))
 
             ' Item group, found by frmSearch_ItemGroup's search; its items replaced on edit.
             Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag) And NewItem(bom, "Bom " & m_strTag))
             Dim hdr As DataSet = Row("I_ItemGroup", "ItemGroupID", ig, "ItemGroupName", "Item group " & m_strTag)
-            Assert.True(M.INSERT_ITEMGROUP(hdr, Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1)))
-            Assert.Equal(1, N(M.GET_ITEMGROUP("", "", "", "Item group " & m_strTag)))
-            Assert.True(M.UPDATE_ITEMGROUP(hdr, Add(Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1), "ItemGroupID", ig, "ItemId", i2)))
-            Assert.Equal(2, N(M.GET_ITEMGRPING(ig, True)))
-            Assert.True(M.DELETE_ITEMGROUP(ig))
-            Assert.Equal(0, N(M.GET_ITEMGROUP(ig)) + Count("SELECT COUNT(*) FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig)))
+            Assert.True(objMaster.INSERT_ITEMGROUP(hdr, Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1)))
+            Assert.Equal(1, N(objMaster.GET_ITEMGROUP("", "", "", "Item group " & m_strTag)))
+            Assert.True(objMaster.UPDATE_ITEMGROUP(hdr, Add(Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1), "ItemGroupID", ig, "ItemId", i2)))
+            Assert.Equal(2, N(objMaster.GET_ITEMGRPING(ig, True)))
+            Assert.True(objMaster.DELETE_ITEMGROUP(ig))
+            Assert.Equal(0, N(objMaster.GET_ITEMGROUP(ig)) + Count("SELECT COUNT(*) FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig)))
 
             ' BOM: frmMas_BOM saves the component lines of an item (edit mode), replacing the old ones.
             Dim Lines = Function(src() As String)
@@ -495,14 +495,14 @@ Public Class MasterTests
                             Next
                             Return ds
                         End Function
-            Assert.True(M.UPDATE_BOM(Lines({i1, i2})))
-            Assert.Equal(2, N(M.GET_BOM(bom)))
-            Assert.True(M.UPDATE_BOM(Lines({i2})))
-            Dim dsBom As DataSet = M.GET_BOM(bom)
+            Assert.True(objMaster.UPDATE_BOM(Lines({i1, i2})))
+            Assert.Equal(2, N(objMaster.GET_BOM(bom)))
+            Assert.True(objMaster.UPDATE_BOM(Lines({i2})))
+            Dim dsBom As DataSet = objMaster.GET_BOM(bom)
             Assert.Equal(1, N(dsBom))
             Assert.Equal("Item 2 " & m_strTag, Trim(dsBom.Tables(0).Rows(0)("ItemName") & ""))
-            Assert.True(M.DELETE_BOM(bom))
-            Assert.Equal(0, N(M.GET_BOM(bom)))
+            Assert.True(objMaster.DELETE_BOM(bom))
+            Assert.Equal(0, N(objMaster.GET_BOM(bom)))
         Finally
             Purge("M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "I_ItemGrouping.ItemGroupID", "I_ItemGroup.ItemGroupID",
                   "I_BOM.ItemID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
@@ -518,16 +518,16 @@ Public Class MasterTests
         Dim Coupon = Function(grp As String) Row("M_Coupon", "CouponNo", cpn, "CouponGroupID", grp, "CreateDate", Today,
                                                  "ExpireDate", Today.AddDays(30), "BranchID", BranchID)
         Try
-            Assert.True(M.INSERT_COUPON(Coupon(ga)))
-            Assert.Equal(1, N(M.GET_COUPON("", m_strTag)))
-            Assert.Equal(1, N(M.GET_COUPON("", "", ga)))
+            Assert.True(objMaster.INSERT_COUPON(Coupon(ga)))
+            Assert.Equal(1, N(objMaster.GET_COUPON("", m_strTag)))
+            Assert.Equal(1, N(objMaster.GET_COUPON("", "", ga)))
             ' frmMas_Coupon edits with the group the coupon was loaded under.
-            Assert.True(M.UPDATE_COUPON(Coupon(gb), ga))
-            Assert.Equal(gb, Trim(M.GET_COUPON(cpn).Tables(0).Rows(0)("CouponGroupID") & ""))
-            Assert.True(M.DELETE_COUPON(cpn, ga))
-            Assert.Equal(1, N(M.GET_COUPON(cpn)))       ' no longer in group A
-            Assert.True(M.DELETE_COUPON(cpn, gb))
-            Assert.Equal(0, N(M.GET_COUPON(cpn)))
+            Assert.True(objMaster.UPDATE_COUPON(Coupon(gb), ga))
+            Assert.Equal(gb, Trim(objMaster.GET_COUPON(cpn).Tables(0).Rows(0)("CouponGroupID") & ""))
+            Assert.True(objMaster.DELETE_COUPON(cpn, ga))
+            Assert.Equal(1, N(objMaster.GET_COUPON(cpn)))       ' no longer in group A
+            Assert.True(objMaster.DELETE_COUPON(cpn, gb))
+            Assert.Equal(0, N(objMaster.GET_COUPON(cpn)))
         Finally
             Purge("M_Coupon.CouponNo")
         End Try
@@ -543,25 +543,25 @@ Public Class MasterTests
         Dim hdr As DataSet = Row("T_PriceChange", "PriceChangeNo", strNo, "PriceChangeDate", Today, "EffectiveDate", Today.AddDays(1), "StsPosted", 0)
         Try
             Assert.True(NewItem(m_strTag & "I1", "Item 1") And NewItem(m_strTag & "I2", "Item 2"))
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", m_strTag & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
-            Assert.True(M.INSERT_PRICECHANGE_1(hdr, Lines(1000)))
+            Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", m_strTag & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
+            Assert.True(objMaster.INSERT_PRICECHANGE_1(hdr, Lines(1000)))
             Assert.Equal(CLng(Right(strNo, 4)) + 1, CLng(pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)))
-            Assert.Equal(1, N(M.GET_PRICECHANGE_1(strNo)))
-            Assert.Equal(2, N(M.GET_PRICE(strNo)))
+            Assert.Equal(1, N(objMaster.GET_PRICECHANGE_1(strNo)))
+            Assert.Equal(2, N(objMaster.GET_PRICE(strNo)))
 
             hdr.Tables(0).Rows(0)("EffectiveDate") = Today.AddDays(2)
             Dim dsLines As DataSet = Lines(1500)
             dsLines.Tables(0).Rows.RemoveAt(1)
-            Assert.True(M.UPDATE_PRICE(hdr, dsLines))
-            Dim dsPrice As DataSet = M.GET_PRICE(strNo)
+            Assert.True(objMaster.UPDATE_PRICE(hdr, dsLines))
+            Dim dsPrice As DataSet = objMaster.GET_PRICE(strNo)
             Assert.Equal(1, N(dsPrice))
             Assert.Equal(1500.0, CDbl(dsPrice.Tables(0).Rows(0)("SellingPrice")))
-            Assert.Equal(Today.AddDays(2), CDate(M.GET_PRICECHANGE_1(strNo).Tables(0).Rows(0)("EffectiveDate")).Date)
+            Assert.Equal(Today.AddDays(2), CDate(objMaster.GET_PRICECHANGE_1(strNo).Tables(0).Rows(0)("EffectiveDate")).Date)
 
-            Assert.True(M.DELETE_PRICECHANGE(strNo))
-            Assert.Equal(0, N(M.GET_PRICECHANGE_1(strNo)) + N(M.GET_PRICE(strNo)))
+            Assert.True(objMaster.DELETE_PRICECHANGE(strNo))
+            Assert.Equal(0, N(objMaster.GET_PRICECHANGE_1(strNo)) + N(objMaster.GET_PRICE(strNo)))
         Finally
-            M.DELETE_ZONE(m_strTag & "Z")
+            objMaster.DELETE_ZONE(m_strTag & "Z")
             Exec("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo))
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
@@ -682,10 +682,10 @@ Public Class MasterTests
         Dim STS = Function(d As DataSet, col As String, id As String) CInt(d.Tables(0).Select(col & "=" & Q(id))(0)("STS"))
         Try
             For Each b As String In {"1", "2"}
-                Assert.True(M.INSERT_BRANCH1(BranchRow(m_strTag & "B" & b, If(b = "1", "North ", "South ") & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
-                Assert.True(M.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", m_strTag & "G" & b, "GroupMemberName", If(b = "1", "Gold ", "Silver ") & m_strTag,
+                Assert.True(objMaster.INSERT_BRANCH1(BranchRow(m_strTag & "B" & b, If(b = "1", "North ", "South ") & m_strTag, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+                Assert.True(objMaster.INSERT_MEMBERGROUP(Row("M_GroupMember", "GroupMemberID", m_strTag & "G" & b, "GroupMemberName", If(b = "1", "Gold ", "Silver ") & m_strTag,
                                                      "StsDefault", 0), pc_GetDSTemplate("M_AksesGroupMember")))
-                Assert.True(M.INSERT_COUPONGROUP(Row("M_CouponGroup", "CouponGroupID", m_strTag & "C" & b, "CouponGroupName", If(b = "1", "Year end ", "Birthday ") & m_strTag, "Multiple", 0)))
+                Assert.True(objMaster.INSERT_COUPONGROUP(Row("M_CouponGroup", "CouponGroupID", m_strTag & "C" & b, "CouponGroupName", If(b = "1", "Year end ", "Birthday ") & m_strTag, "Multiple", 0)))
             Next
             Dim ds As DataSet = PromoDataSet(strNo, "Promo " & m_strTag)
             ds.Tables("T_PromoBranch").Rows(0)("BranchID") = m_strTag & "B1"
@@ -721,12 +721,12 @@ Public Class MasterTests
     Public Sub PromoExcelImportTakesOnlyActiveItemsByTheirCodeWithNameAndBaseUnit()
         ' frmMas_Promo's Import Excel looks each sheet row up the way btnOKImp_Click does: the code in
         ' column A, active items only; a row not found is refused, a found one takes name and unit.
-        Dim Look = Function(id As String) M.GET_ITEM_SEARCH(id, 1, "", "", "", "", "", "", "", "", "", "", "", False, "", "", False, "")
+        Dim Look = Function(id As String) objMaster.GET_ITEM_SEARCH(id, 1, "", "", "", "", "", "", "", "", "", "", "", False, "", "", False, "")
         Try
             Assert.True(NewItem(m_strTag & "I1", "Soap " & m_strTag))
             Dim dsOff As DataSet = ItemRow(m_strTag & "I2", "Brush " & m_strTag, m_strTag & "C", "BOX")
             dsOff.Tables(0).Rows(0)("Active") = 0
-            Assert.True(M.INSERT_ITEM(dsOff, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
+            Assert.True(objMaster.INSERT_ITEM(dsOff, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
             Dim ds As DataSet = Look(m_strTag & "I1")
             Assert.Equal(1, N(ds))
@@ -745,9 +745,9 @@ Public Class MasterTests
         ' it looked in before never holds access group IDs, so the insert ran into the key error.
         Dim ag As String = m_strTag & "A"
         Try
-            Assert.True(M.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag), pc_GetDSTemplate("M_AksesGroupDetail")))
-            Assert.Equal(1, N(M.GET_ACCESSGRP(ag)))
-            Assert.Equal(0, N(M.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
+            Assert.True(objMaster.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag), pc_GetDSTemplate("M_AksesGroupDetail")))
+            Assert.Equal(1, N(objMaster.GET_ACCESSGRP(ag)))
+            Assert.Equal(0, N(objMaster.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
         Finally
             Purge("M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
         End Try
@@ -762,33 +762,33 @@ Public Class MasterTests
             Assert.True(NewItem(i2, "Beta " & m_strTag, "", "NONSTOCK"))
             Dim ds3 As DataSet = ItemRow(i3, "Gamma " & m_strTag, m_strTag & "C", "PCS")
             ds3.Tables(0).Rows(0)("Active") = 0
-            Assert.True(M.INSERT_ITEM(ds3, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
+            Assert.True(objMaster.INSERT_ITEM(ds3, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag)))
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=m_strTag)))
-            Assert.Equal(1, N(M.GET_ITEM_SEARCH(pi_strCari:="Alpha " & m_strTag)))
-            Assert.Equal(0, N(M.GET_ITEM_SEARCH(pi_strCari:="lpha " & m_strTag)))             ' prefix, not contains
-            Assert.Equal(i1, Trim(M.GET_ITEM_SEARCH(pi_strBarcodeNo:=m_strTag & "B1").Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=m_strTag & "B1")))   ' code or barcode
-            Assert.Equal(2, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK")))
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
+            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag)))
+            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=m_strTag)))
+            Assert.Equal(1, N(objMaster.GET_ITEM_SEARCH(pi_strCari:="Alpha " & m_strTag)))
+            Assert.Equal(0, N(objMaster.GET_ITEM_SEARCH(pi_strCari:="lpha " & m_strTag)))             ' prefix, not contains
+            Assert.Equal(i1, Trim(objMaster.GET_ITEM_SEARCH(pi_strBarcodeNo:=m_strTag & "B1").Tables(0).Rows(0)("ItemId") & ""))
+            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=m_strTag & "B1")))   ' code or barcode
+            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK")))
+            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
 
             ' Locked to the target branch: items the reference branch carries and the target's zones list.
             For Each b As String In {rb, tb}
-                Assert.True(M.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
+                Assert.True(objMaster.INSERT_BRANCH1(BranchRow(b, "Store " & b, "STORE", ""), pc_GetDSTemplate("M_BranchDetail")))
             Next
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z"), Row("M_Branch", "BranchId", tb, "ZoneID", zone),
+            Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Z"), Row("M_Branch", "BranchId", tb, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", i1, "ZoneID", zone, "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
-            Assert.True(M.INSERT_ZONE(Row("M_Zone", "ZoneID", zone & "2", "ZoneName", "Z2"), Row("M_Branch", "BranchId", rb, "ZoneID", zone & "2"),
+            Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", zone & "2", "ZoneName", "Z2"), Row("M_Branch", "BranchId", rb, "ZoneID", zone & "2"),
                                       Row("I_ItemZone", "ItemId", i2, "ZoneID", zone & "2", "SellingPrice", 100, "StsSO", 1, "StsPO", 1)))
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
                   "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
-            Dim dsLock As DataSet = M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
+            Dim dsLock As DataSet = objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
             Assert.Equal(1, N(dsLock))
             Assert.Equal(i1, Trim(dsLock.Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(3, N(M.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
+            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
         Finally
-            M.DELETE_ZONE(zone) : M.DELETE_ZONE(zone & "2")
+            objMaster.DELETE_ZONE(zone) : objMaster.DELETE_ZONE(zone & "2")
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId")
         End Try
     End Sub
