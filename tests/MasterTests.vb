@@ -12,7 +12,7 @@ Public Class MasterTests
         Database.Connect()
     End Sub
 
-    Private Shared ReadOnly N As Func(Of DataSet, Integer) = Function(ds) ds.Tables(0).Rows.Count
+    Private Shared ReadOnly RowCount As Func(Of DataSet, Integer) = Function(ds) ds.Tables(0).Rows.Count
     Private Shared ReadOnly Count As Func(Of String, Integer) = Function(sql) CInt(Scalar(sql))
     Private Shared ReadOnly Q As Func(Of Object, String) = Function(v) pc_StrToSQL(v)
 
@@ -96,8 +96,8 @@ Public Class MasterTests
                       kv(3) = "Second " & table
                       Assert.True(upd(Row(table, kv.ToArray())), table & " update")
                       Assert.Equal("Second " & table, Trim(find(id).Tables(0).Rows(0)(nameCol) & ""))
-                      Assert.Equal(1, N(find(id)))
-                      deletes.Insert(0, Sub() Assert.True(del(id) AndAlso N(find(id)) = 0, table & " delete"))   ' sub-region before region
+                      Assert.Equal(1, RowCount(find(id)))
+                      deletes.Insert(0, Sub() Assert.True(del(id) AndAlso RowCount(find(id)) = 0, table & " delete"))   ' sub-region before region
                   End Sub
         Try
             Job("M_Region", "RegionID", "RegionName", {}, AddressOf objMaster.INSERT_REGION, AddressOf objMaster.UPDATE_REGION, Function(x) objMaster.GET_REGION(x), AddressOf objMaster.DELETE_REGION)
@@ -131,9 +131,9 @@ Public Class MasterTests
         ' frmMas_UOM only adds and deletes; frmMas_IsmartItem keys a row by product, voucher type and amount.
         Try
             Assert.True(objMaster.INSERT_UOM(Row("I_UnitOfMeasure", "UOM", m_strTag)))
-            Assert.Equal(1, N(objMaster.GET_UOM(m_strTag)))
+            Assert.Equal(1, RowCount(objMaster.GET_UOM(m_strTag)))
             Assert.True(objMaster.DELETE_UOM(m_strTag))
-            Assert.Equal(0, N(objMaster.GET_UOM(m_strTag)))
+            Assert.Equal(0, RowCount(objMaster.GET_UOM(m_strTag)))
             Dim kv() As Object = {"Product", m_strTag, "Type", "PULSA", "VoucherType", "V10", "VoucherTypeDesc", "Ten", "Amount", 10000,
                                   "ItemID", "", "StsActive", 1}
             Assert.True(objMaster.INSERT_ISMARTITEM(Row("M_IsmartItem", kv)))
@@ -143,7 +143,7 @@ Public Class MasterTests
             Assert.True(objMaster.UPDATE_ISMARTITEM(Row("M_IsmartItem", kv)))
             Assert.Equal("Ten thousand", Trim(objMaster.GET_ISMARTITEM(m_strTag, "", "V10").Tables(0).Rows(0)("VoucherTypeDesc") & ""))
             Assert.True(objMaster.DELETE_ISMARTITEM(m_strTag, "V10", 10000))
-            Assert.Equal(1, N(objMaster.GET_ISMARTITEM(m_strTag)))   ' only the V10 row is gone
+            Assert.Equal(1, RowCount(objMaster.GET_ISMARTITEM(m_strTag)))   ' only the V10 row is gone
             Assert.True(objMaster.DELETE_ISMARTITEM(m_strTag, "V20", 20000))
         Finally
             Purge("M_IsmartItem.Product", "I_UnitOfMeasure.UOM")
@@ -171,7 +171,7 @@ Public Class MasterTests
             Assert.False(objMaster.DELETE_SUBREGION(sr))        ' a branch lies in it
             Assert.False(objMaster.DELETE_ITEMCATEGORY(cat))    ' an item has it
             Assert.False(objMaster.DELETE_MEMBERGROUP(grp))     ' a member is in it
-            Assert.Equal(4, N(objMaster.GET_REGION(reg)) + N(objMaster.GET_SUBREGION(sr)) + N(objMaster.GET_ITEMCATEGORY(cat)) + N(objMaster.GET_MEMBERGROUP(grp)))
+            Assert.Equal(4, RowCount(objMaster.GET_REGION(reg)) + RowCount(objMaster.GET_SUBREGION(sr)) + RowCount(objMaster.GET_ITEMCATEGORY(cat)) + RowCount(objMaster.GET_MEMBERGROUP(grp)))
 
             Assert.True(objMaster.DELETE_MEMBER(m_strTag & "M") And objMaster.DELETE_MEMBERGROUP(grp))
             Assert.True(objMaster.DELETE_ITEM(m_strTag & "I") And objMaster.DELETE_ITEMCATEGORY(cat))
@@ -199,7 +199,7 @@ Public Class MasterTests
 
             Assert.Equal("Item " & m_strTag, Trim(objMaster.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
             Assert.Equal(12.0, CDbl(objMaster.GET_ITEMUNIT(item, "BOX").Tables(0).Rows(0)("Factor")))
-            Assert.Equal(1, N(objMaster.GET_ITEMREGION(item, True)))
+            Assert.Equal(1, RowCount(objMaster.GET_ITEMREGION(item, True)))
             Assert.Equal(2500.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
 
             ' Edit replaces units, zones and regions; the new zone price reaches the branch.
@@ -208,16 +208,16 @@ Public Class MasterTests
                                       zones, pc_GetDSTemplate("I_ItemRegion")))
             da_ExecSQL2("exec MappingZoneItem " & Q(item))
             Assert.Equal("Item B " & m_strTag, Trim(objMaster.GET_ITEM(item).Tables(0).Rows(0)("ItemName") & ""))
-            Assert.Equal(1, N(objMaster.GET_ITEMUNIT(item)))
-            Assert.Equal(0, N(objMaster.GET_ITEMREGION(item, True)))
+            Assert.Equal(1, RowCount(objMaster.GET_ITEMUNIT(item)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEMREGION(item, True)))
             Assert.Equal(2750.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(br))))
 
             Assert.False(objMaster.DELETE_ITEM(item))           ' a branch carries it
-            Assert.Equal(1, N(objMaster.GET_ITEM(item)))
+            Assert.Equal(1, RowCount(objMaster.GET_ITEM(item)))
             Exec("DELETE FROM I_ItemDetail WHERE ItemId=" & Q(item))
             Assert.True(objMaster.DELETE_ITEM(item))
-            Assert.Equal(0, N(objMaster.GET_ITEM(item)))
-            Assert.Equal(0, N(objMaster.GET_ITEMUNIT(item)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEM(item)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEMUNIT(item)))
         Finally
             objMaster.DELETE_ZONE(zone)
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId", "M_Region.RegionID")
@@ -236,7 +236,7 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", zone, "ZoneName", "Zone " & m_strTag, "Active", 1), Row("M_Branch", "BranchId", b1, "ZoneID", zone),
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2000, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
-            Assert.Equal(1, N(objMaster.GET_ZONE(zone)))
+            Assert.Equal(1, RowCount(objMaster.GET_ZONE(zone)))
             Assert.Equal(2000.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b1))))
 
             ' Edit: b1 unticked, b2 ticked, new price.
@@ -244,14 +244,14 @@ Public Class MasterTests
                                       Row("I_ItemZone", "ItemId", item, "ZoneID", zone, "SellingPrice", 2600, "StsSO", 1, "StsPO", 1)))
             da_ExecSQL2("exec MappingZone " & Q(zone))
             Dim dsBranch As DataSet = objMaster.GET_ZONE_BRANCH(zone, True)
-            Assert.Equal(1, N(dsBranch))
+            Assert.Equal(1, RowCount(dsBranch))
             Assert.Equal(b2, Trim(dsBranch.Tables(0).Rows(0)("BranchId") & ""))
             Assert.Equal("Zone 2 " & m_strTag, Trim(objMaster.GET_ZONE(zone).Tables(0).Rows(0)("ZoneName") & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)))
             Assert.Equal(2600.0, CDbl(Scalar("SELECT SellingPrice FROM I_ItemDetail WHERE ItemId=" & Q(item) & " AND BranchID=" & Q(b2))))
 
             Assert.True(objMaster.DELETE_ZONE(zone))
-            Assert.Equal(0, N(objMaster.GET_ZONE(zone)))
+            Assert.Equal(0, RowCount(objMaster.GET_ZONE(zone)))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM I_ItemZone WHERE ZoneID=" & Q(zone)) + Count("SELECT COUNT(*) FROM M_BranchZone WHERE ZoneID=" & Q(zone)))
         Finally
             objMaster.DELETE_ZONE(zone)
@@ -273,12 +273,12 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_BRANCH1(BranchRow(s3, "Store 3", "STORE", sr, 0), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(objMaster.INSERT_BRANCH1(BranchRow(ho, "Office", "OFFICE", sr), pc_GetDSTemplate("M_BranchDetail")))
             Assert.True(objMaster.INSERT_BRANCH1(BranchRow(wh, "Warehouse", "WAREHOUSE", sr), Detail(s1)))
-            Assert.Equal(1, N(objMaster.GET_BRANCHDET(wh, True)))
+            Assert.Equal(1, RowCount(objMaster.GET_BRANCHDET(wh, True)))
 
             ' Store list of frmMas_BranchST (type filter, active only) and the warehouse edit that
             ' replaces the stores it serves.
-            Assert.Equal(3, N(objMaster.GET_BRANCH1("", "", "STORE", "", "", m_strTag)))
-            Assert.Equal(2, N(objMaster.GET_BRANCH1("", "1", "STORE", "", "", m_strTag)))
+            Assert.Equal(3, RowCount(objMaster.GET_BRANCH1("", "", "STORE", "", "", m_strTag)))
+            Assert.Equal(2, RowCount(objMaster.GET_BRANCH1("", "1", "STORE", "", "", m_strTag)))
             Dim dsWh As DataSet = BranchRow(wh, "Warehouse 2", "WAREHOUSE", sr)
             Assert.True(objMaster.UPDATE_BRANCH1(dsWh, Detail(s2), pc_GetDSTemplate("I_ItemDetail")))
             Assert.Equal("Warehouse 2", Trim(objMaster.GET_BRANCH1(wh).Tables(0).Rows(0)("BranchName") & ""))
@@ -295,25 +295,25 @@ Public Class MasterTests
                                                  "PPN", 10, "PB1", 0, "StsQueue", 0, "StsIsmart", 0), Row("M_BranchGrouping", "BranchGroupID", grp & "2", "BranchID", wh)))
 
             ' frmSearch_Branch: active only, by type, by the reference branch's groups and warehouses, warehouses only.
-            Assert.Equal(4, N(objMaster.GET_BRANCH_SEARCH("", m_strTag)))
-            Assert.Equal(4, N(objMaster.GET_BRANCH_SEARCH("", "Sub " & m_strTag)))   ' matched by sub-region name
-            Assert.Equal(2, N(objMaster.GET_BRANCH_SEARCH("STORE", m_strTag)))
-            Assert.Equal(2, N(objMaster.GET_BRANCH_SEARCH("", m_strTag, s1, True, False)))
-            Assert.Equal(3, N(objMaster.GET_BRANCH_SEARCH("", m_strTag, s2, True, False)))   ' plus the warehouse serving s2
+            Assert.Equal(4, RowCount(objMaster.GET_BRANCH_SEARCH("", m_strTag)))
+            Assert.Equal(4, RowCount(objMaster.GET_BRANCH_SEARCH("", "Sub " & m_strTag)))   ' matched by sub-region name
+            Assert.Equal(2, RowCount(objMaster.GET_BRANCH_SEARCH("STORE", m_strTag)))
+            Assert.Equal(2, RowCount(objMaster.GET_BRANCH_SEARCH("", m_strTag, s1, True, False)))
+            Assert.Equal(3, RowCount(objMaster.GET_BRANCH_SEARCH("", m_strTag, s2, True, False)))   ' plus the warehouse serving s2
             Dim dsLock As DataSet = objMaster.GET_BRANCH_SEARCH("", m_strTag, "", False, True)
-            Assert.Equal(1, N(dsLock))
+            Assert.Equal(1, RowCount(dsLock))
             Assert.Equal(wh, Trim(dsLock.Tables(0).Rows(0)("BranchId") & ""))
 
             ' GET_BRANCH1 forced local: a store or warehouse program sees only itself.
             Global.QuadeTo.My.MySettings.Default.BranchID = s1
-            Assert.Equal(1, N(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
+            Assert.Equal(1, RowCount(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
             Global.QuadeTo.My.MySettings.Default.BranchID = ho
-            Assert.Equal(5, N(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
+            Assert.Equal(5, RowCount(objMaster.GET_BRANCH1("", "", "", "", "", m_strTag, "", "", True)))
 
             Assert.True(objMaster.DELETE_BRANCHGROUP(grp))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_BranchGrouping WHERE BranchGroupID=" & Q(grp)))
             Assert.True(objMaster.DELETE_BRANCH(s3))
-            Assert.Equal(0, N(objMaster.GET_BRANCH1(s3)))
+            Assert.Equal(0, RowCount(objMaster.GET_BRANCH1(s3)))
         Finally
             Global.QuadeTo.My.MySettings.Default.BranchID = strOldBranch
             objMaster.DELETE_BRANCHGROUP(grp) : objMaster.DELETE_BRANCHGROUP(grp & "2")
@@ -336,9 +336,9 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_ACCESSGRP(hdr, Rights(0)))
             Assert.True(objMaster.INSERT_USER(UserRow("User " & m_strTag), Row("M_UserBranch", "UserId", usr, "BranchID", BranchID),
                                       Row("M_UserAccessGroup", "UserId", usr, "AksesGroupCode", ag)))
-            Assert.Equal(1, N(objMaster.GET_USER("", usr)))
-            Assert.Equal(1, N(objMaster.GET_USERBRANCH(usr, True)))
-            Assert.Equal(1, N(New clsSystem().GET_USERLOGIN(BranchID, usr, pc_Encryption("pw"))))
+            Assert.Equal(1, RowCount(objMaster.GET_USER("", usr)))
+            Assert.Equal(1, RowCount(objMaster.GET_USERBRANCH(usr, True)))
+            Assert.Equal(1, RowCount(New clsSystem().GET_USERLOGIN(BranchID, usr, pc_Encryption("pw"))))
             Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Insert, False))
             Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
             Assert.False(pc_IsUserValid(usr, "frmMas_Item", ProcessEnum.Enum_Read, False))
@@ -349,18 +349,18 @@ Public Class MasterTests
             Assert.True(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Delete, False))
 
             Assert.False(objMaster.DELETE_ACCESSGRP(ag))        ' the user holds it
-            Assert.Equal(1, N(objMaster.GET_ACCESSGRP(ag)))
+            Assert.Equal(1, RowCount(objMaster.GET_ACCESSGRP(ag)))
 
             ' The user edited without the group (and without branches) no longer holds it.
             Assert.True(objMaster.UPDATE_USER(UserRow("User B " & m_strTag), pc_GetDSTemplate("M_UserBranch"), pc_GetDSTemplate("M_UserAccessGroup")))
             Assert.Equal("User B " & m_strTag, Trim(objMaster.GET_USER("", usr).Tables(0).Rows(0)("Username") & ""))
-            Assert.Equal(0, N(objMaster.GET_USERBRANCH(usr, True)))
+            Assert.Equal(0, RowCount(objMaster.GET_USERBRANCH(usr, True)))
             Assert.False(pc_IsUserValid(usr, "frmMas_Region", ProcessEnum.Enum_Read, False))
             Assert.True(objMaster.DELETE_ACCESSGRP(ag))
-            Assert.Equal(0, N(objMaster.GET_ACCESSGRP(ag)) + Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
+            Assert.Equal(0, RowCount(objMaster.GET_ACCESSGRP(ag)) + Count("SELECT COUNT(*) FROM M_AksesGroupDetail WHERE AccessGroupID=" & Q(ag)))
 
             Assert.True(objMaster.DELETE_USER(usr))
-            Assert.Equal(0, N(objMaster.GET_USER("", usr)))
+            Assert.Equal(0, RowCount(objMaster.GET_USER("", usr)))
         Finally
             Purge("M_UserBranch.UserId", "M_UserAccessGroup.UserId", "M_User.UserId", "M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
         End Try
@@ -383,41 +383,41 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_SUBREGION(Row("M_SubRegion", "SubRegionID", sr, "SubRegionName", "S", "RegionID", sr)))
             Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag))
             Assert.True(objMaster.INSERT_SUPPLIER(SupRow("Supplier " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1500), Area))
-            Assert.Equal(1, N(objMaster.GET_SUPPLIER(sup)))
+            Assert.Equal(1, RowCount(objMaster.GET_SUPPLIER(sup)))
             Assert.Equal(1500.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
-            Assert.Equal(1, N(objMaster.GET_SUPPLIERAREA(sup, True)))
+            Assert.Equal(1, RowCount(objMaster.GET_SUPPLIERAREA(sup, True)))
 
             ' frmSearch_Item for a supplier: its price-listed items that the branch carries.
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(BranchID) & ", 0, 2000)")
             Dim dsFound As DataSet = objMaster.GET_ITEM_SEARCH("", "1", "", "", "", "", "", "", "", sup, Today, BranchID)
-            Assert.Equal(1, N(dsFound))
+            Assert.Equal(1, RowCount(dsFound))
             Assert.Equal(i1, Trim(dsFound.Tables(0).Rows(0)("ItemId") & ""))
 
             ' Edit replaces the price list and the areas.
             Assert.True(objMaster.UPDATE_SUPPLIER(SupRow("Supplier B " & m_strTag), Price(pc_GetDSTemplate("M_PriceList"), i1, 1700), Area))
             Assert.Equal("Supplier B " & m_strTag, Trim(objMaster.GET_SUPPLIER(sup).Tables(0).Rows(0)("SupplierName") & ""))
-            Assert.Equal(1, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(1, RowCount(objMaster.GET_SUPPLIER_PRICELIST(sup)))
             Assert.Equal(1700.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
 
             ' Price List job: deleted, added anew, replaced on edit; then the pending automatic list swapped in.
             Assert.True(objMaster.DELETE_PRICELIST(sup))
-            Assert.Equal(0, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(0, RowCount(objMaster.GET_SUPPLIER_PRICELIST(sup)))
             Assert.True(objMaster.INSERT_PRICELIST(Price(Price(pc_GetDSTemplate("M_PriceList"), i1, 1800), i2, 900)))
-            Assert.Equal(2, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(2, RowCount(objMaster.GET_SUPPLIER_PRICELIST(sup)))
             Assert.True(objMaster.UPDATE_PRICELIST(Price(pc_GetDSTemplate("M_PriceList"), i1, 1850)))
             Assert.Equal(1850.0, CDbl(objMaster.GET_SUPPLIER_PRICELIST(sup).Tables(0).Rows(0)("Price")))
-            Assert.Equal(1, N(objMaster.GET_SUPPLIER_PRICELIST(sup)))
+            Assert.Equal(1, RowCount(objMaster.GET_SUPPLIER_PRICELIST(sup)))
             Exec("INSERT INTO M_PriceListAuto (SupplierID, ItemId, StartDate, EndDate, DiscountRate, Price, QtyMultiplyOrder, Active, UOMOrder) VALUES (" &
                   Q(sup) & ", " & Q(i2) & ", " & pc_StrToSQL(Today) & ", " & pc_StrToSQL(Today.AddDays(10)) & ", 0, 950, 1, 0, 'PCS')")
             Assert.True(objMaster.UPDATE_PRICELIST_AUTO(sup))
             Dim dsList As DataSet = objMaster.GET_SUPPLIER_PRICELIST(sup)
-            Assert.Equal(1, N(dsList))
+            Assert.Equal(1, RowCount(dsList))
             Assert.Equal(950.0, CDbl(dsList.Tables(0).Rows(0)("Price")))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_PriceListAuto WHERE Active=1 AND SupplierID=" & Q(sup)))
 
             Assert.True(objMaster.DELETE_SUPPLIER(sup))
-            Assert.Equal(0, N(objMaster.GET_SUPPLIER(sup)) + N(objMaster.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
+            Assert.Equal(0, RowCount(objMaster.GET_SUPPLIER(sup)) + RowCount(objMaster.GET_SUPPLIER_PRICELIST(sup)) + Count("SELECT COUNT(*) FROM M_SupplierArea WHERE SupplierID=" & Q(sup)))
         Finally
             Purge("M_PriceListAuto.SupplierID", "M_PriceList.SupplierID", "M_SupplierArea.SupplierID", "M_Supplier.SupplierId", "M_SubRegion.SubRegionID",
                   "M_Region.RegionID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
@@ -447,13 +447,13 @@ Public Class MasterTests
         Dim CustRow As DataSet = CustomerRow(cust)
         Try
             Assert.True(objMaster.INSERT_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", BranchID)))
-            Assert.Equal(1, N(objMaster.GET_CUSTOMER(cust)))
+            Assert.Equal(1, RowCount(objMaster.GET_CUSTOMER(cust)))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
             Assert.True(objMaster.UPDATE_CUSTOMER(CustRow, Row("M_CustomerBranch", "CustomerId", cust, "BranchId", m_strTag & "B")))
             Assert.Equal(m_strTag & "B", Trim(Scalar("SELECT MAX(BranchId) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)) & ""))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
             Assert.True(objMaster.DELETE_CUSTOMER(cust))
-            Assert.Equal(0, N(objMaster.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
+            Assert.Equal(0, RowCount(objMaster.GET_CUSTOMER(cust)) + Count("SELECT COUNT(*) FROM M_CustomerBranch WHERE CustomerId=" & Q(cust)))
         Finally
             Purge("M_CustomerBranch.CustomerId", "M_Customer.CustomerId")
         End Try
@@ -475,17 +475,17 @@ Public Class MasterTests
             Assert.True(objMaster.UPDATE_MEMBERGROUP(Grp(g1, 0), pc_GetDSTemplate("M_AksesGroupMember")))
             Assert.Equal(0, Count("SELECT COUNT(*) FROM M_AksesGroupMember WHERE GroupMemberID=" & Q(g1)))
             Assert.True(objMaster.DELETE_MEMBERGROUP(g1) And objMaster.DELETE_MEMBERGROUP(g2))
-            Assert.Equal(0, N(objMaster.GET_MEMBERGROUP(g2)))
+            Assert.Equal(0, RowCount(objMaster.GET_MEMBERGROUP(g2)))
 
             ' Item group, found by frmSearch_ItemGroup's search; its items replaced on edit.
             Assert.True(NewItem(i1, "Item 1 " & m_strTag) And NewItem(i2, "Item 2 " & m_strTag) And NewItem(bom, "Bom " & m_strTag))
             Dim hdr As DataSet = Row("I_ItemGroup", "ItemGroupID", ig, "ItemGroupName", "Item group " & m_strTag)
             Assert.True(objMaster.INSERT_ITEMGROUP(hdr, Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1)))
-            Assert.Equal(1, N(objMaster.GET_ITEMGROUP("", "", "", "Item group " & m_strTag)))
+            Assert.Equal(1, RowCount(objMaster.GET_ITEMGROUP("", "", "", "Item group " & m_strTag)))
             Assert.True(objMaster.UPDATE_ITEMGROUP(hdr, Add(Row("I_ItemGrouping", "ItemGroupID", ig, "ItemId", i1), "ItemGroupID", ig, "ItemId", i2)))
-            Assert.Equal(2, N(objMaster.GET_ITEMGRPING(ig, True)))
+            Assert.Equal(2, RowCount(objMaster.GET_ITEMGRPING(ig, True)))
             Assert.True(objMaster.DELETE_ITEMGROUP(ig))
-            Assert.Equal(0, N(objMaster.GET_ITEMGROUP(ig)) + Count("SELECT COUNT(*) FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEMGROUP(ig)) + Count("SELECT COUNT(*) FROM I_ItemGrouping WHERE ItemGroupID=" & Q(ig)))
 
             ' BOM: frmMas_BOM saves the component lines of an item (edit mode), replacing the old ones.
             Dim Lines = Function(src() As String)
@@ -496,13 +496,13 @@ Public Class MasterTests
                             Return ds
                         End Function
             Assert.True(objMaster.UPDATE_BOM(Lines({i1, i2})))
-            Assert.Equal(2, N(objMaster.GET_BOM(bom)))
+            Assert.Equal(2, RowCount(objMaster.GET_BOM(bom)))
             Assert.True(objMaster.UPDATE_BOM(Lines({i2})))
             Dim dsBom As DataSet = objMaster.GET_BOM(bom)
-            Assert.Equal(1, N(dsBom))
+            Assert.Equal(1, RowCount(dsBom))
             Assert.Equal("Item 2 " & m_strTag, Trim(dsBom.Tables(0).Rows(0)("ItemName") & ""))
             Assert.True(objMaster.DELETE_BOM(bom))
-            Assert.Equal(0, N(objMaster.GET_BOM(bom)))
+            Assert.Equal(0, RowCount(objMaster.GET_BOM(bom)))
         Finally
             Purge("M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "I_ItemGrouping.ItemGroupID", "I_ItemGroup.ItemGroupID",
                   "I_BOM.ItemID", "I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
@@ -519,15 +519,15 @@ Public Class MasterTests
                                                  "ExpireDate", Today.AddDays(30), "BranchID", BranchID)
         Try
             Assert.True(objMaster.INSERT_COUPON(Coupon(ga)))
-            Assert.Equal(1, N(objMaster.GET_COUPON("", m_strTag)))
-            Assert.Equal(1, N(objMaster.GET_COUPON("", "", ga)))
+            Assert.Equal(1, RowCount(objMaster.GET_COUPON("", m_strTag)))
+            Assert.Equal(1, RowCount(objMaster.GET_COUPON("", "", ga)))
             ' frmMas_Coupon edits with the group the coupon was loaded under.
             Assert.True(objMaster.UPDATE_COUPON(Coupon(gb), ga))
             Assert.Equal(gb, Trim(objMaster.GET_COUPON(cpn).Tables(0).Rows(0)("CouponGroupID") & ""))
             Assert.True(objMaster.DELETE_COUPON(cpn, ga))
-            Assert.Equal(1, N(objMaster.GET_COUPON(cpn)))       ' no longer in group A
+            Assert.Equal(1, RowCount(objMaster.GET_COUPON(cpn)))       ' no longer in group A
             Assert.True(objMaster.DELETE_COUPON(cpn, gb))
-            Assert.Equal(0, N(objMaster.GET_COUPON(cpn)))
+            Assert.Equal(0, RowCount(objMaster.GET_COUPON(cpn)))
         Finally
             Purge("M_Coupon.CouponNo")
         End Try
@@ -546,20 +546,20 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_ZONE(Row("M_Zone", "ZoneID", m_strTag & "Z", "ZoneName", "Z"), pc_GetDSTemplate("M_Branch"), pc_GetDSTemplate("I_ItemZone")))
             Assert.True(objMaster.INSERT_PRICECHANGE_1(hdr, Lines(1000)))
             Assert.Equal(CLng(Right(strNo, 4)) + 1, CLng(pc_GetTableAutoNo("T_PriceChange", "PriceChangeNo", 4, strPrefix)))
-            Assert.Equal(1, N(objMaster.GET_PRICECHANGE_1(strNo)))
-            Assert.Equal(2, N(objMaster.GET_PRICE(strNo)))
+            Assert.Equal(1, RowCount(objMaster.GET_PRICECHANGE_1(strNo)))
+            Assert.Equal(2, RowCount(objMaster.GET_PRICE(strNo)))
 
             hdr.Tables(0).Rows(0)("EffectiveDate") = Today.AddDays(2)
             Dim dsLines As DataSet = Lines(1500)
             dsLines.Tables(0).Rows.RemoveAt(1)
             Assert.True(objMaster.UPDATE_PRICE(hdr, dsLines))
             Dim dsPrice As DataSet = objMaster.GET_PRICE(strNo)
-            Assert.Equal(1, N(dsPrice))
+            Assert.Equal(1, RowCount(dsPrice))
             Assert.Equal(1500.0, CDbl(dsPrice.Tables(0).Rows(0)("SellingPrice")))
             Assert.Equal(Today.AddDays(2), CDate(objMaster.GET_PRICECHANGE_1(strNo).Tables(0).Rows(0)("EffectiveDate")).Date)
 
             Assert.True(objMaster.DELETE_PRICECHANGE(strNo))
-            Assert.Equal(0, N(objMaster.GET_PRICECHANGE_1(strNo)) + N(objMaster.GET_PRICE(strNo)))
+            Assert.Equal(0, RowCount(objMaster.GET_PRICECHANGE_1(strNo)) + RowCount(objMaster.GET_PRICE(strNo)))
         Finally
             objMaster.DELETE_ZONE(m_strTag & "Z")
             Exec("DELETE FROM T_PriceChangeDetail WHERE PriceChangeNo=" & Q(strNo), "DELETE FROM T_PriceChange WHERE PriceChangeNo=" & Q(strNo))
@@ -636,22 +636,22 @@ Public Class MasterTests
         Try
             Dim ds As DataSet = PromoDataSet(strNo, "Promo " & m_strTag)
             Assert.True(T.SAVE_PROMO(True, ds))
-            Assert.Equal(1, N(T.GET_PROMO(strNo)))
+            Assert.Equal(1, RowCount(T.GET_PROMO(strNo)))
             Assert.Equal(10.0, CDbl(T.GET_PROMODISC(strNo).Tables(0).Rows(0)("DiscountRate")))
             Assert.Equal(500.0, CDbl(T.GET_PROMODISCAMOUNT(strNo).Tables(0).Rows(0)("DiscountAmount")))
             Assert.Equal(10, CInt(T.GET_PROMOLIMIT(strNo).Tables(0).Rows(0)("PromoLimit")))
-            Assert.Equal(1, N(T.GET_PROMOBUY(strNo)) * N(T.GET_PROMOGET(strNo)))
+            Assert.Equal(1, RowCount(T.GET_PROMOBUY(strNo)) * RowCount(T.GET_PROMOGET(strNo)))
 
             ' Edit: every tab's lines are replaced, not added to.
-            Assert.Equal(1, N(T.GET_PROMO("", "", "", "Promo " & m_strTag, True)))     ' frmMas_Promo's search, active only
+            Assert.Equal(1, RowCount(T.GET_PROMO("", "", "", "Promo " & m_strTag, True)))     ' frmMas_Promo's search, active only
             ds.Tables("T_Promo").Rows(0)("PromoName") = "Promo B " & m_strTag
             ds.Tables("T_Promo").Rows(0)("EffectiveDateTo") = Today.AddDays(-1)
             ds.Tables("T_PromoDiscount").Rows(0)("DiscountRate") = 15
             PromoLine(ds, "T_PromoDiscount", m_strTag & "I3", "Item 3", "PCS", 1, 5)
             Assert.True(T.SAVE_PROMO(False, ds))
             Assert.Equal("Promo B " & m_strTag, Trim(T.GET_PROMO(strNo).Tables(0).Rows(0)("PromoName") & ""))
-            Assert.Equal(0, N(T.GET_PROMO("", "", "", "Promo B " & m_strTag, True)))   ' ended yesterday
-            Assert.Equal(2, N(T.GET_PROMODISC(strNo)))
+            Assert.Equal(0, RowCount(T.GET_PROMO("", "", "", "Promo B " & m_strTag, True)))   ' ended yesterday
+            Assert.Equal(2, RowCount(T.GET_PROMODISC(strNo)))
             Assert.Equal(15.0, CDbl(T.GET_PROMODISC(strNo, m_strTag & "I1").Tables(0).Rows(0)("DiscountRate")))
             For Each tb As String In lineTables
                 Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = If(tb = "T_PromoDiscount", 2, 1), tb)
@@ -659,13 +659,13 @@ Public Class MasterTests
 
             ' Delete leaves no line behind, so the number (the next one again) can be saved anew.
             Assert.True(T.DELETE_PROMO(strNo))
-            Assert.Equal(0, N(T.GET_PROMO(strNo)))
+            Assert.Equal(0, RowCount(T.GET_PROMO(strNo)))
             For Each tb As String In lineTables
                 Assert.True(Count("SELECT COUNT(*) FROM " & tb & " WHERE PromoNo=" & Q(strNo)) = 0, tb & " keeps lines of a deleted promo")
             Next
             Assert.Equal(strNo, strPrefix & pc_GetTableAutoNo("T_Promo", "PromoNo", 4, strPrefix))
             Assert.True(T.SAVE_PROMO(True, PromoDataSet(strNo, "Promo C " & m_strTag)))
-            Assert.Equal(1, N(T.GET_PROMODISC(strNo)))
+            Assert.Equal(1, RowCount(T.GET_PROMODISC(strNo)))
         Finally
             T.DELETE_PROMO(strNo)
             For Each tb As String In lineTables
@@ -696,21 +696,21 @@ Public Class MasterTests
             Assert.True(T.SAVE_PROMO(True, ds))
 
             Dim dsB As DataSet = T.GET_PROMOBRANCHANDNEW(strNo, "", m_strTag)
-            Assert.Equal(2, N(dsB))
+            Assert.Equal(2, RowCount(dsB))
             Assert.Equal(1, STS(dsB, "BranchId", m_strTag & "B1"))
             Assert.Equal(0, STS(dsB, "BranchId", m_strTag & "B2"))
-            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", "South " & m_strTag)))     ' by name
-            Assert.Equal(1, N(T.GET_PROMOBRANCHANDNEW(strNo, "", m_strTag & "B2")))          ' by code
+            Assert.Equal(1, RowCount(T.GET_PROMOBRANCHANDNEW(strNo, "", "South " & m_strTag)))     ' by name
+            Assert.Equal(1, RowCount(T.GET_PROMOBRANCHANDNEW(strNo, "", m_strTag & "B2")))          ' by code
             Dim dsG As DataSet = T.GET_PROMOGRPMBRANDNEW(strNo, m_strTag)
-            Assert.Equal(2, N(dsG))
+            Assert.Equal(2, RowCount(dsG))
             Assert.Equal(1, STS(dsG, "GroupMemberID", m_strTag & "G1"))
             Assert.Equal(50, CInt(dsG.Tables(0).Select("GroupMemberID=" & Q(m_strTag & "G1"))(0)("PromoGroupMemberLimit")))
-            Assert.Equal(1, N(T.GET_PROMOGRPMBRANDNEW(strNo, "Silver " & m_strTag)))
+            Assert.Equal(1, RowCount(T.GET_PROMOGRPMBRANDNEW(strNo, "Silver " & m_strTag)))
             Dim dsC As DataSet = T.GET_PROMOCOUPONGRPANDNEW(strNo, m_strTag)
-            Assert.Equal(2, N(dsC))
+            Assert.Equal(2, RowCount(dsC))
             Assert.Equal(1, STS(dsC, "CouponGroupID", m_strTag & "C1"))
             Assert.Equal(0, STS(dsC, "CouponGroupID", m_strTag & "C2"))
-            Assert.Equal(1, N(T.GET_PROMOCOUPONGRPANDNEW(strNo, "Birthday " & m_strTag)))
+            Assert.Equal(1, RowCount(T.GET_PROMOCOUPONGRPANDNEW(strNo, "Birthday " & m_strTag)))
         Finally
             T.DELETE_PROMO(strNo)
             Purge("M_Branch.BranchId", "M_AksesGroupMember.GroupMemberID", "M_GroupMember.GroupMemberID", "M_CouponGroup.CouponGroupID")
@@ -729,11 +729,11 @@ Public Class MasterTests
             Assert.True(objMaster.INSERT_ITEM(dsOff, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
             Dim ds As DataSet = Look(m_strTag & "I1")
-            Assert.Equal(1, N(ds))
+            Assert.Equal(1, RowCount(ds))
             Assert.Equal("Soap " & m_strTag, Trim(ds.Tables(0).Rows(0)("ItemName") & ""))
             Assert.Equal("PCS", Trim(ds.Tables(0).Rows(0)("BaseUOM") & ""))
-            Assert.Equal(0, N(Look(m_strTag & "I2")))       ' inactive
-            Assert.Equal(0, N(Look(m_strTag & "I")))        ' the code is matched whole
+            Assert.Equal(0, RowCount(Look(m_strTag & "I2")))       ' inactive
+            Assert.Equal(0, RowCount(Look(m_strTag & "I")))        ' the code is matched whole
         Finally
             Purge("I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId")
         End Try
@@ -746,8 +746,8 @@ Public Class MasterTests
         Dim ag As String = m_strTag & "A"
         Try
             Assert.True(objMaster.INSERT_ACCESSGRP(Row("M_AksesGroup", "AccessGroupID", ag, "AccessGroupName", "Group " & m_strTag), pc_GetDSTemplate("M_AksesGroupDetail")))
-            Assert.Equal(1, N(objMaster.GET_ACCESSGRP(ag)))
-            Assert.Equal(0, N(objMaster.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
+            Assert.Equal(1, RowCount(objMaster.GET_ACCESSGRP(ag)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEM(ag, "", "", "", "", "", "", "", "", "", "", "")))
         Finally
             Purge("M_AksesGroupDetail.AccessGroupID", "M_AksesGroup.AccessGroupID")
         End Try
@@ -764,14 +764,14 @@ Public Class MasterTests
             ds3.Tables(0).Rows(0)("Active") = 0
             Assert.True(objMaster.INSERT_ITEM(ds3, pc_GetDSTemplate("I_ItemUnit"), pc_GetDSTemplate("I_ItemZone"), pc_GetDSTemplate("I_ItemRegion")))
 
-            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag)))
-            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=m_strTag)))
-            Assert.Equal(1, N(objMaster.GET_ITEM_SEARCH(pi_strCari:="Alpha " & m_strTag)))
-            Assert.Equal(0, N(objMaster.GET_ITEM_SEARCH(pi_strCari:="lpha " & m_strTag)))             ' prefix, not contains
+            Assert.Equal(3, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag)))
+            Assert.Equal(2, RowCount(objMaster.GET_ITEM_SEARCH(pi_strStsActive:="1", pi_strCari:=m_strTag)))
+            Assert.Equal(1, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:="Alpha " & m_strTag)))
+            Assert.Equal(0, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:="lpha " & m_strTag)))             ' prefix, not contains
             Assert.Equal(i1, Trim(objMaster.GET_ITEM_SEARCH(pi_strBarcodeNo:=m_strTag & "B1").Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=m_strTag & "B1")))   ' code or barcode
-            Assert.Equal(2, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK")))
-            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
+            Assert.Equal(2, RowCount(objMaster.GET_ITEM_SEARCH(pi_strItemID:=i2, pi_strBarcodeNo:=m_strTag & "B1")))   ' code or barcode
+            Assert.Equal(2, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK")))
+            Assert.Equal(3, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strStsItem1:="STOCK", pi_strStsItem2:="NONSTOCK")))
 
             ' Locked to the target branch: items the reference branch carries and the target's zones list.
             For Each b As String In {rb, tb}
@@ -784,9 +784,9 @@ Public Class MasterTests
             Exec("INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i1) & ", " & Q(rb) & ", 0, 100)",
                   "INSERT INTO I_ItemDetail (ItemId, BranchID, COGS, SellingPrice) VALUES (" & Q(i2) & ", " & Q(rb) & ", 0, 100)")
             Dim dsLock As DataSet = objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_strTargetBranchId:=tb, pi_blnLockTargetItem:=True)
-            Assert.Equal(1, N(dsLock))
+            Assert.Equal(1, RowCount(dsLock))
             Assert.Equal(i1, Trim(dsLock.Tables(0).Rows(0)("ItemId") & ""))
-            Assert.Equal(3, N(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
+            Assert.Equal(3, RowCount(objMaster.GET_ITEM_SEARCH(pi_strCari:=m_strTag, pi_strRefBranchId:=rb, pi_blnLockTargetItem:=True)))
         Finally
             objMaster.DELETE_ZONE(zone) : objMaster.DELETE_ZONE(zone & "2")
             Purge("I_ItemDetail.ItemId", "I_ItemUnit.ItemId", "I_ItemZone.ItemId", "I_ItemRegion.ItemId", "I_Item.ItemId", "M_Branch.BranchId")
