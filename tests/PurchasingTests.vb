@@ -115,7 +115,7 @@ Public Class PurchasingTests
         Assert.Empty(Invoiceable())
         Assert.Equal({1, 1, 1}, {CInt(StsPInv("T_GR", "GRNo", strGR1)), CInt(StsPInv("T_GR", "GRNo", strGR2)), CInt(StsPInv("T_PurchaseReturn", "PRetNo", strPRet))})
         Dim drInv As DataRow = trn.GET_PINV1("", "", strPInv).Tables(0).Rows(0)
-        Assert.Equal({144000.0, 12000.0}, {CDbl(drInv("TotalTransactionGR")), CDbl(drInv("TotalTransactionPRet"))})
+        Assert.Equal({12 * PRICE_BOX, PRICE_BOX}, {CDbl(drInv("TotalTransactionGR")), CDbl(drInv("TotalTransactionPRet"))})
         Assert.Equal(2, trn.GET_PINV_GR(strPInv).Tables(0).Rows.Count)
 
         Assert.True(trn.DELETE_PINV(strPInv))
