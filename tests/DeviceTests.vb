@@ -105,8 +105,7 @@ Public Class DeviceTests
         Assert.False(CDate(voucher.VoucherExpDate) < pc_GetServerDateTime())
         Assert.Equal(50000, Double.Parse(voucher.VoucherNominal))
 
-        Dim res As ServiceVMS.VoucherTransactionResult = UseVoucher(strNo, "TRN" & strNo)
-        Assert.Equal(1, res.Status)
+        Assert.Equal(1, UseVoucher(strNo, "TRN" & strNo).Status)
         Assert.Equal("TRN" & strNo, CheckVoucher(strNo).TransactionNo)
     End Sub
 

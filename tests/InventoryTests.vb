@@ -178,8 +178,7 @@ Public Class InventoryTests
         Dim dsFix As DataSet = Fill("T_PermintaanBarangDetail", "PBNo,ItemID,ItemName,SOH,SCD,Qty", {strPBNo, strItem, "ITEM A", 40, 1, 12})
         Assert.True(objMaster.UPDATE_LISTSOH(dsFix))
         Assert.Equal(28.0, CDbl(objMaster.GET_LISTSOH(strItem).Tables(0).Rows(0)("QtyAvailable")))
-        Dim dsPL As DataSet = objMaster.GET_PICKINGLIST(strPBNo)
-        Assert.Equal(12.0, CDbl(dsPL.Tables(0).Rows(0)("Qty")))
+        Assert.Equal(12.0, CDbl(objMaster.GET_PICKINGLIST(strPBNo).Tables(0).Rows(0)("Qty")))
 
         ' A fresh snapshot starts from the stock again.
         Assert.True(da_ExecSQL2("exec PostPickingList1 " & pc_StrToSQL(G_strBranchID)))

@@ -516,8 +516,7 @@ Public Class ReportTests
         Insert("T_SODetail", "SONo, ItemID, ItemName, UOM, Qty, Price, SubTotal", m_strTag & "SO", strA, "ITEM", "PCS", 2, 1000, 2000)
 
         ' Sales Orders exports vRptSalesOrders by branch and the day range (group 4).
-        Dim dt As DataTable = rpt.GET_RPT_DATA4("SalesOrders", Branches("B001"), m_dtDay.AddDays(-1), m_dtDay).Tables(0)
-        Assert.Contains(m_strTag & "SO", Col(dt, "SONo"))
+        Assert.Contains(m_strTag & "SO", Col(rpt.GET_RPT_DATA4("SalesOrders", Branches("B001"), m_dtDay.AddDays(-1), m_dtDay).Tables(0), "SONo"))
     End Sub
 #End Region
 
