@@ -71,36 +71,33 @@ Partial Public Class frmTrn_POSPayment
                             Exit For
                         End If
 
-                        Dim blnReady As Boolean = False
+                        Dim blnBundleShort As Boolean = False
                         For I As Integer = 0 To dsPromoDet.Tables(0).Rows.Count - 1
                             ' Only the first cart row with this ItemID is checked against the
                             ' bundle quantity.
-                            Dim dblQty As DataRow() = pi_dsData.Tables(0).Select("ItemID=" & pc_StrToSQL(Trim(dsPromoDet.Tables(0).Rows(I).Item("ItemID"))))
-                            If dblQty.Length > 0 Then
-                                If dblQty(0).Item("Qty") >= dsPromoDet.Tables(0).Rows(I).Item("Qty") Then
+                            Dim drCartRows As DataRow() = pi_dsData.Tables(0).Select("ItemID=" & pc_StrToSQL(Trim(dsPromoDet.Tables(0).Rows(I).Item("ItemID"))))
+                            If drCartRows.Length > 0 Then
+                                If drCartRows(0).Item("Qty") >= dsPromoDet.Tables(0).Rows(I).Item("Qty") Then
                                     ' This lowers intMaxKel until the cart covers every repeat,
                                     ' stopping at 1. For example, with a bundle qty of 2, 7 in the
                                     ' cart and a max of 5, the loop tries 10, then 8, then 6 and
                                     ' ends at 3. intMaxKel carries over to the next detail items,
                                     ' so it finishes at the smallest count that every item can
                                     ' fill.
-                                    Do While dblQty(0).Item("Qty") < dsPromoDet.Tables(0).Rows(I).Item("Qty") * intMaxKel
+                                    Do While drCartRows(0).Item("Qty") < dsPromoDet.Tables(0).Rows(I).Item("Qty") * intMaxKel
                                         If intMaxKel > 1 Then intMaxKel = intMaxKel - 1 Else Exit Do
                                     Loop
                                 Else
-                                    ' Here blnReady = True means the bundle cannot apply because
-                                    ' an item is short or absent. The later check treats False as
-                                    ' a complete bundle.
-                                    blnReady = True
+                                    blnBundleShort = True
                                     Exit For
                                 End If
                             Else
-                                blnReady = True
+                                blnBundleShort = True
                                 Exit For
                             End If
                         Next
 
-                        If blnReady = False Then
+                        If blnBundleShort = False Then
                             blnPromo = True
                         End If
                     End If
