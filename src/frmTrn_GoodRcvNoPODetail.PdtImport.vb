@@ -166,7 +166,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
     ''' </summary>
     Private Sub btnOKImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOKImp.Click
         Dim clsSys As New clsSystem, clsMc As clsMaster, clsTrn As clsTransaction
-        Dim IsOK, IsFinish As Boolean, Qty, Disc, Amount, GrossAmount, TotalDisc As Double, NewRow As Integer, Line, Line2 As Long
+        Dim IsOK, IsFinish As Boolean, dblNetAmount, Disc, Amount, GrossAmount, dblNet As Double, NewRow As Integer, Line, Line2 As Long
         Dim Dt As New DataSet, DtTax As DataSet, DtItm As DataSet
         Dim strTitleMsg As String = "Import Text File", strMsg As String = ""
         Dim oRead As System.IO.StreamReader = Nothing
@@ -209,10 +209,10 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                 dg1.Rows.Clear()
 
                 Do While Not strMsg Is Nothing
-                    Qty = 0 : Disc = 0 : TotalDisc = 0 : Amount = 0
+                    dblNetAmount = 0 : Disc = 0 : dblNet = 0 : Amount = 0
                     Dim strItemID As String = ""
                     Dim arr() As String
-                    Dim intQty As Double = 0, blnIsMixed As Boolean, i As Integer
+                    Dim dblQty As Double = 0, blnIsMixed As Boolean, i As Integer
                     IsOK = True
 
                     arr = strMsg.Split(",")
@@ -220,7 +220,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                     strItemID = arr(0)
                     ' A line with fewer than two comma-separated fields, or a quantity that CDbl
                     ' cannot parse, throws. That stops the whole import at this line.
-                    intQty = CDbl(arr(1))
+                    dblQty = CDbl(arr(1))
 
                     ' The next line is read here, before the lookup, so that Exit Do and the skip
                     ' path both leave the loop with the reader already advanced.
@@ -242,31 +242,31 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                         For i = 0 To dg1.RowCount - 1
                             If DtItm.Tables(0).Rows(0)("ItemId") = Trim(dg1.Item(1, i).Value) Then
                                 blnIsMixed = True
-                                intQty += CDbl(dg1.Item(3, i).Value)
-                                dg1.Item(3, i).Value = Format(intQty, "#,##0")
-                                Amount = intQty * CDbl(dg1.Item(5, i).Value)
+                                dblQty += CDbl(dg1.Item(3, i).Value)
+                                dg1.Item(3, i).Value = Format(dblQty, "#,##0")
+                                Amount = dblQty * CDbl(dg1.Item(5, i).Value)
 
-                                ' Qty holds money, not a quantity. It starts as the gross amount
-                                ' and becomes the amount left after the first discount. The second
-                                ' rate applies to that remainder, so the discounts cascade.
+                                ' dblNetAmount starts as the gross amount and becomes the amount left
+                                ' after the first discount. The second rate applies to that
+                                ' remainder, so the discounts cascade.
                                 ' Example: price 1,000, quantity 10, rates 10 and 5 give Amount
                                 ' 10,000. Disc is 1,000 + 450 = 1,450 and the net is 8,550.
-                                Qty = intQty * CDbl(dg1.Item(5, i).Value)
+                                dblNetAmount = dblQty * CDbl(dg1.Item(5, i).Value)
                                 If CDbl(dg1.Item(6, i).Value) > 0 Then
-                                    Disc = Qty * (CDbl(dg1.Item(6, i).Value) / 100)
-                                    Qty = Amount - Disc
+                                    Disc = dblNetAmount * (CDbl(dg1.Item(6, i).Value) / 100)
+                                    dblNetAmount = Amount - Disc
                                 End If
                                 If CDbl(dg1.Item(7, i).Value) > 0 Then
-                                    Disc += (Qty * (CDbl(dg1.Item(7, i).Value) / 100))
+                                    Disc += (dblNetAmount * (CDbl(dg1.Item(7, i).Value) / 100))
                                 End If
-                                TotalDisc = Amount - Disc
+                                dblNet = Amount - Disc
                                 dg1.Item(8, i).Value = Format(Disc, "0.##")
-                                dg1.Item(9, i).Value = Format(TotalDisc, "#,##0")
+                                dg1.Item(9, i).Value = Format(dblNet, "#,##0")
 
                                 ' A null Factor counts as 1. Column 10 is the quantity times the
                                 ' factor, for example 3 × 12 = 36.
                                 Dim dblFactor As Double = pc_FixNull(Dt.Tables(0).Rows(0)("Factor"), 1)
-                                dg1.Item(10, i).Value = Format(intQty * dblFactor, "0.##")
+                                dg1.Item(10, i).Value = Format(dblQty * dblFactor, "0.##")
 
                                 Exit For
                             End If
@@ -287,7 +287,7 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
 
                                 dg1.Item(1, NewRow).Value = Trim(.Rows(0)("ItemId"))
                                 dg1.Item(2, NewRow).Value = Trim(.Rows(0)("ItemName"))
-                                dg1.Item(3, NewRow).Value = Format(intQty, "#,##0")
+                                dg1.Item(3, NewRow).Value = Format(dblQty, "#,##0")
                                 dg1.Item(4, NewRow).Value = Trim(.Rows(0)("BaseUOM"))
                                 ' The price is stored with the "#,##0" format. The amounts below
                                 ' read it back from the cell, so they use the price rounded to a
@@ -300,22 +300,22 @@ Partial Public Class frmTrn_GoodRcvNoPODetail
                                 dg1.Item(6, NewRow).Value = Format(.Rows(0)("DiscountRate"), "0.##")
                                 dg1.Item(7, NewRow).Value = Format(.Rows(0)("DiscountRate"), "0.##")
 
-                                Amount = intQty * CDbl(dg1.Item(5, NewRow).Value)
-                                Qty = intQty * CDbl(dg1.Item(5, NewRow).Value)
+                                Amount = dblQty * CDbl(dg1.Item(5, NewRow).Value)
+                                dblNetAmount = dblQty * CDbl(dg1.Item(5, NewRow).Value)
 
                                 If CDbl(dg1.Item(6, NewRow).Value) > 0 Then
-                                    Disc = Qty * (CDbl(dg1.Item(6, NewRow).Value) / 100)
-                                    Qty = Amount - Disc
+                                    Disc = dblNetAmount * (CDbl(dg1.Item(6, NewRow).Value) / 100)
+                                    dblNetAmount = Amount - Disc
                                 End If
                                 If CDbl(dg1.Item(7, NewRow).Value) > 0 Then
-                                    Disc += (Qty * (CDbl(dg1.Item(7, NewRow).Value) / 100))
+                                    Disc += (dblNetAmount * (CDbl(dg1.Item(7, NewRow).Value) / 100))
                                 End If
-                                TotalDisc = Amount - Disc
+                                dblNet = Amount - Disc
                                 dg1.Item(8, NewRow).Value = Format(Disc, "0.##")
-                                dg1.Item(9, NewRow).Value = Format(TotalDisc, "#,##0")
+                                dg1.Item(9, NewRow).Value = Format(dblNet, "#,##0")
 
                                 Dim dblFactor As Double = pc_FixNull(.Rows(0)("Factor"), 1)
-                                dg1.Item(10, NewRow).Value = Format(intQty * dblFactor, "0.##")
+                                dg1.Item(10, NewRow).Value = Format(dblQty * dblFactor, "0.##")
 
                                 dg1.Item(11, NewRow).Value = Trim(.Rows(0)("BaseUOM"))
                                 dg1.Item(12, NewRow).Value = Format(dblFactor, "#,##0")
