@@ -239,8 +239,8 @@ Partial Public Class frmTrn_SalesInvDetail
     Optional ByVal pi_dblTaxAmount As Double = 0, _
     Optional ByVal pi_dblPPHAmount As Double = 0)
         Try
-            Dim DiscRate As Double = 0
-            Dim DiscAmount As Double = 0
+            Dim DiscRateAmount As Double = 0
+            Dim NetAmount As Double = 0
             Dim TaxAmount As Double = 0
             Dim TaxAmountSInv As Double = 0
             Dim TaxRate As Double = 0
@@ -261,26 +261,25 @@ Partial Public Class frmTrn_SalesInvDetail
 
             For i As Integer = 0 To dg1.RowCount - 1
                 SubTotal = 0
-                DiscRate = 0
-                DiscAmount = 0
+                DiscRateAmount = 0
+                NetAmount = 0
                 TaxAmount = 0
 
                 With dg1
-                    ' Despite its name, this holds the rounded discount amount, not a rate.
                     ' Math.Round with no digits rounds to a whole number and sends halves to the
                     ' even neighbour, so 2.5 becomes 2. Example: total 12345 at 10 gives 1234.5,
                     ' kept as 1234.
-                    DiscRate = Math.Round(CDbl(.Item(7, i).Value) * (CDbl(.Item(8, i).Value) / 100))
+                    DiscRateAmount = Math.Round(CDbl(.Item(7, i).Value) * (CDbl(.Item(8, i).Value) / 100))
                     ' Net per delivery order is total minus the rounded first discount minus
                     ' column 10. Example: 12345 - 1234 - 100 = 11011.
-                    DiscAmount = CDbl(.Item(7, i).Value) - DiscRate - .Item(10, i).Value
-                    TaxAmount = DiscAmount * (CDbl(.Item(11, i).Value) / 100)
+                    NetAmount = CDbl(.Item(7, i).Value) - DiscRateAmount - .Item(10, i).Value
+                    TaxAmount = NetAmount * (CDbl(.Item(11, i).Value) / 100)
                     If CDbl(.Item(11, i).Value) > 0 Then
                         ' The last row with a positive rate wins. Rows with a zero rate leave the
                         ' previous value in place.
                         TaxRate = .Item(11, i).Value
                     End If
-                    SubTotal = DiscAmount
+                    SubTotal = NetAmount
 
                     TaxAmountT = TaxAmountT + CDbl(.Item(12, i).Value)
                     TotalT = TotalT + SubTotal
