@@ -240,16 +240,16 @@ Public Class frmTrn_DelOrderDetail
 
     Private Sub InsertTotal()
         Try
-            Dim dblSubTotal, dblDiscRate, dblNet, dblTax As Double
+            Dim dblSubTotal, dblDiscRateAmount, dblNet, dblTax As Double
             For i As Integer = 0 To dg1.RowCount - 1
                 dblSubTotal += CDbl(dg1.Item(10, i).Value)
             Next
-            dblDiscRate = dblSubTotal * (CDbl(txtDiscRate.Text) / 100)
-            dblNet = dblSubTotal - dblDiscRate - CDbl(txtDiscAmount.Text)
+            dblDiscRateAmount = dblSubTotal * (CDbl(txtDiscRate.Text) / 100)
+            dblNet = dblSubTotal - dblDiscRateAmount - CDbl(txtDiscAmount.Text)
             dblTax = dblNet * (CDbl(txtTaxRate.Text) / 100)
 
             lblCapSubTotal.Text = Format(dblSubTotal, "#,##0.##")
-            lblCapDiscRateAmount.Text = Format(dblDiscRate, "#,##0.##")
+            lblCapDiscRateAmount.Text = Format(dblDiscRateAmount, "#,##0.##")
             lblCapPPNAmount.Text = Format(dblTax, "#,##0.##")
             lblCapTotal.Text = Format(dblNet + dblTax, "#,##0.##")
         Catch ex As Exception

@@ -148,7 +148,7 @@ Partial Public Class frmTrn_PurchReturnDetail
         End Try
     End Sub
     Private Sub InsertTotal()
-        Dim dblDiscRate As Double
+        Dim dblDiscRateAmount As Double
         Dim dblTmpSubTotal As Double
         Dim dblTmpDiscRate As Double
         Dim dblTmpDPP As Double
@@ -159,7 +159,7 @@ Partial Public Class frmTrn_PurchReturnDetail
 
         Try
             dblTmpSubTotal = 0
-            dblDiscRate = 0
+            dblDiscRateAmount = 0
             dblTmpDiscRate = 0
             dblTmpDPP = 0
             dblTmpPPN = 0
@@ -174,19 +174,19 @@ Partial Public Class frmTrn_PurchReturnDetail
 
             ' The rate discount is rounded to a whole amount before use, but the tax is not
             ' rounded.
-            dblDiscRate = Math.Round(dblTmpSubTotal * (CDbl(txtDiscRate.Text) / 100))
+            dblDiscRateAmount = Math.Round(dblTmpSubTotal * (CDbl(txtDiscRate.Text) / 100))
 
             ' The taxable base subtracts both the rate discount and the flat discount amount. For
             ' example, 1,000,000 less 50,000 (5%) less 10,000 gives 940,000, and at 10% tax the
             ' total is 1,034,000.
-            dblTmpDPP = (dblTmpSubTotal - dblDiscRate - CDbl(txtDiscAmount.Text))
+            dblTmpDPP = (dblTmpSubTotal - dblDiscRateAmount - CDbl(txtDiscAmount.Text))
 
             dblTmpPPN = dblTmpDPP * (CDbl(txtTaxRate.Text) / 100)
 
             dblTmpTotal = dblTmpDPP + dblTmpPPN
 
             lblCapSubTotal.Text = Format(dblTmpSubTotal, "#,##0")
-            lblCapDiscRateAmount.Text = Format(dblDiscRate, "#,##0")
+            lblCapDiscRateAmount.Text = Format(dblDiscRateAmount, "#,##0")
             lblCapPPNAmount.Text = Format(dblTmpPPN, "#,##0")
             lblCapTotal.Text = Format(dblTmpTotal, "#,##0")
 

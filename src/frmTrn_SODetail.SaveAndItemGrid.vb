@@ -344,7 +344,7 @@ Partial Public Class frmTrn_SODetail
     ''' </summary>
     Private Sub InsertTotal()
         Dim dSubTotal As Double
-        Dim dDiscRate As Double
+        Dim dDiscRateAmount As Double
         Dim dDiscAmount As Double
         Dim dTotalBeforePPN As Double
         Dim dPPN As Double
@@ -353,7 +353,7 @@ Partial Public Class frmTrn_SODetail
 
         Try
             dSubTotal = 0
-            dDiscRate = 0
+            dDiscRateAmount = 0
             dDiscAmount = 0
             dTotalBeforePPN = 0
             dPPN = 0
@@ -363,9 +363,8 @@ Partial Public Class frmTrn_SODetail
                 dSubTotal = dSubTotal + CDbl(dg1.Item(9, dRow).Value)
             Next
 
-            ' This holds the amount produced by the percentage, not the rate itself.
-            dDiscRate = dSubTotal * (CDbl(txtDiscRate.Text) / 100)
-            dTotalBeforePPN = (dSubTotal - dDiscRate) - CDbl(txtDiscAmount.Text)
+            dDiscRateAmount = dSubTotal * (CDbl(txtDiscRate.Text) / 100)
+            dTotalBeforePPN = (dSubTotal - dDiscRateAmount) - CDbl(txtDiscAmount.Text)
             dPPN = dTotalBeforePPN * (CDbl(txtTaxRate.Text) / 100)
 
             dFinalTotal = dTotalBeforePPN + dPPN
@@ -373,7 +372,7 @@ Partial Public Class frmTrn_SODetail
             ' Totals are shown as "#,##0.##" text, so later CDbl calls parse grouped, two-decimal
             ' strings with the current culture. For example, 1234.567 is shown as "1,234.57".
             lblCapSubTotal.Text = Format(dSubTotal, "#,##0.##")
-            lblCapDiscRateAmount.Text = Format(dDiscRate, "#,##0.##")
+            lblCapDiscRateAmount.Text = Format(dDiscRateAmount, "#,##0.##")
             lblCapPPNAmount.Text = Format(dPPN, "#,##0.##")
             lblCapTotal.Text = Format(dFinalTotal, "#,##0.##")
         Catch ex As Exception

@@ -127,8 +127,8 @@ Partial Public Class frmTrn_SalesReturnDetail
     Private Sub InsertTotal()
         Try
             Dim dblSubTotal As Double = 0
-            Dim dblDiscRate As Double = 0
-            Dim dblDiscAmount As Double = 0
+            Dim dblDiscRateAmount As Double = 0
+            Dim dblNet As Double = 0
             Dim dblTotal As Double = 0
             Dim dblPPNAmount As Double = 0
             Dim dblFinalAmount As Double = 0
@@ -138,19 +138,18 @@ Partial Public Class frmTrn_SalesReturnDetail
                 dblSubTotal = dblSubTotal + dg1.Item(9, i).Value
             Next
 
-            ' dblDiscRate holds the amount from the percentage discount, and dblDiscAmount holds
-            ' the net after both discounts. Example: subtotal 1000, rate 10, fixed 50 gives 100,
+            ' Example: subtotal 1000, rate 10, fixed 50 gives a rate discount of 100 and a net of
             ' 850, then 11% tax 93.5 and total 943.5.
-            dblDiscRate = dblSubTotal * (txtDiscRate.Text / 100)
-            dblDiscAmount = dblSubTotal - dblDiscRate - txtDiscAmount.Text
+            dblDiscRateAmount = dblSubTotal * (txtDiscRate.Text / 100)
+            dblNet = dblSubTotal - dblDiscRateAmount - txtDiscAmount.Text
 
             ' Tax is charged on the net after both discounts. The text boxes are converted
             ' implicitly, so empty text throws and only shows the error box.
-            dblPPNAmount = dblDiscAmount * (txtTaxRate.Text / 100)
-            dblFinalAmount = dblDiscAmount + dblPPNAmount
+            dblPPNAmount = dblNet * (txtTaxRate.Text / 100)
+            dblFinalAmount = dblNet + dblPPNAmount
 
             lblCapSubTotal.Text = Format(dblSubTotal, "#,##0.##")
-            lblCapDiscRateAmount.Text = Format(dblDiscRate, "#,##0.##")
+            lblCapDiscRateAmount.Text = Format(dblDiscRateAmount, "#,##0.##")
             lblCapPPNAmount.Text = Format(dblPPNAmount, "#,##0.##")
             lblCapTotal.Text = Format(dblFinalAmount, "#,##0.##")
         Catch ex As Exception
