@@ -10,7 +10,7 @@ Partial Public Class frmTrn_GoodRcvDetail
         Dim dtPdtList As DataSet
         Dim dtPLPOList As New DataSet
         Dim dtBatchList As New DataSet
-        Dim dbUnitCost As Double
+        Dim dbGrossAmount As Double
         Dim dbDisc1 As Double
         Dim dbNetAmount As Double
         Dim dbQtyAvailable As Double
@@ -66,7 +66,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                     impdblUOMPrice = 0.0
                     ' These are reset for each line so amounts from the previous item never carry
                     ' over. dbDisc1 stays 0 when column 7 is 0.
-                    dbUnitCost = 0.0
+                    dbGrossAmount = 0.0
                     dbDisc1 = 0.0
                     dbNetAmount = 0.0
                     strItem = ""
@@ -114,9 +114,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                                 dbImpQty += CDbl(dg1.Item(4, intCurrRowGrid).Value)
                                 dg1.Item(4, intCurrRowGrid).Value = Format(dbImpQty, "#,##0")
 
-                                ' dbUnitCost holds the gross amount, quantity × price, not a
-                                ' per-unit cost.
-                                dbUnitCost = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
+                                dbGrossAmount = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
                                 dbNetAmount = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
 
                                 If CDbl(dg1.Item(7, intCurrRowGrid).Value) > 0.0 Then
@@ -125,13 +123,13 @@ Partial Public Class frmTrn_GoodRcvDetail
                                     ' = 10,000; 10% gives 1,000, then 10% of 9,000 gives 900, so
                                     ' the discount is 1,900 and the net is 8,100.
                                     dbDisc1 = dbNetAmount * (CDbl(dg1.Item(7, intCurrRowGrid).Value) / 100)
-                                    dbNetAmount = dbUnitCost - dbDisc1
+                                    dbNetAmount = dbGrossAmount - dbDisc1
                                 End If
                                 If CDbl(dg1.Item(8, intCurrRowGrid).Value) > 0.0 Then
                                     dbDisc1 += dbNetAmount * (CDbl(dg1.Item(8, intCurrRowGrid).Value) / 100)
                                 End If
 
-                                dbNetAmount = dbUnitCost - dbDisc1
+                                dbNetAmount = dbGrossAmount - dbDisc1
                                 dg1.Item(9, intCurrRowGrid).Value = Format(dbDisc1, "0.##")
                                 dg1.Item(10, intCurrRowGrid).Value = Format(dbNetAmount, "#,##0")
                                 Dim impdblFactor As Double
@@ -155,7 +153,7 @@ Partial Public Class frmTrn_GoodRcvDetail
                                 ' being added.
                                 intCurrRowGrid = CInt(dg1.RowCount)
 
-                                dbUnitCost = 0
+                                dbGrossAmount = 0
                                 dg1.Rows.Add()
                                 dg1.Item(1, intCurrRowGrid).Value = Trim(.Rows(0)("ItemId"))
                                 dg1.Item(2, intCurrRowGrid).Value = Trim(.Rows(0)("ItemName"))
@@ -169,18 +167,18 @@ Partial Public Class frmTrn_GoodRcvDetail
                                 dg1.Item(7, intCurrRowGrid).Value = Format(.Rows(0)("DiscountRate"), "0.##")
                                 dg1.Item(8, intCurrRowGrid).Value = Format(.Rows(0)("DiscountRate"), "0.##")
 
-                                dbUnitCost = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
+                                dbGrossAmount = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
                                 dbNetAmount = dbImpQty * CDbl(dg1.Item(6, intCurrRowGrid).Value)
 
                                 If CDbl(dg1.Item(7, intCurrRowGrid).Value) > 0.0 Then
                                     dbDisc1 = dbNetAmount * (CDbl(dg1.Item(7, intCurrRowGrid).Value) / 100)
-                                    dbNetAmount = dbUnitCost - dbDisc1
+                                    dbNetAmount = dbGrossAmount - dbDisc1
                                 End If
                                 If CDbl(dg1.Item(8, intCurrRowGrid).Value) > 0.0 Then
                                     dbDisc1 += dbNetAmount * (CDbl(dg1.Item(8, intCurrRowGrid).Value) / 100)
                                 End If
 
-                                dbNetAmount = dbUnitCost - dbDisc1
+                                dbNetAmount = dbGrossAmount - dbDisc1
                                 dg1.Item(9, intCurrRowGrid).Value = Format(dbDisc1, "0.##")
                                 dg1.Item(10, intCurrRowGrid).Value = Format(dbNetAmount, "#,##0")
 
