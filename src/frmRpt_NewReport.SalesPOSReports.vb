@@ -33,7 +33,7 @@ Partial Public Class frmRpt_NewReport
                 Dim rs As New ADODB.Recordset
                 Dim strConnType As String = "Provider=SQLOLEDB.1;" & G_strConn
                 ConnSource = New ADODB.Connection
-                Dim row, col As Integer
+                Dim intCol, col As Integer
                 Dim strFromClose As String
                 Dim strToClose As String
 
@@ -62,29 +62,28 @@ Partial Public Class frmRpt_NewReport
                     rs = .Execute(strSQL)
                 End With
 
-                Dim myData As New Excel.Application
+                Dim xlApp As New Excel.Application
                 Dim Xbk As Excel.Workbook
                 Dim sht As Excel.Worksheet
 
-                Xbk = myData.Workbooks.Add
-                sht = myData.ActiveSheet
+                Xbk = xlApp.Workbooks.Add
+                sht = xlApp.ActiveSheet
                 ' UserControl and Visible leave the workbook open and owned by the user once the
                 ' references below are dropped.
-                myData.UserControl = True
-                myData.Visible = True
+                xlApp.UserControl = True
+                xlApp.Visible = True
 
-                row = 1
-                ' Despite its name, row counts columns here: each field name goes across row 1,
-                ' starting at column 1.
+                intCol = 1
+                ' Each field name goes across row 1, starting at column 1.
                 For col = 0 To rs.Fields.Count - 1
-                    sht.Cells(1, row).Value = rs.Fields(col).Name
-                    row = row + 1
+                    sht.Cells(1, intCol).Value = rs.Fields(col).Name
+                    intCol = intCol + 1
                 Next
 
-                ' The loop leaves row at field count plus one, so this range runs one column past
+                ' The loop leaves intCol at field count plus one, so this range runs one column past
                 ' the last header.
-                sht.Range(sht.Cells(1, 1), sht.Cells(1, row)).Font.Bold = True
-                sht.Range(sht.Cells(1, 1), sht.Cells(1, row)).Columns.AutoFit()
+                sht.Range(sht.Cells(1, 1), sht.Cells(1, intCol)).Font.Bold = True
+                sht.Range(sht.Cells(1, 1), sht.Cells(1, intCol)).Columns.AutoFit()
 
                 ' Data starts in A2, under the headers, in the same field order as the header
                 ' loop.
@@ -96,7 +95,7 @@ Partial Public Class frmRpt_NewReport
                 ConnSource = Nothing
                 sht = Nothing
                 Xbk = Nothing
-                myData = Nothing
+                xlApp = Nothing
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
             Else
                 Dim strFromClose As String
