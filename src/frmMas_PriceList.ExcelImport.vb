@@ -37,10 +37,10 @@ Partial Public Class frmMas_PriceList
                 ' Snapshot of the Excel processes running before this import starts. Only the
                 ' process started by this import, if missing from this list, is killed after
                 ' Quit, so other Excel windows of the user survive.
-                Dim write As Object = System.Diagnostics.Process.GetProcessesByName("Excel")
+                Dim prcExcelBefore As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcessesByName("Excel")
                 xlApp = New Excel.Application
                 For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("Excel")
-                    If Not CType(write, System.Diagnostics.Process()).Any(Function(w) w.Id = p.Id) Then mintExcelPid = p.Id
+                    If Not prcExcelBefore.Any(Function(w) w.Id = p.Id) Then mintExcelPid = p.Id
                 Next
                 xlWBook = xlApp.Workbooks.Open(Trim(txtFileExcel.Text))
                 xlWSht = xlWBook.Sheets(1)
@@ -124,8 +124,8 @@ Partial Public Class frmMas_PriceList
                 If excels.Length > 0 Then
                     For i As Integer = 0 To excels.Length - 1
                         Dim ok As Boolean = False
-                        For j As Integer = 0 To write.Length - 1
-                            If excels(i).Id = write(j).Id Then
+                        For j As Integer = 0 To prcExcelBefore.Length - 1
+                            If excels(i).Id = prcExcelBefore(j).Id Then
                                 ok = True
                                 Exit For
                             End If
