@@ -512,13 +512,13 @@ Public Class frmTrn_DebitNoteDetail
 
     Private Sub txtAmount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAmount.LostFocus
         Try
-            Dim douQty As Double
-            ' Text that is not numeric becomes 0, because douQty starts at 0. "2500" becomes
+            Dim dblAmount As Double
+            ' Text that is not numeric becomes 0, because dblAmount starts at 0. "2500" becomes
             ' "2,500". The saved amount is whatever this leaves in the box.
             If IsNumeric(txtAmount.Text) Then
-                douQty = CDbl(txtAmount.Text)
+                dblAmount = CDbl(txtAmount.Text)
             End If
-            txtAmount.Text = Format(douQty, "#,##0")
+            txtAmount.Text = Format(dblAmount, "#,##0")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
