@@ -119,10 +119,10 @@ Partial Public Class frmMas_Promo
         End Try
     End Sub
     Private Sub txtDA_DiscEdit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDA_DiscEdit.LostFocus
-        Dim varqty As Double
+        Dim dblDisc As Double
         Try
-            If IsNumeric(txtDA_DiscEdit.Text) Then varqty = CDbl(txtDA_DiscEdit.Text)
-            txtDA_DiscEdit.Text = Format(varqty, "#,##0.00")
+            If IsNumeric(txtDA_DiscEdit.Text) Then dblDisc = CDbl(txtDA_DiscEdit.Text)
+            txtDA_DiscEdit.Text = Format(dblDisc, "#,##0.00")
         Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
