@@ -283,7 +283,7 @@ Partial Public Class frmTrn_PurchInvDetail
 
             ' True sends the edit in btnProcess to the goods-received items; the return editor
             ' sets it False.
-            m_strEditGR = True
+            m_blnEditGR = True
             pnlEdit.Enabled = True
             pnlEdit.Visible = True
             txtItemID.Text = Trim(txtIDdg2.Text)
@@ -330,7 +330,7 @@ Partial Public Class frmTrn_PurchInvDetail
             btnDeletePRet.Enabled = False
             txtRemark.Enabled = False
 
-            m_strEditGR = False
+            m_blnEditGR = False
             pnlEdit.Enabled = True
             pnlEdit.Visible = True
             txtItemID.Text = Trim(txtIDdg4.Text)
@@ -363,7 +363,7 @@ Partial Public Class frmTrn_PurchInvDetail
                 Exit Sub
             End If
 
-            If m_strEditGR = True Then
+            If m_blnEditGR = True Then
                 If dsDataItemGR.Tables(0).Rows.Count > 0 Then
                     For intLoop = 0 To dsDataItemGR.Tables(0).Rows.Count - 1
                         ' Only the first row matching both the GR number and the item ID is found

@@ -94,10 +94,7 @@ Partial Public Class frmTrn_PurchInvDetail
     Private dsDataItemGR As New DataSet
     Private dsDataItemPRet As New DataSet
 
-    ''' <summary>
-    ''' This field is typed Boolean, not String, and starts False.
-    ''' </summary>
-    Private m_strEditGR As Boolean = False
+    Private m_blnEditGR As Boolean = False
     Private m_dblSupplierTaxRate As Double = 0
 
 #End Region
