@@ -35,7 +35,7 @@ Partial Module modPrintStruk
         Dim strCSNo As String = ""
         Dim strMemberID As String = ""
         Dim strToko, strNoTrans As String
-        Dim strFont As System.Drawing.StringFormat
+        Dim sfCenter As System.Drawing.StringFormat
         Dim cekTotalBayarSama As Single
         Dim i, j As Integer
         Dim TotalTransaction, TotalExtraCharge, TotalDisc, TotalPayment, TotalChange, TotalTax, TotalTaxAmount, RateBTKP As Double
@@ -81,18 +81,18 @@ Partial Module modPrintStruk
                 '=====START PEMBELI=====
                 rowTotalX = 0
                 rowTotalY = rowTotalY
-                strFont = New System.Drawing.StringFormat()
-                strFont.Alignment = System.Drawing.StringAlignment.Center
-                strFont.LineAlignment = System.Drawing.StringAlignment.Center
+                sfCenter = New System.Drawing.StringFormat()
+                sfCenter.Alignment = System.Drawing.StringAlignment.Center
+                sfCenter.LineAlignment = System.Drawing.StringAlignment.Center
                 ' Only the prefixes "REG 1 - " to "REG 7 - " are removed from the branch name. Any
                 ' other prefix prints as is.
                 strToko = G_strBranchNm.Replace("REG 1 - ", "").Replace("REG 2 - ", "").Replace("REG 3 - ", "").Replace("REG 4 - ", "").Replace("REG 5 - ", "").Replace("REG 6 - ", "").Replace("REG 7 - ", "")
                 ' With centre alignment, x = 125 is the midpoint of the text, not its left edge.
-                e.Graphics.DrawString(strToko, drawFont, Brushes.Black, 125, rowTotalY, strFont)
+                e.Graphics.DrawString(strToko, drawFont, Brushes.Black, 125, rowTotalY, sfCenter)
 
                 strDesc = G_strCompanyAddr
                 rowTotalY = rowTotalY + 25
-                e.Graphics.DrawString(strDesc, drawFontItem, Brushes.Black, 125, rowTotalY, strFont)
+                e.Graphics.DrawString(strDesc, drawFontItem, Brushes.Black, 125, rowTotalY, sfCenter)
                 rowTotalY = rowTotalY + 30
                 e.Graphics.DrawString("Date      : " + Format(DsBPP.Tables(0).Rows(0).Item("BPPDateTime"), "dd MMM yyyy HH:mm"), drawFontDesc, Brushes.Black, rowTotalX, rowTotalY)
                 rowTotalY = rowTotalY + 15
@@ -398,8 +398,8 @@ Partial Module modPrintStruk
             drawFont.Dispose()
             drawFontDesc.Dispose()
             drawFontItem.Dispose()
-            If strFont IsNot Nothing Then
-                strFont.Dispose()
+            If sfCenter IsNot Nothing Then
+                sfCenter.Dispose()
             End If
         End Try
     End Function
