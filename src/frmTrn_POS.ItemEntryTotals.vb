@@ -286,12 +286,12 @@ Partial Public Class frmTrn_POS
     ''' </summary>
     Private Sub InsertLastItemInfo(ByVal pi_intR As Integer)
         Dim iStock As Double
-        Dim dsSys As New clsSystem
+        Dim objSys As New clsSystem
 
         Dim ds As DataSet
         Try
             iStock = 0
-            ds = dsSys.GET_LASTSTOCKMOVEMENT(G_strBranchID, Trim(dg1.Item(1, pi_intR).Value), False)
+            ds = objSys.GET_LASTSTOCKMOVEMENT(G_strBranchID, Trim(dg1.Item(1, pi_intR).Value), False)
             If ds.Tables(0).Rows.Count > 0 Then iStock = ds.Tables(0).Rows(0)("QtyAvailable")
 
             lblLastItemDesc.Text = Trim(dg1.Item(1, pi_intR).Value) & " - " & Trim(dg1.Item(2, pi_intR).Value)
