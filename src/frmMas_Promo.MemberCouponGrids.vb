@@ -23,7 +23,7 @@ Partial Public Class frmMas_Promo
                     For i = 0 To .Rows.Count - 1
 
                         Dim intNewRow As Integer
-                        Dim intFlagFound As Boolean
+                        Dim blnFound As Boolean
 
                         ' The grid was just cleared, so the new row sits at index i, matching data
                         ' row i.
@@ -31,7 +31,7 @@ Partial Public Class frmMas_Promo
                         dgGroupM.Item(0, i).Value = IIf(.Rows(i).Item("STS") = 1, True, False)
                         dgGroupM.Item(1, i).Value = Trim(.Rows(i).Item("GroupMemberID"))
                         dgGroupM.Item(2, i).Value = Trim(.Rows(i).Item("GroupMemberName"))
-                        intFlagFound = False
+                        blnFound = False
                         ' A group already in the selection keeps its stored tick over STS, so
                         ' earlier choices survive a new filter. Only the first matching ID counts.
                         For ctr As Integer = 0 To dsDataPromoGroupM.Tables(0).Rows.Count - 1
@@ -39,11 +39,11 @@ Partial Public Class frmMas_Promo
                             ' trimmed.
                             If dsDataPromoGroupM.Tables(0).Rows(ctr).Item("GroupMemberID") = Trim(.Rows(i).Item("GroupMemberID")) Then
                                 dgGroupM.Item(0, i).Value = IIf(dsDataPromoGroupM.Tables(0).Rows(ctr).Item("Selected") = 1, True, False)
-                                intFlagFound = True
+                                blnFound = True
                                 Exit For
                             End If
                         Next
-                        If intFlagFound = False Then
+                        If blnFound = False Then
                             ''Add New Row
                             intNewRow = dsDataPromoGroupM.Tables(0).Rows.Count
                             dsDataPromoGroupM.Tables(0).Rows.Add()
@@ -86,21 +86,21 @@ Partial Public Class frmMas_Promo
                     For i = 0 To .Rows.Count - 1
 
                         Dim intNewRow As Integer
-                        Dim intFlagFound As Boolean
+                        Dim blnFound As Boolean
 
                         dgCouponGrp.Rows.Add()
                         dgCouponGrp.Item(0, i).Value = IIf(.Rows(i).Item("STS") = 1, True, False)
                         dgCouponGrp.Item(1, i).Value = Trim(.Rows(i).Item("CouponGroupID"))
                         dgCouponGrp.Item(2, i).Value = Trim(.Rows(i).Item("CouponGroupName"))
-                        intFlagFound = False
+                        blnFound = False
                         For ctr As Integer = 0 To dsDataPromoCouponGrp.Tables(0).Rows.Count - 1
                             If dsDataPromoCouponGrp.Tables(0).Rows(ctr).Item("CouponGroupID") = Trim(.Rows(i).Item("CouponGroupID")) Then
                                 dgCouponGrp.Item(0, i).Value = IIf(dsDataPromoCouponGrp.Tables(0).Rows(ctr).Item("Selected") = 1, True, False)
-                                intFlagFound = True
+                                blnFound = True
                                 Exit For
                             End If
                         Next
-                        If intFlagFound = False Then
+                        If blnFound = False Then
                             ''Add New Row
                             intNewRow = dsDataPromoCouponGrp.Tables(0).Rows.Count
                             dsDataPromoCouponGrp.Tables(0).Rows.Add()
