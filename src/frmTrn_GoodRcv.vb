@@ -159,12 +159,12 @@ Public Class frmTrn_GoodRcv
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim frmDetail As New frmTrn_GoodRcvDetail
         Try
-            Dim intStatus As Boolean
+            Dim blnOK As Boolean
             '   Call function pc_IsUserValid to check user have permission for this process or not
             If pc_IsUserValid(G_strUserID, CType(Me, Form).Name, ProcessEnum.Enum_Insert, True) = False Then Exit Sub
             '   Call subroutine SetFormDetail of form frmTrn_GoodRcvDetail
-            intStatus = frmDetail.SetFormDetail(FormModeEnum.Enum_Add, "", "")
-            If intStatus = True Then frmDetail.Show()
+            blnOK = frmDetail.SetFormDetail(FormModeEnum.Enum_Add, "", "")
+            If blnOK = True Then frmDetail.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
@@ -175,15 +175,15 @@ Public Class frmTrn_GoodRcv
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Dim frmDetail As New frmTrn_GoodRcvDetail
         Try
-            Dim intStatus As Boolean
+            Dim blnOK As Boolean
             '   Call function pc_IsUserValid to check user have permission for this process or not
             If pc_IsUserValid(G_strUserID, CType(Me, Form).Name, ProcessEnum.Enum_Update, True) = False Then Exit Sub
             ' The permission check runs first, so the permission prompt can appear even when no
             ' row is selected.
             If Trim(txtID.Text) = "" Then Exit Sub
             '   Call subroutine SetFormDetail of form frmTrn_GoodRcvDetail
-            intStatus = frmDetail.SetFormDetail(IIf(UCase(Mid(btnEdit.Text, 1, 5)) = "&EDIT", FormModeEnum.Enum_Edit, FormModeEnum.Enum_View), Trim(txtID.Text), CType(Me, Form).Name)
-            If intStatus = True Then frmDetail.Show()
+            blnOK = frmDetail.SetFormDetail(IIf(UCase(Mid(btnEdit.Text, 1, 5)) = "&EDIT", FormModeEnum.Enum_Edit, FormModeEnum.Enum_View), Trim(txtID.Text), CType(Me, Form).Name)
+            If blnOK = True Then frmDetail.Show()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
         End Try
