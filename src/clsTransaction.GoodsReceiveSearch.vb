@@ -6,7 +6,7 @@ Partial Public Class clsTransaction
     Public Function GET_GR1(Optional ByVal pi_dtDate1 As Object = "", Optional ByVal pi_dtDate2 As Object = "", Optional ByVal pi_strGRNo As String = "", Optional ByVal pi_strPONo As String = "" _
                                , Optional ByVal pi_strSupplierID As String = "", Optional ByVal pi_strBranchID As String = "", Optional ByVal pi_strCari As String = "", Optional ByVal pi_strStsActive As String = "" _
                                , Optional ByVal pi_strStsPReturn As String = "", Optional ByVal pi_strStsPInv As String = "", Optional ByVal pi_strStsPosted As String = "", Optional ByVal pi_strStsTypeGR As String = "" _
-                               , Optional ByVal pi_blPInv As Boolean = False, Optional ByVal pi_dtRange As Boolean = False) As DataSet
+                               , Optional ByVal pi_blPInv As Boolean = False, Optional ByVal pi_blnDateRange As Boolean = False) As DataSet
         Dim strSQL As String = ""
         Dim strWH As String = ""
         Try
@@ -35,7 +35,7 @@ Partial Public Class clsTransaction
             End If
             ' Head office is never limited here; branches only see receipts newer than the return
             ' window.
-            If pi_dtRange Then
+            If pi_blnDateRange Then
                 If Not G_isHeadOffice Then
                     Dim mycls As New clsMaster
                     Dim dblEODReturn As Double = 0

@@ -15,7 +15,7 @@ Public Class frmSearch_GR
     Dim m_strStsPReturn As String
     Dim m_strStsPInv As String
     Dim m_blPInv As Boolean
-    Dim m_dtRange As Boolean
+    Dim m_blnDateRange As Boolean
     Dim m_blLoadFailed As Boolean
 
     ''' <summary>
@@ -26,7 +26,7 @@ Public Class frmSearch_GR
                                     Optional ByVal pi_strStsPReturn As String = "", _
                                     Optional ByVal pi_strStsPInv As String = "", _
                                     Optional ByVal pi_blPInv As Boolean = False, _
-                                    Optional ByVal pi_dtRange As Boolean = False) As Boolean
+                                    Optional ByVal pi_blnDateRange As Boolean = False) As Boolean
 
         Try
             ' Cleared so a reused instance never hands back an earlier choice.
@@ -37,7 +37,7 @@ Public Class frmSearch_GR
             m_strStsPReturn = pi_strStsPReturn
             m_strStsPInv = pi_strStsPInv
             m_blPInv = pi_blPInv
-            m_dtRange = pi_dtRange
+            m_blnDateRange = pi_blnDateRange
 
             txtSearch.Text = ""
 
@@ -64,7 +64,7 @@ Public Class frmSearch_GR
             strSearch = Trim(txtSearch.Text)
 
             dsData = clsTrans.GET_GR1("", "", "", "", m_strSuppID, m_strBranchID, strSearch, "1", m_strStsPReturn, m_strStsPInv, "1", "", _
-                                      m_blPInv, m_dtRange)
+                                      m_blPInv, m_blnDateRange)
 
             dg1.Rows.Clear()
             With dsData.Tables(0)
