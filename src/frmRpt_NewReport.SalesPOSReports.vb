@@ -219,7 +219,7 @@ Partial Public Class frmRpt_NewReport
                 Dim rs As New ADODB.Recordset
                 Dim strConnType As String = "Provider=SQLOLEDB.1;" & G_strConn
                 ConnSource = New ADODB.Connection
-                Dim row, col As Integer
+                Dim intCol, col As Integer
 
                 If cboFromClosed.Text <> "" And cboToClosed.Text <> "" Then
                     ' The monthly report takes the combos' SelectedValue as a Date, where the
@@ -238,23 +238,23 @@ Partial Public Class frmRpt_NewReport
                     rs = .Execute(strSQL)
                 End With
 
-                Dim myData As New Excel.Application
+                Dim xlApp As New Excel.Application
                 Dim Xbk As Excel.Workbook
                 Dim sht As Excel.Worksheet
 
-                Xbk = myData.Workbooks.Add
-                sht = myData.ActiveSheet
-                myData.UserControl = True
-                myData.Visible = True
+                Xbk = xlApp.Workbooks.Add
+                sht = xlApp.ActiveSheet
+                xlApp.UserControl = True
+                xlApp.Visible = True
 
-                row = 1
+                intCol = 1
                 For col = 0 To rs.Fields.Count - 1
-                    sht.Cells(1, row).Value = rs.Fields(col).Name
-                    row = row + 1
+                    sht.Cells(1, intCol).Value = rs.Fields(col).Name
+                    intCol = intCol + 1
                 Next
 
-                sht.Range(sht.Cells(1, 1), sht.Cells(1, row)).Font.Bold = True
-                sht.Range(sht.Cells(1, 1), sht.Cells(1, row)).Columns.AutoFit()
+                sht.Range(sht.Cells(1, 1), sht.Cells(1, intCol)).Font.Bold = True
+                sht.Range(sht.Cells(1, 1), sht.Cells(1, intCol)).Columns.AutoFit()
 
                 sht.Range("A2").CopyFromRecordset(rs)
 
@@ -262,7 +262,7 @@ Partial Public Class frmRpt_NewReport
                 ConnSource = Nothing
                 sht = Nothing
                 Xbk = Nothing
-                myData = Nothing
+                xlApp = Nothing
                 MsgBox("Create Report Success", MsgBoxStyle.Information)
 
             Else
