@@ -6,7 +6,7 @@ Partial Public Class frmMas_Supplier
         Try
             pnlSave.Top = pnlBtn.Top
             lblMode.Text = ""
-            ' The copy-price, area-tick and export handlers in frmMas_Supplier.5 carry no Handles.
+            ' The copy-price, area-tick and export handlers in frmMas_Supplier.CopyAndExport.vb carry no Handles.
             AddHandler btnCopyPrice.Click, AddressOf btnCopyPrice_Click
             AddHandler btnProcess.Click, AddressOf btnProcess_Click
             AddHandler btnCancelCopy.Click, AddressOf btnCancelCopy_Click
