@@ -55,11 +55,10 @@ Partial Public Class clsTransaction
         Try
             With pi_dsUpdPromo.Tables(0)
 
-                ' Only the first row of the first table is read. The UPDATE path runs only when a
-                ' stored row has a lower count than the new one.
+                ' Only the first row of the first table is read. A stored row for the promo and
+                ' member takes the new count; only without one is a row inserted.
                 lo_strSQL = "SELECT *  FROM T_PromoMemberLimit WHERE PromoNo = " & pc_StrToSQL(.Rows(0).Item("PromoNo")) & _
-                            " AND MemberID = " & pc_StrToSQL(.Rows(0).Item("MemberID")) & _
-                             " AND PromoMemberCount" & " < " & pc_StrToSQL(.Rows(0).Item("PromoMemberCount"))
+                            " AND MemberID = " & pc_StrToSQL(.Rows(0).Item("MemberID"))
                 lo_ds = da_GetDS(lo_strSQL)
                 If lo_ds.Tables(0).Rows.Count > 0 Then
                     lo_strSQL = "UPDATE T_PromoMemberLimit SET " & "PromoMemberCount = " & pc_StrToSQL(.Rows(0).Item("PromoMemberCount")) & _
