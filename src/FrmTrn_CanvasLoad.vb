@@ -36,7 +36,7 @@ Public Class FrmTrn_CanvasLoad
             Me.Cursor = Cursors.WaitCursor
             dg1.Rows.Clear()
 
-            ds = cls.GET_CANVASLOAD1("", "", "", "", False)
+            ds = cls.GET_CANVASLOAD1(Trim(txtSearch.Text), dtpDate1.Value, dtpDate2.Value, "", False)
             With ds.Tables(0)
                 If .Rows.Count > 0 Then
                     For i = 0 To .Rows.Count - 1
