@@ -168,9 +168,14 @@ Partial Public Class clsTransaction
                                     Optional ByVal pi_stsPosted As Boolean = False) As DataSet
         Dim subSQL As String = ""
         Dim strTmp As String = ""
+        Dim objSql As New clsSqlBatch
 
         If Trim(pi_strCanvasLoadNo) <> "" Then
             strTmp += IIf(strTmp = "", "", " AND ") & "CanvassingLoadNo" & "=" & pc_StrToSQL(pi_strCanvasLoadNo)
+        End If
+
+        If IsDate(pi_strCanvasLoadDt1) And IsDate(pi_strCanvasLoadDt2) Then
+            strTmp += IIf(strTmp = "", "", " AND ") & "CanvassingLoadDate BETWEEN " & objSql.P(CDate(pi_strCanvasLoadDt1).Date) & " AND " & objSql.P(CDate(pi_strCanvasLoadDt2).Date)
         End If
 
         If Trim(pi_strBranchId) <> "" Then
@@ -184,7 +189,8 @@ Partial Public Class clsTransaction
 
         Try
             subSQL = " SELECT * FROM T_CanvassingLoad" & IIf(strTmp = "", "", " WHERE " & strTmp)
-            GET_CANVASLOAD1 = da_GetDS(subSQL)
+            objSql.Add(subSQL)
+            GET_CANVASLOAD1 = objSql.GetDS()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             GET_CANVASLOAD1 = Nothing

@@ -229,6 +229,8 @@ Public Class InventoryTests
         Dim strLoadNo As String = LoadCanvas(strTo, strItem, 10)
         Assert.Equal(1, trn.GET_CANVASLOAD2(strLoadNo, "").Tables(0).Rows.Count)
         Assert.Equal(1, CInt(trn.GET_CANVASLOAD1(strLoadNo, "", "", "", False).Tables(0).Rows(0)("StsPosted")))
+        ' FrmTrn_CanvasLoad: the list's date range.
+        Assert.Empty(trn.GET_CANVASLOAD1(strLoadNo, m_dtToday.AddDays(1), m_dtToday.AddDays(2), "", False).Tables(0).Rows)
         AssertStock(G_strBranchID, strItem, 100, 0, 100)
         Assert.Empty(trn.GET_CANVASLOAD3(strLoadNo).Tables(0).Rows)
         G_strBranchID = strTo
