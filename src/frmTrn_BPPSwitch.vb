@@ -880,7 +880,11 @@ Public Class frmTrn_BPPSwitch
     Private Sub txtRef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRef.KeyDown
         If txtRef.Text <> "" Then
             If cboPayment.Text = "E-VOUCHER BBM" Then
-                txtAmount.Text = CDbl(txtAmount.Text) * CDbl(txtRef.Text)
+                ' The nominal's unit amount is set again first, so each key press shows unit ×
+                ' quantity instead of multiplying the last result. Val reads only the leading
+                ' number, so other text does not throw here.
+                Call cboCms_SelectedIndexChanged(cboCms, Nothing)
+                txtAmount.Text = Val(txtAmount.Text) * Val(txtRef.Text)
 
             End If
         End If
