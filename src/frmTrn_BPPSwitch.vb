@@ -116,8 +116,9 @@ Public Class frmTrn_BPPSwitch
             p_strBarcode = txtBarcode.Text
 
             ' Reset before the lookup so an item from an earlier search cannot trigger the
-            ' automatic OK below.
+            ' automatic OK below, nor its second item reach setOM.
             p_strBPPItemID = ""
+            p_strBPPItemID2 = ""
             If rsp.ProductID <> "" Then
                 Dim dsItem As DataSet
                 Dim dsManualItem As DataSet
