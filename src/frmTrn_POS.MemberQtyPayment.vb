@@ -83,7 +83,7 @@ Partial Public Class frmTrn_POS
             End With
             txtIDItem.Focus()
         Catch ex As Exception
-            MsgBox(ex.InnerException.Message, MsgBoxStyle.Critical, "ERROR")
+            MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message), MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class frmTrn_POS
             dg1.ClearSelection()
             Me.BringToFront()
         Catch ex As Exception
-            MsgBox(ex.InnerException.Message, MsgBoxStyle.Critical, "ERROR")
+            MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message), MsgBoxStyle.Critical, "ERROR")
         End Try
     End Sub
 
