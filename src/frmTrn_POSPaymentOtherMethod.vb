@@ -627,7 +627,10 @@ Public Class frmTrn_POSPaymentOtherMethod
             btnOK.Enabled = False
             btnCancel.Enabled = False
 
-            If edc_Payment(CboEDC.SelectedValue.ToString, CDbl(txtAmount.Text), "") Then
+            ' The card holder pays the extra charge too, so the terminal is charged the same total
+            ' that the payment row records.
+            InsertAmount()
+            If edc_Payment(CboEDC.SelectedValue.ToString, CDbl(lblCapTotal.Text), "") Then
                 Timer1.Enabled = True
             Else
                 ' On failure everything is unlocked and the connection closed, leaving manual
