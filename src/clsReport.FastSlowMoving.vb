@@ -106,20 +106,20 @@ Partial Public Class clsReport
                         "COALESCE((SELECT TOP 1 m.QtyAvailable " & _
                         "FROM R_StockOnHand m " & _
                         " WHERE m.ItemID = a.ItemId " & _
-                        "AND m.BranchID = a.BranchId), 0) Stock " & _
+                        "AND m.BranchID = a.BranchId" & _
+                        IIf(ls_whereForStock2 = "", "", " AND " & ls_whereForStock2) & "), 0) Stock " & _
                         "FROM ( " & _
                         "SELECT a.BranchId, a.BranchName, a.ItemId, a.ItemName, " & _
-                        "a.CategoryName, SUM(a.QtySales) QtySales, SUM(a.TotalSales) ValueSales, a.POSDate " & _
+                        "a.CategoryName, SUM(a.QtySales) QtySales, SUM(a.TotalSales) ValueSales, MAX(a.POSDate) POSDate " & _
                         "FROM vRptItemFastMoving1 a" & _
                         IIf(ls_whereClause1 = "", "", " WHERE " & ls_whereClause1)
 
-                ' POSDate is in this grouping so the outer query can take MAX(POSDate) as
-                ' LastTransactionDate while collapsing the daily rows.
+                ' One row per branch and item, so the outer SUM(Stock) counts each branch's stock
+                ' once however many days the item sold; its last sale day is MAX(POSDate).
                 ls_strSQL &= " GROUP BY a." & "BranchId" & ", " & _
                            "a." & "BranchName" & ", " & _
                            "a." & "ItemId" & ", " & _
                            "a." & "ItemName" & ", " & _
-                           "a." & "POSDate" & ", " & _
                            "a." & "CategoryName" & _
                            ") a"
 

@@ -188,11 +188,25 @@ Public Class ReportTests
 
         ' Head office takes the stock from R_StockOnHand; consolidated rows by quantity sold.
         G_isHeadOffice = True
-        Insert("R_StockOnHand", "StockDate, BranchID, ItemID, QtyAvailable", m_dtDay, strB, strA, 7)
+        Insert("R_StockOnHand", "StockDate, BranchID, ItemID, QtyAvailable", m_dtDay.AddDays(1), strB, strA, 7)
         Dim dt As DataTable = rpt.GET_RPT_ITEMFASTSLOWMOVING(dsBranch, m_dtDay, m_dtDay.AddDays(1), "", 1, 3, 0, "", "").Tables(0)
         Assert.Equal({strI, strA, strX}, Col(dt, "ItemId"))
         AssertRow(dt.Rows(1), "Stock", 7)
         Assert.Equal("CONSOLIDATION", CStr(dt.Rows(0)("BranchID")))
+    End Sub
+
+    <Fact>
+    Public Sub FastSlowMovingAtHeadOfficeTakesTheStockOfTheEndDateOnceForAnItemSoldOnSeveralDays()
+        Dim strB As String = NewBranch("S"), strA As String = NewItem("A")
+        Sale(strB, m_dtDay, strA, 2, 1500) : Sale(strB, m_dtDay.AddDays(1), strA, 1, 1500)
+        Insert("R_StockOnHand", "StockDate, BranchID, ItemID, QtyAvailable", m_dtDay, strB, strA, 5)
+        Insert("R_StockOnHand", "StockDate, BranchID, ItemID, QtyAvailable", m_dtDay.AddDays(1), strB, strA, 9)     ' the end date
+        Insert("R_StockOnHand", "StockDate, BranchID, ItemID, QtyAvailable", m_dtDay.AddDays(2), strB, strA, 4)
+
+        G_isHeadOffice = True
+        Dim dt As DataTable = rpt.GET_RPT_ITEMFASTSLOWMOVING(Branches(strB), m_dtDay, m_dtDay.AddDays(1), "", 0, 1, 0, "", "").Tables(0)
+        AssertRow(dt.Rows(0), "QtySales", 3, "Stock", 9)
+        AssertRow(rpt.GET_RPT_ITEMFASTSLOWMOVING(Branches(strB), m_dtDay, m_dtDay.AddDays(1), "", 1, 1, 0, "", "").Tables(0).Rows(0), "Stock", 9)
     End Sub
     <Fact>
     Public Sub StockCoverDayGivesTheSeededBranchInItsSubRegion()
