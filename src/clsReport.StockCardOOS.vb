@@ -143,8 +143,8 @@ Partial Public Class clsReport
         Dim l_strWhere As String = ""
 
         Dim l_nowYear As Integer = Year(pc_GetServerDateTime())
-        Dim l_date1Year As Integer = Year(CDate(pi_dtDate1))
-        Dim l_date2Year As Integer = Year(CDate(pi_dtDate2))
+        Dim l_date1Year As Integer = Year(CDate(IIf(IsDate(pi_dtDate1), pi_dtDate1, pi_dtDate2)))
+        Dim l_date2Year As Integer = Year(CDate(IIf(IsDate(pi_dtDate2), pi_dtDate2, pi_dtDate1)))
 
         Dim LdtDate1 As String = ""
 
@@ -164,7 +164,7 @@ Partial Public Class clsReport
                 l_strWhere = "TransactionDate=" & _
                                 pc_StrToSQL(pi_dtDate1)
             ElseIf IsDate(pi_dtDate2) Then
-                l_strWhere = "TransactionDateTime=" & _
+                l_strWhere = "TransactionDate=" & _
                                 pc_StrToSQL(pi_dtDate2)
             End If
 

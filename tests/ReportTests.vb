@@ -114,6 +114,8 @@ Public Class ReportTests
         AssertRow(dt.Rows(0), "QtyBegin", 100, "QtyMovement", -30, "QtyAvailable", 70)
         AssertRow(dt.Rows(1), "QtyBegin", 70, "QtyMovement", -20, "QtyAvailable", 50, "QtyInTransit", 20)
         AssertRow(dt.Rows(2), "QtyBegin", 50, "QtyMovement", 0, "QtyReceived", 20)
+        ' Without the first date the card shows the movements of the second date's day.
+        Assert.Equal({"POS"}, Col(rpt.GET_STOCKCARD(, m_dtDay, strB, strA).Tables(0), "TransactionType"))
     End Sub
 
     <Fact>
