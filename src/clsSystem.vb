@@ -411,15 +411,15 @@ Public Class clsSystem
         CheckCode = StrSum Mod 103
 
 
-        If LenStr = 0 Then
+        If CheckCode = 0 Then
             FirstCode = 174
-        ElseIf LenStr < 94 Then
-            FirstCode = LenStr + 32
+        ElseIf CheckCode < 94 Then
+            FirstCode = CheckCode + 32
         Else
-            FirstCode = LenStr + 71
+            FirstCode = CheckCode + 71
         End If
 
-        NewStr = Chr(162) & InString & Chr(164)
+        NewStr = Chr(162) & InString & Chr(FirstCode) & Chr(164)
         Return NewStr
     End Function
     Public Function Code128(ByVal TheText As String, ByVal CodeLetter As String) As Drawing.Bitmap

@@ -121,4 +121,10 @@ Public Class SystemTests
         Assert.Equal("NULL", pc_StrToSQL(DBNull.Value))
         Assert.Equal("O'Neil's", Scalar("SELECT " & pc_StrToSQL("O'Neil's") & " AS V"))
     End Sub
+
+    <Fact>
+    Public Sub Code128FontTextCarriesTheCheckCharacterBeforeTheStopCharacter()
+        ' Start B 104 + B 34*1 + a 65*2 + r 82*3 + C 35*4 + o 79*5 + d 68*6 + e 69*7 = 1940; 1940 mod 103 = 86, the character "v".
+        Assert.Equal(Chr(162) & "BarCode" & "v" & Chr(164), New clsSystem().Format_Code128("BarCode"))
+    End Sub
 End Class
