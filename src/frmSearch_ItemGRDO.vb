@@ -47,13 +47,15 @@ Public Class frmSearch_ItemGRDO
         Dim strSearch As String
         Try
             Me.Cursor = Cursors.WaitCursor
+            ' The search text narrows the list: as a prefix of code, name or category in the item
+            ' search, and as the exact item code or barcode on receipt or delivery order lines.
             strSearch = Trim(txtSearch.Text)
 
             If m_blnPRet = True Then
                 ' With no goods receipt number, the list comes from the item search for the
                 ' supplier, branch and date instead of the receipt lines.
                 If m_strGRNO = "" Then
-                    dsData = objMaster.GET_ITEM_SEARCH("", 1, "", "", "", "", "", "", "", m_strSuppID, m_dtDate, m_strBranchID, "", m_blnPRet, "", "", False, "")
+                    dsData = objMaster.GET_ITEM_SEARCH("", 1, "", "", "", "", "", "", strSearch, m_strSuppID, m_dtDate, m_strBranchID, "", m_blnPRet, "", "", False, "")
                     dg1.Rows.Clear()
                     With dsData.Tables(0)
                         If .Rows.Count > 0 Then
@@ -71,7 +73,7 @@ Public Class frmSearch_ItemGRDO
                         End If
                     End With
                 Else
-                    dsData = objTrans.GET_GR2(Trim(m_strGRNO), "", "", "", False)
+                    dsData = objTrans.GET_GR2(Trim(m_strGRNO), "", strSearch, strSearch, False)
                     dg1.Rows.Clear()
                     With dsData.Tables(0)
                         If .Rows.Count > 0 Then
@@ -92,7 +94,7 @@ Public Class frmSearch_ItemGRDO
             ' This branch clears the grid again, so if both flags are set, only the delivery order
             ' lines are shown. If neither flag is set, nothing is loaded.
             If m_blnSRet = True Then
-                dsData = objTrans.GET_DO2(Trim(m_strDONO), "", "", "")
+                dsData = objTrans.GET_DO2(Trim(m_strDONO), "", strSearch, strSearch)
                 dg1.Rows.Clear()
                 With dsData.Tables(0)
                     If .Rows.Count > 0 Then
