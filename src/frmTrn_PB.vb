@@ -229,9 +229,10 @@ Public Class frmTrn_PB
         txtID.Text = ""
         txtID.Text = Trim(dg1.Item(2, dg1.CurrentRow.Index).Value)
         InsertGridDetail()
-        ' The caption is reset on every row change, then switched to "&View" for posted rows or
-        ' rows with a TransNo.
+        ' The caption and Delete are reset on every row change, then the caption is switched to
+        ' "&View" for posted rows or rows with a TransNo.
         btnEdit.Text = "&Edit"
+        btnDelete.Enabled = True
         If Trim(txtID.Text) <> "" Then
             ' Posted requests also disable Delete.
             If dg1.Item(1, dg1.CurrentRow.Index).Value = True Then btnEdit.Text = "&View" : btnDelete.Enabled = False
