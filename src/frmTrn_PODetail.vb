@@ -505,11 +505,12 @@ Public Class frmTrn_PODetail
             End If
 
             ' This checks the stored row, not the form's checkbox. A PO posted after this form was
-            ' loaded still blocks the save.
+            ' loaded still blocks the save. A PO loaded as posted (only then is Closed enabled) has
+            ' all else locked, so it may still be closed, or unposted by an approver.
             dsTmp = clsTrn.GET_PO1(, , strNewPONo)
             With dsTmp.Tables(0)
                 If .Rows.Count > 0 Then
-                    If .Rows(0)("StsPosted") = 1 Then
+                    If .Rows(0)("StsPosted") = 1 And Not (chkClosed.Enabled And (chkClosed.Checked Or Not chkPosted.Checked)) Then
                         Me.Cursor = Cursors.Default
                         MsgBox("Cannot save, document is already posted!", MsgBoxStyle.Critical, "ERROR")
                         SaveData = False
@@ -1189,9 +1190,9 @@ Public Class frmTrn_PODetail
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
             If IsValid() Then
-                ' In Edit mode, a user who cannot change Posted and has not ticked Closed just
-                ' leaves without writing anything.
-                If m_FormMode = FormModeEnum.Enum_Edit And chkPosted.Enabled = False And chkClosed.Checked = False Then
+                ' In Edit mode on a posted PO, a user who cannot change Posted and has not ticked
+                ' Closed just leaves without writing anything.
+                If m_FormMode = FormModeEnum.Enum_Edit And chkPosted.Checked And chkPosted.Enabled = False And chkClosed.Checked = False Then
                     Me.Dispose()
                     Exit Sub
                 End If
