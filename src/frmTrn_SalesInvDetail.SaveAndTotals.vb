@@ -294,7 +294,7 @@ Partial Public Class frmTrn_SalesInvDetail
             DeliveryFee = CDbl(txtDeliveryFee.Text)
 
             If pi_dblTaxAmount = 0 Then
-                TaxAmountSInv = (TotalT - DiscAmountSRet) * (CDbl(txtTaxRate.Text) / 100)
+                TaxAmountSInv = (TotalT - DiscAmountSRet) * (TaxRate / 100)
             Else
                 TaxAmountSInv = pi_dblTaxAmount
             End If
