@@ -280,6 +280,7 @@ Public Class frmTrn_CreditNoteDetail
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             clsMast = Nothing
             DS_user = Nothing
+            Return False
         End Try
 
         Return True

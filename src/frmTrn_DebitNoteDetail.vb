@@ -269,6 +269,7 @@ Public Class frmTrn_DebitNoteDetail
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             cMast = Nothing
             dsData = Nothing
+            Return False
         End Try
 
         Return True

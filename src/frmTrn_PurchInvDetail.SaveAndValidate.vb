@@ -130,6 +130,7 @@ Partial Public Class frmTrn_PurchInvDetail
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             objBPClass = Nothing
             ds = Nothing
+            Return False
         End Try
         Return True
     End Function

@@ -52,6 +52,7 @@ Partial Public Class frmTrn_SODetail
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
             cMaster = Nothing
             dsData = Nothing
+            Return False
         End Try
 
         Return True
