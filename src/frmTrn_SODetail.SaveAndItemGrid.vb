@@ -95,11 +95,12 @@ Partial Public Class frmTrn_SODetail
             '=== Get Transaction
             dsCmp = cTrans.GET_SO1("", "", cDocNo, "", "", "", "", "")
             ' The stored copy is re-read so that a document posted since the screen opened is
-            ' refused. In add mode the new number normally has no stored row.
+            ' refused. In add mode the new number normally has no stored row. An order loaded as
+            ' posted (only then is Closed enabled) may still be closed.
             dtCmp = dsCmp.Tables(0)
 
             If dtCmp.Rows.Count > 0 Then
-                If dtCmp.Rows(0).Item("StsPosted") = 1 Then
+                If dtCmp.Rows(0).Item("StsPosted") = 1 And Not (chkClosed.Enabled And chkClosed.Checked) Then
                     Me.Cursor = Cursors.Default
                     MsgBox("Cannot save, document is already posted!", MsgBoxStyle.Critical, "ERROR")
                     Return False
