@@ -210,6 +210,7 @@ Public Class ReportTests
         AssertRow(dt.Rows(0), "QtySales", 3, "Stock", 9)
         AssertRow(rpt.GET_RPT_ITEMFASTSLOWMOVING(Branches(strB), m_dtDay, m_dtDay.AddDays(1), "", 1, 1, 0, "", "").Tables(0).Rows(0), "Stock", 9)
     End Sub
+
     <Fact>
     Public Sub StockCoverDayGivesTheSeededBranchInItsSubRegion()
         Dim strA As String = NewItem("A")
