@@ -153,8 +153,9 @@ Public Class frmTrn_DebitNoteDetail
         End Try
     End Sub
     ''' <summary>
-    ''' Clears the name first, so an unknown ID leaves it empty. Other steps treat an empty name as
-    ''' "no supplier". Returns True even when no supplier row matches.
+    ''' Clears the name, the invoice date and the ceiling first, so an unknown or empty ID leaves
+    ''' them empty and IsValid rejects the note. Other steps treat an empty name as "no supplier".
+    ''' Returns True even when no supplier row matches.
     ''' </summary>
     Private Function GetSupplierInfo()
         Dim cMast As New clsMaster
@@ -162,6 +163,8 @@ Public Class frmTrn_DebitNoteDetail
         Dim dtData As DataTable
 
         txtSuppName.Text = ""
+        txtPurInvDate.Text = ""
+        m_dblPurInvAmount = 0
 
         If Trim(txtSuppID.Text) = "" Then
             Return False
