@@ -158,9 +158,10 @@ Public Class frmTrn_CreditNoteDetail
     End Sub
 
     ''' <summary>
-    ''' Clears the name before the lookup. Other code treats a blank txtCustName as "no valid
-    ''' customer", so the name must only be filled on a match. Returns True when the query runs,
-    ''' even if no customer matched.
+    ''' Clears the name, the invoice date and the invoice total before the lookup. Other code
+    ''' treats a blank txtCustName as "no valid customer", so the name must only be filled on a
+    ''' match; on a match with an invoice number typed, GetSlsInvInfo fills the date and total
+    ''' again. Returns True when the query runs, even if no customer matched.
     ''' </summary>
     Private Function GetCustomerInfo()
         Dim clsMast As New clsMaster
@@ -168,6 +169,8 @@ Public Class frmTrn_CreditNoteDetail
         Dim DT_cust As DataTable
 
         txtCustName.Text = "" 'reset textbox
+        txtSlsInvDate.Text = ""
+        m_dblSlsInvAmount = 0
         If Trim(txtCustID.Text) = "" Then Return False
 
         Try
