@@ -269,8 +269,8 @@ Public Class frmTrn_BPPSwitch
                     Call frmPayment.SetFormPaymentPOS(G_strUserID, dsDt, "", m_dtBPPDate, m_strShiftID, "", "", "", "", cboPayment.Text, _
                                                       p_strSelectedBPP, txtBarcode.Text, p_strReqID, p_dblAmount, "", "", "")
                     ' Modal. The service Commit is sent only when the payment window reports
-                    ' p_blnPaymentDone. The payment is recorded only on Result 1, and any error
-                    ' from the commit is swallowed, so the dialog still closes.
+                    ' p_blnPaymentDone. The payment is recorded only on Result 1. Another result
+                    ' or an error from the commit is shown, and the dialog still closes.
                     frmPayment.ShowDialog()
                     If frmPayment.p_blnPaymentDone = True Then
                         Try
@@ -286,8 +286,11 @@ Public Class frmTrn_BPPSwitch
                             Dim rsp As TBPPResponse = svc.Commit(req)
                             If rsp.Result = 1 Then
                                 Call clsTrans.INSERTUPDATE_BPPPAYMENT(req.ID, req.RefType, req.RefNo, "", req.Amount, rsp.Status, req.BranchID, req.UserID, "", "", "")
+                            Else
+                                MsgBox("[" & rsp.Code & "] " & rsp.Message, MsgBoxStyle.Critical, "ERROR")
                             End If
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
                         End Try
                     End If
                     frmPayment = Nothing
