@@ -94,9 +94,11 @@ Public Class frmTrn_BPPSwitch
             Dim rsp As TBPPResponse = svc.Inquiry(req)
 
             ' Result 0 is a failed inquiry. The form stays open for another try, and nothing is
-            ' recorded.
+            ' recorded. The amount of an earlier inquiry is cleared, so OK cannot pay that bill
+            ' under the number now typed.
             If rsp.Result = 0 Then
                 MsgBox("[" & rsp.Code & "] " & rsp.Message, MsgBoxStyle.Critical, "ERROR")
+                txtAmount.Text = ""
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -175,6 +177,7 @@ Public Class frmTrn_BPPSwitch
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
+            txtAmount.Text = ""
             Me.Cursor = Cursors.Default
         End Try
     End Sub
@@ -255,7 +258,7 @@ Public Class frmTrn_BPPSwitch
                         .Rows(0).Item("BPPNo") = ""
                         .Rows(0).Item("BPPDate") = m_dtBPPDate
                         .Rows(0).Item("BPPProduct") = p_strSelectedBPP
-                        .Rows(0).Item("BPPDescription") = txtBarcode.Text
+                        .Rows(0).Item("BPPDescription") = p_strBarcode
                         .Rows(0).Item("Qty") = 1
                         .Rows(0).Item("Price") = p_dblAmount
                         .Rows(0).Item("TaxRate") = 0
@@ -267,7 +270,7 @@ Public Class frmTrn_BPPSwitch
 
                     frmPayment = frmTrn_POSPayment
                     Call frmPayment.SetFormPaymentPOS(G_strUserID, dsDt, "", m_dtBPPDate, m_strShiftID, "", "", "", "", cboPayment.Text, _
-                                                      p_strSelectedBPP, txtBarcode.Text, p_strReqID, p_dblAmount, "", "", "")
+                                                      p_strSelectedBPP, p_strBarcode, p_strReqID, p_dblAmount, "", "", "")
                     ' Modal. The service Commit is sent only when the payment window reports
                     ' p_blnPaymentDone. The payment is recorded only on Result 1. Another result
                     ' or an error from the commit is shown, and the dialog still closes.
